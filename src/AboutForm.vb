@@ -1,0 +1,46 @@
+Imports Recursos
+
+
+Public Class AboutForm
+
+#Region "Form"
+
+  Private Sub AboutForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        Dim _NombreCompañia As String
+
+        _NombreCompañia = My.Application.Info.Title
+
+        Me.uxPictureBoxLogo.Image = CType(Recursos.Declaraciones.GLOBAL_ResourceManager.GetObject("FondoLateral"), System.Drawing.Image)
+
+
+        Me.Text = String.Format("Acerca de {0}", _NombreCompañia)
+
+        Me.uxLabelNombreProducto.Text = My.Application.Info.ProductName
+        Me.uxLabelVersion.Text = String.Format("Versión {0}", My.Application.Info.Version.ToString())
+        Me.uxLabelCopyright.Text = My.Application.Info.Copyright
+        Me.uxLabelNombreCompañia.Text = My.Application.Info.CompanyName
+        Me.uxTextBoxDescripcionTextBox.Text = My.Application.Info.Description
+
+
+        Me.uxPictureBoxLogo.Image = CType(Recursos.Declaraciones.GLOBAL_ResourceManager.GetObject("FondoLateral"), System.Drawing.Image)
+        ' This replaces the banner loaded from the form's own resources. A missing "Logos" key
+        ' gives Nothing, leaving the box empty.
+        Me.uxPictureBoxLogoFinanciacion.Image = CType(Recursos.Declaraciones.GLOBAL_ResourceManager.GetObject("Logos"), System.Drawing.Image)
+
+    End Sub
+
+#End Region
+
+#Region "Botones"
+
+
+    Private Sub AceptarButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxButtonAceptar.Click
+        ' Close also covers a modeless Show, where the button's Cancel DialogResult would not
+        ' close the form.
+        Me.Close()
+    End Sub
+
+#End Region
+
+End Class
