@@ -1,0 +1,3 @@
+Public Class DatosPlantillasAccionForm
+    Inherits Form
+End Class
