@@ -1,3 +1,155 @@
+Imports Recursos
+Imports Recursos.Comun
+Imports Recursos.Comun.ControlUX
+Imports Recursos.Comun.Datos
+
+''' <summary>
+''' Lista os módulos de alfabetización e os sectores dos plans FORCEM, e abre para o rexistro
+''' seleccionado o seu formulario de edición.
+''' </summary>
 Public Class DatosPlantillasAccionForm
-    Inherits Form
+
+#Region " Declaracions "
+
+    Private myDataTableModulos As New DataTable
+    Private myDataTableSectores As New DataTable
+
+#End Region 'Declaracions
+
+#Region " Eventos "
+
+    Private Sub DatosPlantillasAccionForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            Cursor = Cursors.AppStarting
+            InicializaFormulario(Me)
+            Carga()
+            Cursor = Cursors.Default
+        Catch ex As Exception
+            Log(ex, Me)
+        End Try
+    End Sub
+
+    Private Sub uxToolStripButtonNuevo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxToolStripButtonNuevo.Click
+        Try
+            ' O Id 0 indica ao formulario de edición que é un rexistro novo.
+            If uxTabControl.SelectedTab Is uxTabPageModulos Then
+                AbreFormulario(New ModulosAlfabetizacionModiForm With {.Id = 0})
+            Else
+                AbreFormulario(New SectoresPlanesForcemModiForm With {.Id = 0})
+            End If
+        Catch ex As Exception
+            Log(ex, Me)
+        End Try
+    End Sub
+
+    Private Sub uxToolStripButtonModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxToolStripButtonModificar.Click
+        Dim myDataRow As DataRow
+        Try
+            If uxTabControl.SelectedTab Is uxTabPageModulos Then
+                myDataRow = CogeRegistroActual(uxDataGridViewModulos)
+                If myDataRow Is Nothing Then
+                    MsgBox("Seleccione un rexistro.", MsgBoxStyle.Information, "Modificación")
+                    Exit Sub
+                End If
+                AbreFormulario(New ModulosAlfabetizacionModiForm With {.Id = CInt(myDataRow("IdModuloAlfabetizacion"))})
+            Else
+                myDataRow = CogeRegistroActual(uxDataGridViewSectores)
+                If myDataRow Is Nothing Then
+                    MsgBox("Seleccione un rexistro.", MsgBoxStyle.Information, "Modificación")
+                    Exit Sub
+                End If
+                AbreFormulario(New SectoresPlanesForcemModiForm With {.Id = CInt(myDataRow("IdSectorPlanForcem"))})
+            End If
+        Catch ex As Exception
+            Log(ex, Me)
+        End Try
+    End Sub
+
+    Private Sub uxToolStripButtonPrecios_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxToolStripButtonPrecios.Click
+        Dim myDataRow As DataRow
+        Try
+            myDataRow = CogeRegistroActual(uxDataGridViewModulos)
+            If myDataRow Is Nothing Then
+                MsgBox("Seleccione un módulo.", MsgBoxStyle.Information, "Modificación")
+                Exit Sub
+            End If
+            AbreFormulario(New ModuloAlfabetizacionPrecioAnoModiForm With {.IdModuloAlfabetizacion = CInt(myDataRow("IdModuloAlfabetizacion"))})
+        Catch ex As Exception
+            Log(ex, Me)
+        End Try
+    End Sub
+
+    Private Sub uxToolStripButtonEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxToolStripButtonEliminar.Click
+        Dim bModulos As Boolean = uxTabControl.SelectedTab Is uxTabPageModulos
+        Dim myDataRow As DataRow
+        Try
+            myDataRow = CogeRegistroActual(IIf(bModulos, uxDataGridViewModulos, uxDataGridViewSectores))
+            If myDataRow Is Nothing Then
+                MsgBox("Seleccione un rexistro.", MsgBoxStyle.Information, "Modificación")
+                Exit Sub
+            End If
+            If MsgBox("¿Confirma a eliminación do rexistro?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Confirmación") = MsgBoxResult.Yes Then
+                Cursor = Cursors.WaitCursor
+                If bModulos Then
+                    Execute("up_fx_ModulosAlfabetizacion_Delete", "@IdModuloAlfabetizacion", CStr(myDataRow("IdModuloAlfabetizacion")))
+                Else
+                    Execute("up_fx_SectoresPlanesForcem_Delete", "@IdSectorPlanForcem", CStr(myDataRow("IdSectorPlanForcem")))
+                End If
+                Carga()
+                Cursor = Cursors.Default
+            End If
+        Catch ex As Exception
+            Log(ex, Me)
+        End Try
+    End Sub
+
+    Private Sub uxToolStripButtonSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxToolStripButtonSalir.Click
+        Close()
+    End Sub
+
+    Private Sub uxTabControl_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxTabControl.SelectedIndexChanged
+        ' Os prezos por ano só os teñen os módulos.
+        uxToolStripButtonPrecios.Visible = uxTabControl.SelectedTab Is uxTabPageModulos
+        ActualizaContador()
+    End Sub
+
+    ''' <summary>
+    ''' Tras gardar calquera formulario de edición vólvense cargar as dúas listas.
+    ''' </summary>
+    Private Sub ModiForm_FinGuardado(ByVal sender As Object, ByVal e As EventArgs)
+        Try
+            Carga()
+        Catch ex As Exception
+            Log(ex, Me)
+        End Try
+    End Sub
+
+#End Region 'Eventos
+
+#Region " Métodos "
+
+    Private Sub AbreFormulario(ByVal myModiForm As GalvaraFormModi)
+        AddHandler myModiForm.FinGuardado, AddressOf ModiForm_FinGuardado
+        myModiForm.MdiParent = GLOBAL_FormularioPrincipalInstancia
+        myModiForm.Show()
+    End Sub
+
+    Private Sub Carga()
+        myDataTableModulos = Datos.Select("up_fx_ModulosAlfabetizacion_Select")
+        CargaGrid(myDataTableModulos, uxDataGridViewModulos)
+        myDataTableSectores = Datos.Select("up_fx_SectoresPlanesForcem_Select")
+        CargaGrid(myDataTableSectores, uxDataGridViewSectores)
+        ActualizaContador()
+    End Sub
+
+    Private Sub ActualizaContador()
+        If uxTabControl.SelectedTab Is uxTabPageModulos Then
+            uxToolStripStatusLabelRegistros.Text = "Mostrando " & myDataTableModulos.Rows.Count & " rexistro(s)"
+        Else
+            uxToolStripStatusLabelRegistros.Text = "Mostrando " & myDataTableSectores.Rows.Count & " rexistro(s)"
+        End If
+    End Sub
+
+#End Region 'Métodos
+
 End Class

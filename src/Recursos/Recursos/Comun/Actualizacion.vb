@@ -10,8 +10,10 @@ Namespace Recursos.Comun.Actualizacion
     ''' The installed state of one module, read from its master file.
     ''' </summary>
     Public Class ModuloInfo
+        Private myFileInfo As IO.FileInfo
+
         Public Sub New(ByVal rutaArchivo As String)
-            Throw New NotImplementedException()
+            myFileInfo = New IO.FileInfo(rutaArchivo)
         End Sub
 
         Public Property EsTipoListados As Boolean
@@ -22,30 +24,38 @@ Namespace Recursos.Comun.Actualizacion
 
         Public ReadOnly Property EstaInstalado As Boolean
             Get
-                Throw New NotImplementedException()
+                Return myFileInfo.Exists
             End Get
         End Property
 
-        Public ReadOnly Property FileInfo As System.IO.FileInfo
+        Public ReadOnly Property FileInfo As IO.FileInfo
             Get
-                Throw New NotImplementedException()
+                Return myFileInfo
             End Get
         End Property
 
         Public ReadOnly Property FileVersionInfo As FileVersionInfo
             Get
-                Throw New NotImplementedException()
+                Return FileVersionInfo.GetVersionInfo(myFileInfo.FullName)
             End Get
         End Property
     End Class
 
     ''' <summary>
-    ''' Uploads a file to the FTP server in the background.
+    ''' Uploads Archivo to the root of the FTP server in the background. The events are raised on
+    ''' the thread that called Iniciar (the form's), and a failure is left in Excepcion.
     ''' </summary>
     Public Class UploaderAsync
         Public Event InicioSubida(ByVal sender As Object, ByVal e As EventArgs)
         Public Event ProgresoRealizado(ByVal sender As Object, ByVal e As EventArgs)
         Public Event FinSubida(ByVal sender As Object, ByVal e As EventArgs)
+
+        Private Const iTamanoBloque As Integer = 65536
+
+        Private WithEvents myBackgroundWorker As ComponentModel.BackgroundWorker
+        Private myExcepcion As Exception
+        Private lBytesEnviados As Long
+        Private lBytesTotales As Long
 
         Public Property Archivo As String
         Public Property Servidor As String
@@ -54,36 +64,76 @@ Namespace Recursos.Comun.Actualizacion
 
         Public ReadOnly Property EstaTrabajando As Boolean
             Get
-                Throw New NotImplementedException()
+                Return myBackgroundWorker IsNot Nothing AndAlso myBackgroundWorker.IsBusy
             End Get
         End Property
 
         Public ReadOnly Property PorcentajeCompletado As Integer
             Get
-                Throw New NotImplementedException()
+                If lBytesTotales = 0 Then Return 0
+                Return CInt(lBytesEnviados * 100 \ lBytesTotales)
             End Get
         End Property
 
         Public ReadOnly Property BytesEnviados As Long
             Get
-                Throw New NotImplementedException()
+                Return lBytesEnviados
             End Get
         End Property
 
         Public ReadOnly Property BytesTotales As Long
             Get
-                Throw New NotImplementedException()
+                Return lBytesTotales
             End Get
         End Property
 
         Public ReadOnly Property Excepcion As Exception
             Get
-                Throw New NotImplementedException()
+                Return myExcepcion
             End Get
         End Property
 
         Public Sub Iniciar()
-            Throw New NotImplementedException()
+            myExcepcion = Nothing
+            lBytesEnviados = 0
+            lBytesTotales = 0
+            myBackgroundWorker = New ComponentModel.BackgroundWorker
+            myBackgroundWorker.WorkerReportsProgress = True
+            RaiseEvent InicioSubida(Me, EventArgs.Empty)
+            myBackgroundWorker.RunWorkerAsync()
+        End Sub
+
+        Private Sub myBackgroundWorker_DoWork(ByVal sender As Object, ByVal e As ComponentModel.DoWorkEventArgs) Handles myBackgroundWorker.DoWork
+            Dim peticion As Net.FtpWebRequest
+            Dim bloque(iTamanoBloque - 1) As Byte
+            Dim leidos As Integer
+
+            peticion = CType(Net.WebRequest.Create("ftp://" & Servidor & "/" & IO.Path.GetFileName(Archivo)), Net.FtpWebRequest)
+            peticion.Method = Net.WebRequestMethods.Ftp.UploadFile
+            peticion.Credentials = New Net.NetworkCredential(Usuario, Contrasena)
+            peticion.UseBinary = True
+            Using origen As IO.FileStream = IO.File.OpenRead(Archivo)
+                lBytesTotales = origen.Length
+                Using destino As IO.Stream = peticion.GetRequestStream()
+                    leidos = origen.Read(bloque, 0, iTamanoBloque)
+                    Do While leidos > 0
+                        destino.Write(bloque, 0, leidos)
+                        lBytesEnviados += leidos
+                        myBackgroundWorker.ReportProgress(PorcentajeCompletado)
+                        leidos = origen.Read(bloque, 0, iTamanoBloque)
+                    Loop
+                End Using
+            End Using
+            peticion.GetResponse().Close()
+        End Sub
+
+        Private Sub myBackgroundWorker_ProgressChanged(ByVal sender As Object, ByVal e As ComponentModel.ProgressChangedEventArgs) Handles myBackgroundWorker.ProgressChanged
+            RaiseEvent ProgresoRealizado(Me, EventArgs.Empty)
+        End Sub
+
+        Private Sub myBackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As ComponentModel.RunWorkerCompletedEventArgs) Handles myBackgroundWorker.RunWorkerCompleted
+            myExcepcion = e.Error
+            RaiseEvent FinSubida(Me, EventArgs.Empty)
         End Sub
     End Class
 

@@ -10,8 +10,15 @@ Namespace Recursos.Comun
             SPPF
         End Enum
 
+        ''' <summary>
+        ''' Asks the program of the application to show one of its forms, by name, with the record
+        ''' id when given. Each program registers the class "&lt;Aplicacion&gt;.Formularios".
+        ''' </summary>
         Public Sub MuestraFormulario(ByVal aplicacion As Aplicacion, ByVal formulario As String, Optional ByVal id As Integer = 0)
-            Throw New NotImplementedException()
+            Dim programa As Object
+
+            programa = CreateObject(aplicacion.ToString & ".Formularios")
+            programa.MuestraFormulario(formulario, id)
         End Sub
 
     End Module

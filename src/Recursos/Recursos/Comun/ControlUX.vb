@@ -21,6 +21,11 @@ Namespace Recursos.Comun
 
         Public Delegate Function CargaLista(ByVal lista As ListBox) As DataTable
 
+        ''' <summary>
+        ''' Separador entre os filtros do texto da barra de estado.
+        ''' </summary>
+        Private Const sSeparadorFiltro As String = "; "
+
 #Region "Formularios base"
 
         Public Class GalvaraForm
@@ -45,6 +50,10 @@ Namespace Recursos.Comun
             Public Property Nombre As String
         End Class
 
+        ''' <summary>
+        ''' Formulario de busca: lista rexistros nun grid e abre os formularios de edición. Os ids dos
+        ''' rexistros abertos en edición gárdanse en ColeccionIds ata que se pecha o seu formulario.
+        ''' </summary>
         Public Class GalvaraFormBusqueda
             Inherits Form
 
@@ -65,8 +74,38 @@ Namespace Recursos.Comun
                 End Get
             End Property
 
+            ''' <summary>
+            ''' Trae o rexistro gardado polo seu id con ProcSelect e engádeo á táboa do grid, ou
+            ''' substitúe a fila que xa tiña ese id.
+            ''' </summary>
             Public Overridable Sub ActualizaGrid(ByRef id As Integer)
-                Throw New NotImplementedException()
+                Dim myGrid As DataGridView = CogeGrid(Me)
+                Dim myDataTableActualizacion As DataTable
+                Dim myDataTable As DataTable
+                Dim myDataRow As DataRow
+
+                Cursor = Cursors.WaitCursor
+                myDataTableActualizacion = [Select](ProcSelect, NombreId, CStr(id))
+                FormateaDataTable(myDataTableActualizacion, myGrid)
+                myDataTable = CogeTabla(myGrid)
+                If myDataTable Is Nothing Then
+                    myGrid.DataSource = myDataTableActualizacion
+                ElseIf myDataTable.Columns.Count = 0 Then
+                    ' Aínda non se buscou: a táboa do grid colle as columnas e a fila, e vólvese a
+                    ' enlazar para que o grid vexa as columnas novas.
+                    myDataTable.Merge(myDataTableActualizacion)
+                    myGrid.DataSource = Nothing
+                    myGrid.DataSource = myDataTable
+                Else
+                    myDataRow = Datos.CompruebaValorRegistro(myDataTable, NombreIdRegistro, CStr(id))
+                    If myDataRow Is Nothing Then
+                        myDataTable.ImportRow(myDataTableActualizacion.Rows(0))
+                    Else
+                        myDataRow.ItemArray = myDataTableActualizacion.Rows(0).ItemArray
+                    End If
+                End If
+                ActualizaContador()
+                Cursor = Cursors.Default
             End Sub
 
             Public Overridable Sub ActualizaContador()
@@ -79,19 +118,27 @@ Namespace Recursos.Comun
             End Sub
 
             Protected Sub ModiForm_FinGuardado_Nuevo(ByVal sender As Object, ByVal e As EventArgs)
-                Throw New NotImplementedException()
+                ActualizaGrid(CType(sender, GalvaraFormModi).Id)
             End Sub
 
             Protected Sub ModiForm_FinGuardado_Modi(ByVal sender As Object, ByVal e As EventArgs)
-                Throw New NotImplementedException()
+                ActualizaGrid(CType(sender, GalvaraFormModi).Id)
             End Sub
 
             Protected Sub ModiForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
-                Throw New NotImplementedException()
+                ColeccionIds.Remove(CType(sender, GalvaraFormModi).Id)
             End Sub
 
+            ''' <summary>
+            ''' Devolve True, despois de avisar co texto dado, se o rexistro está aberto nun
+            ''' formulario de edición.
+            ''' </summary>
             Protected Function AvisoEnUso(ByVal mensaje As String, ByVal registro As DataRow) As Boolean
-                Throw New NotImplementedException()
+                If ColeccionIds.Contains(CInt(registro.Item(NombreIdRegistro))) Then
+                    MsgBox(mensaje, MsgBoxStyle.Exclamation, "Atención")
+                    Return True
+                End If
+                Return False
             End Function
 
             Protected Overloads Function [Select](ByVal procedimiento As String, ByVal nombreParametro As String, ByVal valor As String) As DataTable
@@ -99,10 +146,15 @@ Namespace Recursos.Comun
             End Function
         End Class
 
+        ''' <summary>
+        ''' Formulario de edición dun rexistro. En ModoVer só se pode consultar: os controis de
+        ''' datos quedan de só lectura e os botóns, agás BotonSalir, desactivados.
+        ''' </summary>
         Public Class GalvaraFormModi
             Inherits Form
 
             Private myToolTipColeccion As New List(Of ToolTipRow)
+            Private myToolTip As ToolTip
 
             Public Event FinGuardado(ByVal sender As Object, ByVal e As EventArgs)
 
@@ -126,110 +178,494 @@ Namespace Recursos.Comun
             Protected Sub OnFinGuardado()
                 RaiseEvent FinGuardado(Me, EventArgs.Empty)
             End Sub
+
+            Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+                MyBase.OnLoad(e)
+                If myToolTipColeccion.Count > 0 Then
+                    myToolTip = New ToolTip
+                    For Each myToolTipRow As ToolTipRow In myToolTipColeccion
+                        myToolTip.SetToolTip(myToolTipRow.Control, myToolTipRow.Texto)
+                    Next
+                End If
+                If ModoVer Then BloqueaControles(Controls)
+            End Sub
+
+            Private Sub BloqueaControles(ByVal controles As Control.ControlCollection)
+                For Each myControl As Control In controles
+                    If myControl Is BotonSalir Then Continue For
+                    If TypeOf myControl Is TextBoxBase Then
+                        CType(myControl, TextBoxBase).ReadOnly = True
+                    ElseIf TypeOf myControl Is DataGridView Then
+                        With CType(myControl, DataGridView)
+                            .ReadOnly = True
+                            .AllowUserToAddRows = False
+                            .AllowUserToDeleteRows = False
+                        End With
+                    ElseIf TypeOf myControl Is ButtonBase OrElse TypeOf myControl Is ListControl _
+                        OrElse TypeOf myControl Is UpDownBase OrElse TypeOf myControl Is DateTimePicker Then
+                        myControl.Enabled = False
+                    Else
+                        BloqueaControles(myControl.Controls)
+                    End If
+                Next
+            End Sub
         End Class
 
 #End Region
 
 #Region "Utilidades"
 
+        ''' <summary>
+        ''' Pon a cada opción do menú a imaxe que nomea o seu Tag.
+        ''' </summary>
         Public Sub CargaIconosMenuPrincipal(ByVal menu As MenuStrip)
-            Throw New NotImplementedException()
+            CargaIconosMenu(menu.Items)
         End Sub
 
+        Private Sub CargaIconosMenu(ByVal elementos As ToolStripItemCollection)
+            For Each myItem As ToolStripItem In elementos
+                If TypeOf myItem.Tag Is String AndAlso CStr(myItem.Tag) <> "" Then
+                    myItem.Image = CType(GLOBAL_ResourceManager.GetObject(CStr(myItem.Tag)), Image)
+                End If
+                If TypeOf myItem Is ToolStripMenuItem Then CargaIconosMenu(CType(myItem, ToolStripMenuItem).DropDownItems)
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' O Tag do formulario nomea a imaxe da súa icona, e o Tag de cada botón a da súa imaxe.
+        ''' </summary>
         Public Sub CargaIconos(ByVal formulario As Form)
-            Throw New NotImplementedException()
+            Dim myImagen As Bitmap
+            If TypeOf formulario.Tag Is String AndAlso CStr(formulario.Tag) <> "" Then
+                myImagen = CType(GLOBAL_ResourceManager.GetObject(CStr(formulario.Tag)), Bitmap)
+                If myImagen IsNot Nothing Then formulario.Icon = CreaIcono(myImagen)
+            End If
+            CargaIconosControles(formulario.Controls)
         End Sub
 
-        Public Function CargaCombo(ByVal combo As ComboBox, ByVal procedimiento As String, ByVal miembroMostrar As String, ByVal miembroValor As String, ByVal sinAsignar As Boolean, ByVal seleccionar As Boolean) As DataTable
-            Throw New NotImplementedException()
+        ''' <summary>
+        ''' Unha icona (.ico dunha soa imaxe de 32 bits) coa imaxe dada.
+        ''' </summary>
+        Private Function CreaIcono(ByVal imagen As Bitmap) As Icon
+            Dim iAncho As Integer = imagen.Width
+            Dim iAlto As Integer = imagen.Height
+            Dim iMascara As Integer = ((iAncho + 31) \ 32) * 4 * iAlto
+            Dim iDatos As Integer = 40 + iAncho * iAlto * 4 + iMascara
+            Dim myStream As New IO.MemoryStream
+            Dim myWriter As New IO.BinaryWriter(myStream)
+            Dim myColor As Color
+
+            ' Cabeceira do ficheiro e da súa única imaxe.
+            myWriter.Write(CShort(0)) : myWriter.Write(CShort(1)) : myWriter.Write(CShort(1))
+            myWriter.Write(New Byte() {CByte(iAncho Mod 256), CByte(iAlto Mod 256), 0, 0})
+            myWriter.Write(CShort(1)) : myWriter.Write(CShort(32)) : myWriter.Write(iDatos) : myWriter.Write(22)
+            ' BITMAPINFOHEADER: a altura conta a imaxe e a súa máscara.
+            myWriter.Write(40) : myWriter.Write(iAncho) : myWriter.Write(iAlto * 2)
+            myWriter.Write(CShort(1)) : myWriter.Write(CShort(32))
+            For Each iValor As Integer In New Integer() {0, iDatos - 40, 0, 0, 0, 0}
+                myWriter.Write(iValor)
+            Next
+            For y As Integer = iAlto - 1 To 0 Step -1
+                For x As Integer = 0 To iAncho - 1
+                    myColor = imagen.GetPixel(x, y)
+                    myWriter.Write(New Byte() {myColor.B, myColor.G, myColor.R, myColor.A})
+                Next
+            Next
+            myWriter.Write(New Byte(iMascara - 1) {})
+            myStream.Position = 0
+            Return New Icon(myStream)
         End Function
 
+        Private Sub CargaIconosControles(ByVal controles As Control.ControlCollection)
+            For Each myControl As Control In controles
+                If TypeOf myControl Is ButtonBase AndAlso TypeOf myControl.Tag Is String AndAlso CStr(myControl.Tag) <> "" Then
+                    CType(myControl, ButtonBase).Image = CType(GLOBAL_ResourceManager.GetObject(CStr(myControl.Tag)), Image)
+                End If
+                CargaIconosControles(myControl.Controls)
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' Enche o combo coas filas do procedemento. Con sinAsignar engade primeiro a fila
+        ''' TextoSinAsignar de valor 0; con seleccionar queda escollida a primeira fila, se non
+        ''' ningunha.
+        ''' </summary>
+        Public Function CargaCombo(ByVal combo As ComboBox, ByVal procedimiento As String, ByVal miembroMostrar As String, ByVal miembroValor As String, ByVal sinAsignar As Boolean, ByVal seleccionar As Boolean) As DataTable
+            Dim myDataTable As DataTable = Datos.Select(procedimiento)
+            Dim myDataRow As DataRow
+            If sinAsignar Then
+                myDataRow = myDataTable.NewRow()
+                myDataRow.Item(miembroValor) = 0
+                myDataRow.Item(miembroMostrar) = TextoSinAsignar
+                myDataTable.Rows.InsertAt(myDataRow, 0)
+            End If
+            combo.DisplayMember = miembroMostrar
+            combo.ValueMember = miembroValor
+            combo.DataSource = myDataTable
+            If seleccionar AndAlso myDataTable.Rows.Count > 0 Then
+                combo.SelectedIndex = 0
+            Else
+                combo.SelectedIndex = -1
+            End If
+            Return myDataTable
+        End Function
+
+        ''' <summary>
+        ''' Enlaza a táboa co grid. Con formatear, as columnas da táboa tómanse das do grid
+        ''' (FormateaDataTable). As columnas combo amosan o texto do elemento do seu valor.
+        ''' </summary>
         Public Sub CargaGrid(ByVal tabla As DataTable, ByVal grid As DataGridView, Optional ByVal formatear As Boolean = True, Optional ByVal metodo As MetodoFormato = MetodoFormato.DesdeColumna)
-            Throw New NotImplementedException()
+            If formatear Then FormateaDataTable(tabla, grid)
+            RemoveHandler grid.CellFormatting, AddressOf FormateaCeldaCombo
+            AddHandler grid.CellFormatting, AddressOf FormateaCeldaCombo
+            grid.DataSource = tabla
         End Sub
 
+        Private Sub FormateaCeldaCombo(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs)
+            Dim myColumna As DataGridViewComboBoxColumn = TryCast(CType(sender, DataGridView).Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+            If myColumna Is Nothing OrElse Not TypeOf myColumna.DataSource Is DataTable OrElse e.Value Is Nothing Then Exit Sub
+            For Each myDataRow As DataRow In CType(myColumna.DataSource, DataTable).Rows
+                If myDataRow.Item(myColumna.ValueMember).Equals(e.Value) Then
+                    e.Value = myDataRow.Item(myColumna.DisplayMember)
+                    e.FormattingApplied = True
+                    Exit Sub
+                End If
+            Next
+        End Sub
+
+#Region "Filtros"
+
+        ''' <summary>
+        ''' A caixa marcada amosa e activa o control do seu filtro; desmarcada escóndeo e, se é de
+        ''' texto, bórrao. As listas e os combos conservan o escollido.
+        ''' </summary>
         Public Sub CargaFiltro(ByVal chk As CheckBox, ByVal ctrl As Control)
-            Throw New NotImplementedException()
+            ctrl.Visible = chk.Checked
+            ctrl.Enabled = chk.Checked
+            If chk.Checked Then
+                ctrl.Focus()
+            ElseIf TypeOf ctrl Is TextBoxBase Then
+                ctrl.Text = ""
+            End If
         End Sub
 
+        ''' <summary>
+        ''' Coma a anterior; o combo cárgase do procedemento a primeira vez que se marca.
+        ''' </summary>
         Public Sub CargaFiltro(ByVal chk As CheckBox, ByVal combo As ComboBox, ByVal procedimiento As String, ByVal miembroMostrar As String, ByVal miembroValor As String, ByVal sinAsignar As Boolean)
-            Throw New NotImplementedException()
+            If chk.Checked AndAlso combo.DataSource Is Nothing Then
+                CargaCombo(combo, procedimiento, miembroMostrar, miembroValor, sinAsignar, True)
+            End If
+            CargaFiltro(chk, combo)
         End Sub
 
         Public Sub CargaFiltro(ByVal chk As CheckBox, ByVal desde As DateTimePicker, ByVal hasta As DateTimePicker, ByVal etiqueta As Label)
-            Throw New NotImplementedException()
+            CargaFiltro(chk, desde)
+            CargaFiltro(chk, hasta)
+            etiqueta.Visible = chk.Checked
         End Sub
 
+        ''' <summary>
+        ''' Coma a primeira; a lista énchese co delegado a primeira vez que se marca.
+        ''' </summary>
         Public Sub CargaFiltro(ByVal chk As CheckBox, ByVal lista As ListBox, ByVal carga As CargaLista)
-            Throw New NotImplementedException()
-        End Sub
-
-        Public Function CogeRegistroActual(ByVal grid As DataGridView) As DataRow
-            Throw New NotImplementedException()
-        End Function
-
-        Public Sub EliminarRegistro(ByVal grid As DataGridView)
-            Throw New NotImplementedException()
-        End Sub
-
-        Public Function CogeRegistrosSeleccionados(ByVal lista As ListBox) As ArrayList
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function CogeListaRegistrosSeleccionados(ByVal grid As DataGridView) As List(Of DataRow)
-            Throw New NotImplementedException()
-        End Function
-
-        Public Sub PonerValor(ByVal valor As Object, ByVal ctrl As Control)
-            Throw New NotImplementedException()
-        End Sub
-
-        Public Sub InicializaFormulario(ByVal formulario As Form)
-            Throw New NotImplementedException()
+            If chk.Checked AndAlso lista.Items.Count = 0 Then carga(lista)
+            CargaFiltro(chk, lista)
         End Sub
 
         Public Sub VisibilidadFiltros(ByVal grupo As GroupBox, ByVal grid As DataGridView, ByVal boton As Button)
-            Throw New NotImplementedException()
+            AlternaPanel(grupo, grid, boton)
         End Sub
 
         Public Sub AlternarFiltros(ByVal tab As TabControl, ByVal grid As DataGridView, ByVal boton As Button)
-            Throw New NotImplementedException()
+            AlternaPanel(tab, grid, boton)
         End Sub
 
+        ''' <summary>
+        ''' Amosa ou esconde o panel de filtros que está enriba do grid; o grid sobe ou baixa para
+        ''' ocupar o seu sitio, e o botón (se o hai) segue ao panel.
+        ''' </summary>
+        Private Sub AlternaPanel(ByVal panel As Control, ByVal grid As DataGridView, ByVal boton As Button)
+            Dim iArriba As Integer
+            panel.Visible = Not panel.Visible
+            If panel.Visible Then
+                iArriba = panel.Bottom + panel.Margin.Bottom + grid.Margin.Top
+            Else
+                iArriba = panel.Top
+            End If
+            grid.SetBounds(grid.Left, iArriba, grid.Width, grid.Bottom - iArriba)
+            If boton IsNot Nothing Then boton.Visible = panel.Visible
+        End Sub
+
+        ''' <summary>
+        ''' Amosa ou esconde a lenda de debaixo do grid, que se estira ou encolle o que ela ocupa.
+        ''' </summary>
         Public Sub VisibilidadLeyenda(ByVal grupo As GroupBox, ByVal grid As DataGridView)
-            Throw New NotImplementedException()
+            grupo.Visible = Not grupo.Visible
+            If grupo.Visible Then
+                grid.Height -= grupo.Height
+            Else
+                grid.Height += grupo.Height
+            End If
         End Sub
 
+        ''' <summary>
+        ''' Ao cambiar un filtro, as filas do grid xa non responden aos filtros marcados: amósanse
+        ''' en gris ata a seguinte busca (ThreadConsulta devólvelles a cor).
+        ''' </summary>
         Public Sub CompruebaCoherencia(ByVal ctrl As Control, ByVal grid As DataGridView)
-            Throw New NotImplementedException()
+            If grid.Rows.Count > 0 Then grid.DefaultCellStyle.ForeColor = SystemColors.GrayText
         End Sub
 
         Public Sub InicializaCadenaFiltro(ByRef filtro As String)
-            Throw New NotImplementedException()
+            filtro = ""
         End Sub
 
         Public Sub CreaCadenaFiltro(ByRef filtro As String, ByVal texto As String)
-            Throw New NotImplementedException()
+            If filtro <> "" Then filtro &= sSeparadorFiltro
+            filtro &= texto
         End Sub
 
+        ''' <summary>
+        ''' Engade "Texto da caixa = valor"; un valor de texto vai entre comiñas.
+        ''' </summary>
         Public Sub CreaCadenaFiltro(ByRef filtro As String, ByVal chk As CheckBox, ByVal ctrl As Control, Optional ByVal tipo As CadenaArgs = CadenaArgs.Texto)
-            Throw New NotImplementedException()
+            If tipo = CadenaArgs.Texto Then
+                CreaCadenaFiltro(filtro, chk.Text & " = """ & ctrl.Text & """")
+            Else
+                CreaCadenaFiltro(filtro, chk.Text & " = " & ctrl.Text)
+            End If
         End Sub
 
         Public Sub CreaCadenaFiltro(ByRef filtro As String, ByVal chk As CheckBox, ByVal desde As DateTimePicker, ByVal hasta As DateTimePicker)
-            Throw New NotImplementedException()
+            CreaCadenaFiltro(filtro, chk.Text & " entre " & desde.Value.ToShortDateString() & " e " & hasta.Value.ToShortDateString())
         End Sub
 
         Public Sub FinalizaCadenaFiltro(ByRef filtro As String)
-            Throw New NotImplementedException()
+            If filtro = "" Then
+                filtro = "Sen filtro"
+            Else
+                filtro = "Filtro: " & filtro
+            End If
         End Sub
 
+        ''' <summary>
+        ''' Os valores dos elementos escollidos da lista, separados polo separador (por exemplo
+        ''' "3 7 12").
+        ''' </summary>
         Public Function CreaListaEnteros(ByVal lista As ListBox, ByVal separador As String) As String
-            Throw New NotImplementedException()
+            Dim myValores As New List(Of String)
+            For Each myInfoRegistro As InfoRegistro In CogeRegistrosSeleccionados(lista)
+                myValores.Add(CStr(myInfoRegistro.Id))
+            Next
+            Return String.Join(separador, myValores.ToArray())
         End Function
 
+#End Region
+
+#Region "Rexistros"
+
+        ''' <summary>
+        ''' A fila de datos da fila actual do grid, ou Nothing se non hai.
+        ''' </summary>
+        Public Function CogeRegistroActual(ByVal grid As DataGridView) As DataRow
+            If grid.CurrentRow Is Nothing Then Return Nothing
+            Return FilaDeDatos(grid.CurrentRow)
+        End Function
+
+        Private Function FilaDeDatos(ByVal fila As DataGridViewRow) As DataRow
+            Dim myDataRowView As DataRowView = TryCast(fila.DataBoundItem, DataRowView)
+            If myDataRowView Is Nothing Then Return Nothing
+            Return myDataRowView.Row
+        End Function
+
+        ''' <summary>
+        ''' Marca como borrada a fila actual do grid; queda na táboa ata que se garda.
+        ''' </summary>
+        Public Sub EliminarRegistro(ByVal grid As DataGridView)
+            Dim myDataRow As DataRow = CogeRegistroActual(grid)
+            If myDataRow IsNot Nothing Then myDataRow.Delete()
+        End Sub
+
+        ''' <summary>
+        ''' Id (valor) e nome (texto) de cada elemento escollido da lista.
+        ''' </summary>
+        Public Function CogeRegistrosSeleccionados(ByVal lista As ListBox) As ArrayList
+            Dim myLista As New ArrayList
+            Dim myInfoRegistro As InfoRegistro
+            For Each myItem As Object In lista.SelectedItems
+                myInfoRegistro = New InfoRegistro
+                If TypeOf myItem Is DataRowView Then
+                    myInfoRegistro.Id = CInt(CType(myItem, DataRowView).Item(lista.ValueMember))
+                Else
+                    myInfoRegistro.Id = CInt(myItem)
+                End If
+                myInfoRegistro.Nombre = lista.GetItemText(myItem)
+                myLista.Add(myInfoRegistro)
+            Next
+            Return myLista
+        End Function
+
+        ''' <summary>
+        ''' As filas de datos das filas ou celas escollidas do grid, en orde, ou Nothing se non hai
+        ''' ningunha.
+        ''' </summary>
+        Public Function CogeListaRegistrosSeleccionados(ByVal grid As DataGridView) As List(Of DataRow)
+            Dim myFilas As New List(Of Integer)
+            Dim myLista As New List(Of DataRow)
+            Dim myDataRow As DataRow
+            For Each myFila As DataGridViewRow In grid.SelectedRows
+                myFilas.Add(myFila.Index)
+            Next
+            For Each myCelda As DataGridViewCell In grid.SelectedCells
+                If Not myFilas.Contains(myCelda.RowIndex) Then myFilas.Add(myCelda.RowIndex)
+            Next
+            myFilas.Sort()
+            For Each i As Integer In myFilas
+                myDataRow = FilaDeDatos(grid.Rows(i))
+                If myDataRow IsNot Nothing Then myLista.Add(myDataRow)
+            Next
+            If myLista.Count = 0 Then Return Nothing
+            Return myLista
+        End Function
+
+        ''' <summary>
+        ''' Pon un valor da base de datos nun control; un nulo deixa o control baleiro.
+        ''' </summary>
+        Public Sub PonerValor(ByVal valor As Object, ByVal ctrl As Control)
+            Dim bNulo As Boolean = valor Is Nothing OrElse IsDBNull(valor)
+            If TypeOf ctrl Is PictureBox Then
+                If bNulo Then
+                    CType(ctrl, PictureBox).Image = Nothing
+                Else
+                    CType(ctrl, PictureBox).Image = Image.FromStream(New IO.MemoryStream(CType(valor, Byte())))
+                End If
+            ElseIf TypeOf ctrl Is ComboBox Then
+                If bNulo Then
+                    CType(ctrl, ComboBox).SelectedIndex = -1
+                ElseIf TypeOf valor Is Boolean Then
+                    CType(ctrl, ComboBox).SelectedValue = If(CBool(valor), 1, 0)
+                Else
+                    CType(ctrl, ComboBox).SelectedValue = valor
+                End If
+            ElseIf TypeOf ctrl Is NumericUpDown Then
+                With CType(ctrl, NumericUpDown)
+                    If bNulo Then .Value = .Minimum Else .Value = CDec(valor)
+                End With
+            ElseIf TypeOf ctrl Is DateTimePicker Then
+                If Not bNulo Then CType(ctrl, DateTimePicker).Value = CDate(valor)
+            ElseIf TypeOf ctrl Is CheckBox Then
+                CType(ctrl, CheckBox).Checked = Not bNulo AndAlso CBool(valor)
+            ElseIf bNulo Then
+                ctrl.Text = ""
+            Else
+                ctrl.Text = CStr(valor)
+            End If
+        End Sub
+
+#End Region
+
+        ''' <summary>
+        ''' Prepara un formulario de busca: as imaxes (CargaIconos, e a de cada botón das barras de
+        ''' ferramentas, nomeada polo seu Text) e, para todo usuario que non sexa control, as
+        ''' operacións gardadas no editor de seguridade: se hai algunha para o formulario,
+        ''' escóndense as barras, botóns e pestanas que non están e desactívanse os de só lectura.
+        ''' </summary>
+        Public Sub InicializaFormulario(ByVal formulario As Form)
+            Dim myParametros As New Datos.GestorParametros
+            Dim myOperaciones As New Dictionary(Of String, Boolean)
+
+            CargaIconos(formulario)
+            For Each myToolStrip As ToolStrip In CogeBarras(formulario)
+                For Each myItem As ToolStripItem In myToolStrip.Items
+                    If TypeOf myItem Is ToolStripButton AndAlso myItem.DisplayStyle = ToolStripItemDisplayStyle.Image Then
+                        myItem.Image = CType(GLOBAL_ResourceManager.GetObject(myItem.Text), Image)
+                    End If
+                Next
+            Next
+
+            If GLOBAL_UsuarioNombre = "control" Or GLOBAL_UsuarioNombre = "CONTROL" Then Exit Sub
+
+            myParametros.Add("@IdAplicacion", GLOBAL_IdAplicacion)
+            myParametros.Add("@Formulario", formulario.Name)
+            For Each myDataRow As DataRow In Datos.Select("SeguridadUnificada_Operacion_Select_PorFormulario", myParametros).Rows
+                myOperaciones(CStr(myDataRow.Item("Control"))) = CBool(myDataRow.Item("SoloLectura"))
+            Next
+            If myOperaciones.Count = 0 Then Exit Sub
+
+            For Each myToolStrip As ToolStrip In CogeBarras(formulario)
+                AplicaOperacion(myToolStrip.Name, myToolStrip, myOperaciones)
+                For Each myItem As ToolStripItem In myToolStrip.Items
+                    If TypeOf myItem Is ToolStripButton Then AplicaOperacion(myItem.Name, myItem, myOperaciones)
+                Next
+            Next
+            For Each myControl As Control In formulario.Controls
+                If TypeOf myControl Is ToolStripContainer Then
+                    For Each myTab As Control In CType(myControl, ToolStripContainer).ContentPanel.Controls
+                        If TypeOf myTab Is TabControl Then
+                            For Each myTabPage As TabPage In New ArrayList(CType(myTab, TabControl).TabPages)
+                                If Not myOperaciones.ContainsKey(myTabPage.Name) Then
+                                    CType(myTab, TabControl).TabPages.Remove(myTabPage)
+                                ElseIf myOperaciones(myTabPage.Name) Then
+                                    myTabPage.Enabled = False
+                                End If
+                            Next
+                        End If
+                    Next
+                End If
+            Next
+        End Sub
+
+        Private Sub AplicaOperacion(ByVal nombre As String, ByVal elemento As Object, ByVal operaciones As Dictionary(Of String, Boolean))
+            If Not operaciones.ContainsKey(nombre) Then
+                elemento.Visible = False
+            ElseIf operaciones(nombre) Then
+                elemento.Enabled = False
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' As barras de ferramentas do panel superior dos ToolStripContainer do formulario.
+        ''' </summary>
+        Friend Function CogeBarras(ByVal formulario As Form) As List(Of ToolStrip)
+            Dim myBarras As New List(Of ToolStrip)
+            For Each myControl As Control In formulario.Controls
+                If TypeOf myControl Is ToolStripContainer Then
+                    For Each myBarra As Control In CType(myControl, ToolStripContainer).TopToolStripPanel.Controls
+                        If TypeOf myBarra Is ToolStrip Then myBarras.Add(CType(myBarra, ToolStrip))
+                    Next
+                End If
+            Next
+            Return myBarras
+        End Function
+
+        Private Function CogeGrid(ByVal ctrl As Control) As DataGridView
+            Dim myGrid As DataGridView
+            For Each myControl As Control In ctrl.Controls
+                If TypeOf myControl Is DataGridView Then Return CType(myControl, DataGridView)
+                myGrid = CogeGrid(myControl)
+                If myGrid IsNot Nothing Then Return myGrid
+            Next
+            Return Nothing
+        End Function
+
+        Private Function CogeTabla(ByVal grid As DataGridView) As DataTable
+            If TypeOf grid.DataSource Is DataView Then Return CType(grid.DataSource, DataView).Table
+            Return TryCast(grid.DataSource, DataTable)
+        End Function
+
+        ''' <summary>
+        ''' Pon ás columnas da táboa o nome exacto do DataPropertyName das columnas do grid que as
+        ''' amosan, e deixa que o grid amose só as súas columnas, así as táboas de distintas buscas
+        ''' quedan iguais e enlazan co grid.
+        ''' </summary>
         Public Sub FormateaDataTable(ByVal tabla As DataTable, ByVal grid As DataGridView)
-            Throw New NotImplementedException()
+            For Each myColumna As DataGridViewColumn In grid.Columns
+                If myColumna.DataPropertyName <> "" AndAlso tabla.Columns.Contains(myColumna.DataPropertyName) Then
+                    tabla.Columns(myColumna.DataPropertyName).ColumnName = myColumna.DataPropertyName
+                End If
+            Next
+            If grid.Columns.Count > 0 Then grid.AutoGenerateColumns = False
         End Sub
 
 #End Region

@@ -4,17 +4,35 @@ Namespace Recursos.Comun
     ''' Event handlers that the forms attach to their controls.
     ''' </summary>
     Public Module Eventos
+
+        ''' <summary>
+        ''' KeyPress: só deixa escribir díxitos (e as teclas de control, coma o retroceso).
+        ''' </summary>
         Public Sub FiltraSoloNumeros(ByVal sender As Object, ByVal e As KeyPressEventArgs)
-            Throw New NotImplementedException()
+            If Not Char.IsDigit(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then e.Handled = True
         End Sub
 
+        ''' <summary>
+        ''' DataError dun grid: no canto da excepción, avisa de que o valor non vale para a
+        ''' columna e deixa a cela en edición.
+        ''' </summary>
         Public Sub DataGridViewDataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
-            Throw New NotImplementedException()
+            Dim myGrid As DataGridView = CType(sender, DataGridView)
+            e.ThrowException = False
+            MsgBox("O valor non é válido para a columna """ & myGrid.Columns(e.ColumnIndex).HeaderText & """.", MsgBoxStyle.Exclamation, "Atención")
         End Sub
 
+        ''' <summary>
+        ''' GotFocus: escolle todo o texto, para que o que se escriba substitúa o valor.
+        ''' </summary>
         Public Sub SeleccionaTodoEnFoco(ByVal sender As Object, ByVal e As EventArgs)
-            Throw New NotImplementedException()
+            If TypeOf sender Is UpDownBase Then
+                CType(sender, UpDownBase).Select(0, CType(sender, UpDownBase).Text.Length)
+            ElseIf TypeOf sender Is TextBoxBase Then
+                CType(sender, TextBoxBase).SelectAll()
+            End If
         End Sub
+
     End Module
 
 End Namespace

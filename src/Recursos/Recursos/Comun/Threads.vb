@@ -1,7 +1,13 @@
+Imports System.Threading
+
 Namespace Recursos.Comun.Threads
 
     ''' <summary>
     ''' Runs a select procedure in the background and shows its rows in a grid.
+    ''' Ejecuta lanza o procedemento cos parámetros de GestorParametros nun fío aparte; ao
+    ''' rematar, no fío do formulario, a táboa nova pasa a DataTable (e ao grid, se o hai), a
+    ''' etiqueta amosa rexistros e tempo, e sae FinBusqueda. Mentres busca, o botón serve para
+    ''' cancelar: unha busca cancelada deixa sen usar o seu resultado e sae FinCancelacion.
     ''' </summary>
     Public Class ThreadConsulta
 
@@ -17,11 +23,39 @@ Namespace Recursos.Comun.Threads
         Public Event FinBusqueda(ByVal sender As Object, ByVal e As EventArgs)
         Public Event FinCancelacion(ByVal sender As Object, ByVal e As EventArgs)
 
+        Private myFormulario As Form
+        Private myProcedimiento As String
+        Private myDataTable As DataTable
+        Private myDataGridView As DataGridView
+        Private myEstado As EstadoThread = EstadoThread.Libre
+        ''' <summary>
+        ''' Número da busca en curso: un resultado que chega con outro número é dunha busca
+        ''' cancelada.
+        ''' </summary>
+        Private myBusqueda As Integer
+        Private myInicio As DateTime
+        Private myTextoBoton As String
+        Private WithEvents myTimer As New System.Windows.Forms.Timer With {.Interval = 100}
+
         Public Sub New(ByVal formulario As Form, ByVal procedimiento As String, ByVal tabla As DataTable)
-            Throw New NotImplementedException()
+            myFormulario = formulario
+            myProcedimiento = procedimiento
+            myDataTable = tabla
         End Sub
 
+        ''' <summary>
+        ''' O grid amosa desde xa a táboa dada ao crear o fío, que é a do formulario.
+        ''' </summary>
         Public Property DataGridView As DataGridView
+            Get
+                Return myDataGridView
+            End Get
+            Set(ByVal value As DataGridView)
+                myDataGridView = value
+                If value IsNot Nothing AndAlso myDataTable IsNot Nothing Then value.DataSource = myDataTable
+            End Set
+        End Property
+
         Public Property ToolStripProgressBar As ToolStripProgressBar
         Public Property ToolStripStatusLabel As ToolStripStatusLabel
         Public Property Button As Button
@@ -30,18 +64,106 @@ Namespace Recursos.Comun.Threads
 
         Public ReadOnly Property Estado As EstadoThread
             Get
-                Throw New NotImplementedException()
+                Return myEstado
             End Get
         End Property
 
         Public ReadOnly Property DataTable As DataTable
             Get
-                Throw New NotImplementedException()
+                Return myDataTable
             End Get
         End Property
 
+        ''' <summary>
+        ''' Lanza a busca. Se xa hai unha en curso, cancélaa; sen botón co que cancelar, lanza
+        ''' despois a nova cos parámetros actuais.
+        ''' </summary>
         Public Sub Ejecuta()
-            Throw New NotImplementedException()
+            If myEstado = EstadoThread.Buscando Then
+                Cancela()
+                If Button IsNot Nothing Then Exit Sub
+            End If
+
+            Dim iBusqueda As Integer
+            Dim myParametros As Datos.GestorParametros = GestorParametros
+            Dim myThread As Thread
+
+            myEstado = EstadoThread.Buscando
+            myBusqueda += 1
+            iBusqueda = myBusqueda
+            myInicio = Now
+            RaiseEvent InicioBusqueda(Me, EventArgs.Empty)
+            If Button IsNot Nothing Then
+                myTextoBoton = Button.Text
+                Button.Text = "Cancelar"
+            End If
+            If ToolStripProgressBar IsNot Nothing Then myTimer.Start()
+
+            myThread = New Thread(Sub() Consulta(iBusqueda, myParametros))
+            myThread.IsBackground = True
+            myThread.Start()
+        End Sub
+
+        Private Sub Consulta(ByVal iBusqueda As Integer, ByVal parametros As Datos.GestorParametros)
+            Dim myTabla As DataTable = Nothing
+            Dim myExcepcion As Exception = Nothing
+            Try
+                If parametros Is Nothing Then
+                    myTabla = Datos.Select(myProcedimiento)
+                Else
+                    myTabla = Datos.Select(myProcedimiento, parametros)
+                End If
+            Catch ex As Exception
+                myExcepcion = ex
+            End Try
+            Try
+                myFormulario.BeginInvoke(New Action(Sub() FinConsulta(iBusqueda, myTabla, myExcepcion)))
+            Catch ex As InvalidOperationException
+                ' O formulario xa se pechou: non hai onde amosar o resultado.
+            End Try
+        End Sub
+
+        Private Sub FinConsulta(ByVal iBusqueda As Integer, ByVal tabla As DataTable, ByVal excepcion As Exception)
+            If iBusqueda <> myBusqueda OrElse myEstado <> EstadoThread.Buscando Then Exit Sub
+            myEstado = EstadoThread.Libre
+            RestauraControles()
+            If excepcion IsNot Nothing Then
+                ControlErrores.Log(excepcion, myFormulario)
+                RaiseEvent FinCancelacion(Me, EventArgs.Empty)
+                Exit Sub
+            End If
+
+            myDataTable = tabla
+            If myDataGridView IsNot Nothing Then
+                If FormatearColumnas Then ControlUX.FormateaDataTable(tabla, myDataGridView)
+                myDataGridView.DataSource = tabla
+                myDataGridView.DefaultCellStyle.ForeColor = SystemColors.ControlText
+            End If
+            If ToolStripStatusLabel IsNot Nothing Then
+                ToolStripStatusLabel.Text = TextoRegistros & ": " & tabla.Rows.Count & "  " & TextoTiempo & ": " & Format(Now.Subtract(myInicio).TotalSeconds, "0.0") & " s"
+            End If
+            RaiseEvent FinBusqueda(Me, EventArgs.Empty)
+        End Sub
+
+        Private Sub Cancela()
+            myEstado = EstadoThread.Libre
+            myBusqueda += 1
+            RestauraControles()
+            RaiseEvent FinCancelacion(Me, EventArgs.Empty)
+        End Sub
+
+        Private Sub RestauraControles()
+            If Button IsNot Nothing Then Button.Text = myTextoBoton
+            If ToolStripProgressBar IsNot Nothing Then
+                myTimer.Stop()
+                ToolStripProgressBar.Value = 0
+            End If
+        End Sub
+
+        Private Sub myTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles myTimer.Tick
+            With ToolStripProgressBar
+                .Value = If(.Value >= .Maximum, .Minimum, Math.Min(.Maximum, .Value + .Step))
+            End With
         End Sub
 
     End Class

@@ -2,6 +2,10 @@ Imports System.Runtime.InteropServices
 
 Namespace Recursos.Comun
 
+    ''' <summary>
+    ''' Windows API calls. Under Mono, Recursos.dll.config maps user32.dll, gdi32.dll and hhctrl.ocx to
+    ''' the stand-in libwinapi.so.
+    ''' </summary>
     Public Module WindowsAPI
 
         Public Enum ComandoAyuda
@@ -20,8 +24,19 @@ Namespace Recursos.Comun
         Public Function HtmlHelp(ByVal hwnd As IntPtr, ByVal archivo As String, ByVal comando As ComandoAyuda, ByVal datos As Integer) As IntPtr
         End Function
 
+        ''' <summary>
+        ''' Whether the process runs under the same user as this program. Windows asks WMI for the
+        ''' owner; here the real user ids are read from /proc.
+        ''' </summary>
         Public Function IsCurrentUserProcessWMI(ByVal p As Process) As Boolean
-            Throw New NotImplementedException()
+            Return CogeUsuarioProceso("/proc/" & p.Id & "/status") = CogeUsuarioProceso("/proc/self/status")
+        End Function
+
+        Private Function CogeUsuarioProceso(ByVal rutaEstado As String) As String
+            For Each linea As String In IO.File.ReadAllLines(rutaEstado)
+                If linea.StartsWith("Uid:") Then Return linea.Split(ControlChars.Tab)(1)
+            Next
+            Return Nothing
         End Function
 
     End Module

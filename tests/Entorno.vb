@@ -1,0 +1,138 @@
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>
+''' What the tests share: a fresh settings file and database, the answers to the program's message
+''' boxes and the actions run when a form opens. The database and the SQL Server stand-in are
+''' started by .ci/run (or the README's test command) before the tests.
+''' </summary>
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+Public Module Entorno
+
+    ''' <summary>Texts of the message boxes shown since the last Prepara.</summary>
+    Public ReadOnly Mensaxes As New List(Of String)
+
+    Private ReadOnly respostas As New Queue(Of DialogResult)
+    Private ReadOnly accions As New List(Of KeyValuePair(Of Type, Action(Of Form)))
+    Private WithEvents reloxo As Timer
+
+    ''' <summary>The repository's root folder, found upwards from the tests' folder.</summary>
+    Public ReadOnly Property Raiz As String
+        Get
+            Dim carpeta As String = AppDomain.CurrentDomain.BaseDirectory
+            Do Until File.Exists(Path.Combine(carpeta, "db", "carga.sh"))
+                carpeta = Path.GetDirectoryName(carpeta.TrimEnd("/"c))
+            Loop
+            Return carpeta
+        End Get
+    End Property
+
+    Public ReadOnly Property Carpeta As String
+        Get
+            Return AppDomain.CurrentDomain.BaseDirectory
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Starts each test from the shipped settings file and an empty list of answers and actions.
+    ''' With cargaBase, the database is created anew from db/.
+    ''' </summary>
+    Public Sub Prepara(Optional ByVal cargaBase As Boolean = False)
+        File.Copy(Path.Combine(Raiz, "src", "Configuracion.xml"), Path.Combine(Carpeta, "Configuracion.xml"), True)
+        If cargaBase Then
+            Dim carga As Process = Process.Start("bash", Path.Combine(Raiz, "db", "carga.sh"))
+            carga.WaitForExit()
+            Assert.Equal(0, carga.ExitCode)
+        End If
+        Mensaxes.Clear()
+        respostas.Clear()
+        accions.Clear()
+        If reloxo IsNot Nothing Then reloxo.Dispose()
+        reloxo = New Timer With {.Interval = 50}
+        reloxo.Start()
+    End Sub
+
+    ''' <summary>The answers for the next message boxes, in order; with none left, the first button.</summary>
+    Public Sub Responde(ByVal ParamArray resposta() As DialogResult)
+        For Each r As DialogResult In resposta
+            respostas.Enqueue(r)
+        Next
+    End Sub
+
+    ''' <summary>Runs the action once, the first time a form of type T is shown.</summary>
+    Public Sub AoAbrir(Of T As Form)(ByVal accion As Action(Of T))
+        accions.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) accion(DirectCast(f, T))))
+    End Sub
+
+    ''' <summary>Lets the program run until the condition holds; False after the time runs out.</summary>
+    Public Function Espera(ByVal condicion As Func(Of Boolean), Optional ByVal segundos As Integer = 20) As Boolean
+        Dim fin As Date = Now.AddSeconds(segundos)
+        Do Until condicion()
+            If Now > fin Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Logs in through the login window as the user does and runs the action on the main window,
+    ''' which is then closed (its confirmation answered Yes).
+    ''' </summary>
+    Public Sub Entra(ByVal usuario As String, ByVal contrasena As String, ByVal accion As Action(Of PrincipalForm))
+        Dim login As New LoginForm
+        AoAbrir(Of PrincipalForm)(Sub(principal)
+                                      Try
+                                          accion(principal)
+                                      Finally
+                                          Responde(DialogResult.Yes)
+                                          principal.Close()
+                                      End Try
+                                  End Sub)
+        login.Show()
+        login.uxTextBoxUsuario.Text = usuario
+        login.uxTextBoxContraseña.Text = contrasena
+        login.uxButtonAceptar.PerformClick()
+        If Not login.IsDisposed Then login.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Each tick answers the open message box and starts the actions of newly shown forms, each on
+    ''' a timer of its own, so that a modal form opened by an action keeps this timer ticking.
+    ''' </summary>
+    Private Sub reloxo_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles reloxo.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                If f.Visible AndAlso f.DialogResult = DialogResult.None Then Contesta(f)
+                Continue For
+            End If
+            If Not f.Visible Then Continue For
+            For Each par As KeyValuePair(Of Type, Action(Of Form)) In accions.ToList()
+                If par.Key.IsInstanceOfType(f) Then
+                    accions.Remove(par)
+                    Dim unha As New Timer With {.Interval = 1}
+                    Dim formulario As Form = f
+                    AddHandler unha.Tick, Sub()
+                                              unha.Dispose()
+                                              par.Value.Invoke(formulario)
+                                          End Sub
+                    unha.Start()
+                End If
+            Next
+        Next
+    End Sub
+
+    Private Sub Contesta(ByVal caixa As Form)
+        Dim campo As FieldInfo = caixa.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim botons As FieldInfo = caixa.GetType().GetField("msgbox_buttons", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Mensaxes.Add(CStr(campo.GetValue(caixa)))
+        If respostas.Count > 0 Then
+            caixa.DialogResult = respostas.Dequeue()
+        ElseIf CType(botons.GetValue(caixa), MessageBoxButtons) = MessageBoxButtons.YesNo Then
+            caixa.DialogResult = DialogResult.Yes
+        Else
+            caixa.DialogResult = DialogResult.OK
+        End If
+    End Sub
+
+End Module

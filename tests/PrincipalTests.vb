@@ -1,0 +1,147 @@
+Imports System.IO
+Imports System.Reflection
+Imports Recursos.Declaraciones
+Imports Recursos.Comun.Configuracion
+
+''' <summary>
+''' The main window's own jobs: legacy forms, help, About, backgrounds, window layouts, exit, icons;
+''' and the login window's background.
+''' </summary>
+Public Class PrincipalTests
+
+    ''' <summary>
+    ''' Answers the next file dialog with arquivo, typed in its name box as the user does; after a second,
+    ''' as Mono's dialog hangs when closed while it still draws the thumbnails of the folder's images.
+    ''' </summary>
+    Private Sub Escolle(ByVal arquivo As String)
+        Dim campos As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim reloxo As New Timer With {.Interval = 1000}
+        AddHandler reloxo.Tick, Sub()
+                                    Dim caixa As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible)
+                                    If caixa Is Nothing Then Exit Sub
+                                    reloxo.Dispose()
+                                    Dim dialogo As Object = caixa.GetType().GetField("owner", campos).GetValue(caixa)
+                                    CType(GetType(FileDialog).GetField("fileNameComboBox", campos).GetValue(dialogo), ComboBox).Text = arquivo
+                                    CType(GetType(FileDialog).GetField("openSaveButton", campos).GetValue(dialogo), Button).PerformClick()
+                                End Sub
+        reloxo.Start()
+    End Sub
+
+    <Fact>
+    Public Sub MenuAntigoPideOFormularioAoOutroPrograma()
+        Prepara()
+        Entra("control", "control", Sub(principal) principal.uxMenuGruposPlantilas.PerformClick())
+        Dim ventana As Form = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Text = "Mar_TELRIVEL - frmgruposplantillas")
+        Assert.Contains("Formulario: frmgruposplantillas", ventana.Controls(0).Text)
+        ventana.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AxudaAbreOArquivoDeAxuda()
+        Prepara()
+        Dim rexistro As String = Path.Combine(Carpeta, "HtmlHelp.log")
+        File.Delete(rexistro)
+        Entra("control", "control", Sub(principal) principal.uxMenuAxuda1.PerformClick())
+        Assert.Equal(GLOBAL_Ruta & "\Telrivel Captación\AyudaTelrivel.chm" & vbTab & "0" & vbTab & "0", File.ReadAllLines(rexistro).Single())
+    End Sub
+
+    <Fact>
+    Public Sub AcercaDeMostraOsDatosDoPrograma()
+        Prepara()
+        Entra("control", "control", Sub(principal)
+                                        principal.uxMenuAcercaDe.PerformClick()
+                                        Dim acerca As AboutForm = principal.MdiChildren.OfType(Of AboutForm).Single()
+                                        Assert.Equal("Acerca de Sistema de produción de plans formativos", acerca.Text)
+                                        Assert.Equal("Versión 1.0.0.0", acerca.uxLabelVersion.Text)
+                                        Assert.Equal("Galvara Ingeniería Avanzada S.L.", acerca.uxLabelNombreCompañia.Text)
+                                        Assert.StartsWith("Edición dos datos", acerca.uxTextBoxDescripcionTextBox.Text)
+                                        Assert.NotNull(acerca.uxPictureBoxLogo.Image)
+                                    End Sub)
+    End Sub
+
+    ''' <summary>A stored wallpaper that is gone is taken from the program's Fondos folder.</summary>
+    <Fact>
+    Public Sub FondoQueXaNonEstaSeCollaDeFondos()
+        Prepara()
+        Dim datos As DataSet = Carga()
+        datos.Tables.Add("RutaFondoPantalla").Columns.Add("Valor", GetType(String))
+        datos.Tables("RutaFondoPantalla").Rows.Add("D:\Antigo\FondoAzul.jpg")
+        Guarda(datos)
+        Entra("control", "control", Sub(principal) Assert.NotNull(principal.BackgroundImage))
+        Assert.Equal(GLOBAL_Ruta & "\Fondos\FondoAzul.jpg", Carga().Tables("RutaFondoPantalla").Rows(0)("Valor"))
+        Assert.DoesNotContain("Non se pode encontrar o fondo de aplicación.", Mensaxes)
+    End Sub
+
+    <Fact>
+    Public Sub CambiarFondoSoAceptaImaxesDeFondos()
+        Prepara()
+        Entra("control", "control", Sub(principal)
+                                        Dim antes As Image = principal.BackgroundImage
+                                        Escolle(Path.Combine(Raiz, "src", "Logins", "LoginAzul.jpg"))
+                                        principal.uxMenuCambiarFondo.PerformClick()
+                                        Assert.Equal("Só pode escoller unha das imaxes predeterminadas da aplicación.", Mensaxes.Last())
+                                        Assert.Same(antes, principal.BackgroundImage)
+                                        Escolle("FondoAzul.jpg")
+                                        principal.uxMenuCambiarFondo.PerformClick()
+                                        Assert.NotSame(antes, principal.BackgroundImage)
+                                    End Sub)
+        Assert.EndsWith("FondoAzul.jpg", CStr(Carga().Tables("RutaFondoPantalla").Rows(0)("Valor")))
+    End Sub
+
+    ''' <summary>The login window's background may be any image; it is shown at the next start.</summary>
+    <Fact>
+    Public Sub CambiarFondoDoLoginMostraseNoSeguinteInicio()
+        Prepara()
+        Dim login As New LoginForm
+        login.Show()
+        Escolle("LoginAzul.jpg")
+        login.uxMenuCambiarFondo.PerformClick()
+        login.Close()
+        Dim seguinte As New LoginForm
+        seguinte.Show()
+        Assert.EndsWith("LoginAzul.jpg", CStr(Carga().Tables("RutaFondoLogin").Rows(0)("Valor")))
+        Assert.NotNull(seguinte.uxPictureBoxLogo.Image)
+        Assert.Empty(Mensaxes)
+        seguinte.Close()
+    End Sub
+
+    <Fact>
+    Public Sub MosaicoECascadaColocanAsVentas()
+        Prepara()
+        Entra("control", "control", Sub(principal)
+                                        principal.uxMenuAcercaDe.PerformClick()
+                                        principal.uxMenuAcercaDe.PerformClick()
+                                        Dim fillos As Form() = principal.MdiChildren
+                                        principal.uxMenuMosaicoVertical.PerformClick()
+                                        Assert.Equal(fillos(0).Top, fillos(1).Top)
+                                        Assert.NotEqual(fillos(0).Left, fillos(1).Left)
+                                        principal.uxMenuMosaicoHorizontal.PerformClick()
+                                        Assert.Equal(fillos(0).Left, fillos(1).Left)
+                                        Assert.NotEqual(fillos(0).Top, fillos(1).Top)
+                                    End Sub)
+    End Sub
+
+    ''' <summary>"Non" keeps the window open; "Si" closes it and ends the user's related processes.</summary>
+    <Fact>
+    Public Sub SairPreguntaEPechaOsProcesosRelacionados()
+        Prepara()
+        Dim programa As String = Path.Combine(Path.GetTempPath(), "femxaca")
+        File.Copy("/bin/sleep", programa, True)
+        Dim proceso As Process = Process.Start(programa, "60")
+        Entra("control", "control", Sub(principal)
+                                        Responde(DialogResult.No)
+                                        principal.uxMenuSalir.PerformClick()
+                                        Assert.Equal("¿Está seguro de pechar a aplicación?", Mensaxes.Last())
+                                        Assert.True(principal.Visible)
+                                        Assert.False(proceso.HasExited)
+                                    End Sub)
+        Assert.True(proceso.WaitForExit(5000))
+    End Sub
+
+    <Fact>
+    Public Sub MenuPrincipalLevaAsIconasDasEtiquetas()
+        Prepara()
+        Entra("control", "control", Sub(principal) Assert.NotNull(principal.uxMenuSalir.Image))
+    End Sub
+
+End Class
