@@ -87,7 +87,7 @@ Public Class LoginForm
         ' A missing or unreadable image only shows a notice, and login continues without a
         ' background.
         Try
-            imagenLogin = Image.FromFile(rutaArchivoTemporal)
+            imagenLogin = Image.FromFile(rutaArchivoTemporal.Replace("\"c, IO.Path.DirectorySeparatorChar))
             uxPictureBoxLogo.Image = imagenLogin
         Catch ex As Exception
             MsgBox("Non se atopou o fondo do formulario de login.", MsgBoxStyle.Information, "Atención")
@@ -384,7 +384,7 @@ Public Class LoginForm
 
         posicionSlash = rutaArchivo.LastIndexOf("\")
 
-        imagenLogin = Image.FromFile(rutaArchivo)
+        imagenLogin = Image.FromFile(rutaArchivo.Replace("\"c, IO.Path.DirectorySeparatorChar))
         uxPictureBoxLogo.Image = imagenLogin
 
         datosConfiguracion = Configuracion.Carga()

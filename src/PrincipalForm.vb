@@ -118,7 +118,7 @@ Public Class PrincipalForm
         Dim i As Image
         Try
             ' Image.FromFile keeps the file open for as long as the image is in use.
-            i = Image.FromFile(sWallpaperPath)
+            i = Image.FromFile(sWallpaperPath.Replace("\"c, IO.Path.DirectorySeparatorChar))
             Me.BackgroundImage = i
         Catch
             MsgBox("Non se pode encontrar o fondo de aplicación.", MsgBoxStyle.Information, "Atención")
@@ -473,7 +473,7 @@ Public Class PrincipalForm
             Exit Sub
         End If
 
-        iPos = sRutaFondoPantalla.LastIndexOf("\")
+        iPos = sRutaFondoPantalla.LastIndexOfAny({"\"c, IO.Path.DirectorySeparatorChar})
         sCarpetaFondo = sRutaFondoPantalla.Substring(0, iPos)
 
         ' This is a plain string comparison. The folder must equal GLOBAL_Ruta & "\Fondos"
@@ -485,7 +485,7 @@ Public Class PrincipalForm
 
         ' The image is applied before saving, so if the save fails the background still changes
         ' for this session.
-        i = Image.FromFile(sRutaFondoPantalla)
+        i = Image.FromFile(sRutaFondoPantalla.Replace("\"c, IO.Path.DirectorySeparatorChar))
         Me.BackgroundImage = i
 
         'Guardamos en el archivo de config la rutaFondoPantalla

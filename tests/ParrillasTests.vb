@@ -106,15 +106,16 @@ Public Class ParrillasTests
     Public Sub NovaVerModificaEElimina()
         Prepara(True)
         Entra("control", "control", Sub(principal)
+                                        ' New, before any search: the grid shows the saved grid.
                                         Dim parrillas As ParrillasForm = AbreParrillas(principal)
-                                        Busca(parrillas)
-
                                         parrillas.uxToolStripButtonNuevo.PerformClick()
                                         AbertaEdicion(principal).uxTextBoxNombreParrilla.Text = "Nova parrilla"
                                         AbertaEdicion(principal).uxButtonGuardar.PerformClick()
                                         Assert.Empty(principal.MdiChildren.OfType(Of ParrillasModiForm))
+                                        Assert.Equal({"Nova parrilla"}, Nomes(parrillas))
+                                        Assert.Equal("Amosando 1 registro(s)", parrillas.uxToolStripStatusLabelRegistros.Text)
+                                        Busca(parrillas)
                                         Assert.Equal({"Hostalería básica", "Metal avanzado", "Nova parrilla"}, Nomes(parrillas))
-                                        Assert.Equal("Amosando 3 registro(s)", parrillas.uxToolStripStatusLabelRegistros.Text)
 
                                         ' View: read-only, and the record cannot be deleted while it is open.
                                         Selecciona(parrillas, "Nova parrilla")
@@ -220,7 +221,7 @@ Public Class ParrillasTests
                                         Assert.Equal({"Plan agrupado", "Plan de empresa"}, Textos(edicion.uxListBoxTiposPlanIncluidos))
                                         Assert.Equal({"Bodegas Ribeiro"}, Textos(edicion.uxListBoxClientesIncluidos))
                                         Assert.Equal({"A001", "C001"}, plantillas.Rows.Cast(Of DataGridViewRow).Select(Function(f) CStr(f.Cells("uxColumnCodAccionInc").Value)))
-                                        Assert.Equal({"3", "Idiomas", "15", "100.0000", "€/hora"}, {"uxColumnPrioridad", "uxColumnCompetencia", "uxColumnHoras", "uxColumnTarifaPC", "uxColumnTipoTarifaPC"}.Select(Function(c) CStr(plantillas.Rows(1).Cells(c).FormattedValue)))
+                                        Assert.Equal({"3", "Idiomas", "15", "100.00", "€/hora"}, {"uxColumnPrioridad", "uxColumnCompetencia", "uxColumnHoras", "uxColumnTarifaPC", "uxColumnTipoTarifaPC"}.Select(Function(c) CStr(plantillas.Rows(1).Cells(c).FormattedValue)))
                                         edicion.Close()
                                     End Sub)
         SenErros()

@@ -37,6 +37,25 @@ Public Class PrincipalTests
     End Sub
 
     <Fact>
+    Public Sub VerRestriccionsPideOFormularioCoIdDaParrilla()
+        Prepara()
+        Dim id As Integer
+        Entra("control", "control", Sub(principal)
+                                        principal.uxMenuParrillasPlantillaAccion.PerformClick()
+                                        Dim parrillas As ParrillasForm = principal.MdiChildren.OfType(Of ParrillasForm).Single()
+                                        parrillas.uxButtonBuscar.PerformClick()
+                                        Assert.True(Espera(Function() parrillas.uxDataGridView.Rows.Count > 0))
+                                        Dim fila As DataGridViewRow = parrillas.uxDataGridView.Rows(0)
+                                        parrillas.uxDataGridView.CurrentCell = fila.Cells("uxColumnNombreParrilla")
+                                        id = CInt(CType(fila.DataBoundItem, DataRowView)("idparrilla"))
+                                        parrillas.uxToolStripButtonVerRestricciones.PerformClick()
+                                    End Sub)
+        Dim ventana As Form = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Text = "SPPF - frmAccionesFormativasRestricciones")
+        Assert.Contains("Id: " & id, ventana.Controls(0).Text)
+        ventana.Close()
+    End Sub
+
+    <Fact>
     Public Sub AxudaAbreOArquivoDeAxuda()
         Prepara()
         Dim rexistro As String = Path.Combine(Carpeta, "HtmlHelp.log")

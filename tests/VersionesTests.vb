@@ -152,8 +152,13 @@ Public Class VersionesTests
                                     End Sub)
         Assert.Equal({"acListados2_4.rar", "acListados2_5.rar", "acSistemaProduccion1_0.rar"}, Directory.GetFiles(sCarpetaFtp).Select(Function(a) Path.GetFileName(a)).OrderBy(Function(a) a))
         Assert.Equal(300000, New FileInfo(Path.Combine(sCarpetaFtp, "acListados2_5.rar")).Length)
-        Assert.Equal("2.5 acListados2_5.rar", Sql("SELECT versionprincipal || '.' || versionsecundaria || ' ' || archivorar FROM modulo WHERE idmodulo = 2"))
-        Assert.Equal("1 " & Today.ToString("yyyy-MM-dd"), Sql("SELECT publicado || ' ' || fechapublicacion::date FROM registrocambios WHERE idmodulo = 2 AND versionsecundaria = 5"))
+        Try
+            Assert.Equal("2.5 acListados2_5.rar", Sql("SELECT versionprincipal || '.' || versionsecundaria || ' ' || archivorar FROM modulo WHERE idmodulo = 2"))
+            Assert.Equal("1 " & Today.ToString("yyyy-MM-dd"), Sql("SELECT publicado || ' ' || fechapublicacion::date FROM registrocambios WHERE idmodulo = 2 AND versionsecundaria = 5"))
+        Finally
+            ' The forced version would be an update at the next login.
+            Prepara(True)
+        End Try
     End Sub
 
     <Fact>
@@ -199,7 +204,7 @@ Public Class VersionesTests
     ''' <summary>Runs the search and returns its rows as "Módulo principal.secundaria".</summary>
     Private Function Busca(ByVal f As ControlVersionesForm) As List(Of String)
         Dim anterior As Object = f.uxDataGridView.DataSource
-        f.uxButtonBuscar.PerformClick()
+        f.uxToolStripButtonBuscar.PerformClick()
         Assert.True(Espera(Function() f.uxDataGridView.DataSource IsNot anterior))
         Return Filas(f)
     End Function
@@ -214,17 +219,19 @@ Public Class VersionesTests
 
     ''' <summary>A file to publish, in the temporary folder, of the given size.</summary>
     Private Function Arquivo(ByVal nome As String, Optional ByVal bytes As Integer = 1000) As String
-        Dim ruta As String = Path.Combine(Path.GetTempPath(), nome)
+        Dim ruta As String = Path.Combine(Path.GetTempPath(), "versions", nome)
+        Directory.CreateDirectory(Path.GetDirectoryName(ruta))
         File.WriteAllBytes(ruta, New Byte(bytes - 1) {})
         Return ruta
     End Function
 
     ''' <summary>
     ''' Clicks "Selecc." and answers the file dialog (Mono's dialog form) with the file, as the user
-    ''' types its name and clicks Open.
+    ''' types its name and clicks Open: a second after it shows, once its folder view has drawn its
+    ''' thumbnails (closing it while it does so hangs Mono's dialog).
     ''' </summary>
     Private Sub EscolleArquivo(ByVal modi As ControlVersionesModiForm, ByVal ruta As String)
-        Dim reloxo As New Timer With {.Interval = 50}
+        Dim reloxo As New Timer With {.Interval = 1000}
         AddHandler reloxo.Tick, Sub()
                                     Dim dialogo As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm")
                                     If dialogo Is Nothing Then Exit Sub

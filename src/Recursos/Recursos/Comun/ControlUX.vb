@@ -88,9 +88,7 @@ Namespace Recursos.Comun
                 myDataTableActualizacion = [Select](ProcSelect, NombreId, CStr(id))
                 FormateaDataTable(myDataTableActualizacion, myGrid)
                 myDataTable = CogeTabla(myGrid)
-                If myDataTable Is Nothing Then
-                    myGrid.DataSource = myDataTableActualizacion
-                ElseIf myDataTable.Columns.Count = 0 Then
+                If myDataTable.Columns.Count = 0 Then
                     ' Aínda non se buscou: a táboa do grid colle as columnas e a fila, e vólvese a
                     ' enlazar para que o grid vexa as columnas novas.
                     myDataTable.Merge(myDataTableActualizacion)
