@@ -15,3 +15,11 @@ dotnet build -v q -nologo stubs/SqlServer/SqlServerStandIn.vbproj >/dev/null
 pkill -f SqlServerStandIn.dll || true
 nohup dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServerStandIn.dll >/tmp/SqlServerStandIn.log 2>&1 &
 espera 1433
+
+bash stubs/ftp/inicia.sh
+espera 2121
+
+dotnet build -v q -nologo stubs/Distribucion/Distribucion.vbproj >/dev/null
+pkill -f Distribucion.dll || true
+nohup dotnet stubs/Distribucion/bin/Debug/net10.0/Distribucion.dll >/tmp/Distribucion.log 2>&1 &
+espera 8099

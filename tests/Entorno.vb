@@ -15,6 +15,7 @@ Public Module Entorno
     Private ReadOnly respostas As New Queue(Of DialogResult)
     Private ReadOnly accions As New List(Of KeyValuePair(Of Type, Action(Of Form)))
     Private WithEvents reloxo As Timer
+    Private ReadOnly reloxosDialogo As New List(Of Timer)
 
     ''' <summary>The repository's root folder, found upwards from the tests' folder.</summary>
     Public ReadOnly Property Raiz As String
@@ -48,6 +49,8 @@ Public Module Entorno
         respostas.Clear()
         accions.Clear()
         If reloxo IsNot Nothing Then reloxo.Dispose()
+        reloxosDialogo.ForEach(Sub(r) r.Dispose())
+        reloxosDialogo.Clear()
         reloxo = New Timer With {.Interval = 50}
         reloxo.Start()
     End Sub
@@ -63,6 +66,39 @@ Public Module Entorno
     Public Sub AoAbrir(Of T As Form)(ByVal accion As Action(Of T))
         accions.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) accion(DirectCast(f, T))))
     End Sub
+
+    ''' <summary>
+    ''' Runs the action on the next common dialog (file, colour) the program opens, a second after it
+    ''' shows: Mono's file dialog hangs when closed while it still draws its folder's thumbnails.
+    ''' </summary>
+    Public Sub AoAbrirDialogo(Of T As CommonDialog)(ByVal accion As Action(Of T))
+        Dim reloxoDialogo As New Timer With {.Interval = 1000}
+        reloxosDialogo.Add(reloxoDialogo)
+        AddHandler reloxoDialogo.Tick, Sub()
+                                           Dim caixa As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible)
+                                           If caixa Is Nothing Then Exit Sub
+                                           reloxoDialogo.Dispose()
+                                           accion(CType(Campo(caixa, "owner"), T))
+                                       End Sub
+        reloxoDialogo.Start()
+    End Sub
+
+    ''' <summary>Types the file in the next file dialog and clicks its Open button, as the user does.</summary>
+    Public Sub EscolleArquivo(ByVal arquivo As String)
+        AoAbrirDialogo(Of FileDialog)(Sub(d)
+                                          CType(Campo(d, "fileNameComboBox"), ComboBox).Text = arquivo
+                                          CType(Campo(d, "openSaveButton"), Button).PerformClick()
+                                      End Sub)
+    End Sub
+
+    ''' <summary>A private field of Mono's WinForms, looked up through the base types.</summary>
+    Public Function Campo(ByVal obxecto As Object, ByVal nome As String) As Object
+        Dim tipo As Type = obxecto.GetType()
+        Do Until tipo.GetField(nome, BindingFlags.NonPublic Or BindingFlags.Instance) IsNot Nothing
+            tipo = tipo.BaseType
+        Loop
+        Return tipo.GetField(nome, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(obxecto)
+    End Function
 
     ''' <summary>Lets the program run until the condition holds; False after the time runs out.</summary>
     Public Function Espera(ByVal condicion As Func(Of Boolean), Optional ByVal segundos As Integer = 20) As Boolean
@@ -123,12 +159,10 @@ Public Module Entorno
     End Sub
 
     Private Sub Contesta(ByVal caixa As Form)
-        Dim campo As FieldInfo = caixa.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-        Dim botons As FieldInfo = caixa.GetType().GetField("msgbox_buttons", BindingFlags.NonPublic Or BindingFlags.Instance)
-        Mensaxes.Add(CStr(campo.GetValue(caixa)))
+        Mensaxes.Add(CStr(Campo(caixa, "msgbox_text")))
         If respostas.Count > 0 Then
             caixa.DialogResult = respostas.Dequeue()
-        ElseIf CType(botons.GetValue(caixa), MessageBoxButtons) = MessageBoxButtons.YesNo Then
+        ElseIf CType(Campo(caixa, "msgbox_buttons"), MessageBoxButtons) = MessageBoxButtons.YesNo Then
             caixa.DialogResult = DialogResult.Yes
         Else
             caixa.DialogResult = DialogResult.OK

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 
 ''' <summary>
 ''' Data for action templates (menu "Datos para plantillas de acción"): the literacy modules with
@@ -22,33 +21,18 @@ Public Class PlantillasTests
         Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(f) CStr(f.Cells(nome).FormattedValue)).ToArray()
     End Function
 
-    ''' <summary>Runs the action on the next common dialog (file, colour) the program opens.</summary>
-    Private Sub AoAbrirDialogo(Of T As CommonDialog)(ByVal accion As Action(Of T))
-        Dim reloxo As New Timer With {.Interval = 50}
-        AddHandler reloxo.Tick, Sub()
-                                    Dim caixa As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible)
-                                    If caixa Is Nothing Then Exit Sub
-                                    reloxo.Dispose()
-                                    accion(CType(caixa.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(caixa), T))
-                                End Sub
-        reloxo.Start()
-    End Sub
-
-    Private Function Campo(Of T)(ByVal obxecto As Object, ByVal tipo As Type, ByVal nome As String) As T
-        Return CType(tipo.GetField(nome, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(obxecto), T)
-    End Function
-
-    ''' <summary>Types the file in the next file dialog and clicks its Open button.</summary>
-    Private Sub EscolleArquivo(ByVal arquivo As String)
-        AoAbrirDialogo(Of OpenFileDialog)(Sub(d)
-                                              Campo(Of ComboBox)(d, GetType(FileDialog), "fileNameComboBox").Text = arquivo
-                                              Campo(Of Button)(d, GetType(FileDialog), "openSaveButton").PerformClick()
-                                          End Sub)
-    End Sub
-
-    ''' <summary>Types the number in the box and leaves it (which reads its value).</summary>
+    ''' <summary>
+    ''' Types the number as the user does: enters the box (which selects its text), types it key by key
+    ''' in the box's text part and leaves it with Tab, which reads the value. On Mono the box takes the
+    ''' first change of its text after the form's EndInit for its own, so a text set at once is lost.
+    ''' </summary>
     Private Sub Escribe(ByVal caixa As NumericUpDown, ByVal numero As String)
-        caixa.Text = numero
+        Dim texto As TextBox = caixa.Controls.OfType(Of TextBox)().Single()
+        caixa.Focus()
+        For Each tecla As Char In numero
+            texto.SelectedText = tecla
+        Next
+        caixa.FindForm().SelectNextControl(caixa, True, True, True, True)
         Assert.Equal(CDec(numero), caixa.Value)
     End Sub
 
@@ -196,8 +180,8 @@ Public Class PlantillasTests
                                         Assert.Equal(Color.FromArgb(255, 128, 0).ToArgb(), sector.uxlblColor.BackColor.ToArgb())
                                         AoAbrirDialogo(Of ColorDialog)(Sub(d)
                                                                            Assert.Equal(Color.FromArgb(255, 128, 0).ToArgb(), d.Color.ToArgb())
-                                                                           Campo(Of Panel)(d, GetType(ColorDialog), "selectedColorPanel").BackColor = Color.FromArgb(10, 20, 30)
-                                                                           Campo(Of Button)(d, GetType(ColorDialog), "okButton").PerformClick()
+                                                                           CType(Campo(d, "selectedColorPanel"), Panel).BackColor = Color.FromArgb(10, 20, 30)
+                                                                           CType(Campo(d, "okButton"), Button).PerformClick()
                                                                        End Sub)
                                         sector.uxbtnPaletaColor.PerformClick()
                                         Assert.Equal({10D, 20D, 30D}, {sector.uxNumericUpDownRojo.Value, sector.uxNumericUpDownVerde.Value, sector.uxNumericUpDownAzul.Value})
@@ -267,7 +251,10 @@ Public Class PlantillasTests
                                         Dim abre = Function() As SectoresPlanesForcemModiForm
                                                        Fila(datos.uxDataGridViewSectores, 0)
                                                        datos.uxToolStripButtonModificar.PerformClick()
-                                                       Return principal.MdiChildren.OfType(Of SectoresPlanesForcemModiForm).Single()
+                                                       Dim modi As SectoresPlanesForcemModiForm = principal.MdiChildren.OfType(Of SectoresPlanesForcemModiForm).Single()
+                                                       ' The image buttons are on the "Imaxes" tab.
+                                                       modi.TabControl1.SelectedTab = modi.uxTabPageImagenes
+                                                       Return modi
                                                    End Function
                                         Dim sector As SectoresPlanesForcemModiForm = abre()
                                         Dim botons = {sector.uxbtnPortada, sector.uxbtnLogo, sector.uxbtnFondoIndice, sector.uxbtnFondoAccionesFormativas}

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports Recursos.Declaraciones
 Imports Recursos.Comun.Configuracion
 
@@ -8,24 +7,6 @@ Imports Recursos.Comun.Configuracion
 ''' and the login window's background.
 ''' </summary>
 Public Class PrincipalTests
-
-    ''' <summary>
-    ''' Answers the next file dialog with arquivo, typed in its name box as the user does; after a second,
-    ''' as Mono's dialog hangs when closed while it still draws the thumbnails of the folder's images.
-    ''' </summary>
-    Private Sub Escolle(ByVal arquivo As String)
-        Dim campos As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-        Dim reloxo As New Timer With {.Interval = 1000}
-        AddHandler reloxo.Tick, Sub()
-                                    Dim caixa As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible)
-                                    If caixa Is Nothing Then Exit Sub
-                                    reloxo.Dispose()
-                                    Dim dialogo As Object = caixa.GetType().GetField("owner", campos).GetValue(caixa)
-                                    CType(GetType(FileDialog).GetField("fileNameComboBox", campos).GetValue(dialogo), ComboBox).Text = arquivo
-                                    CType(GetType(FileDialog).GetField("openSaveButton", campos).GetValue(dialogo), Button).PerformClick()
-                                End Sub
-        reloxo.Start()
-    End Sub
 
     <Fact>
     Public Sub MenuAntigoPideOFormularioAoOutroPrograma()
@@ -96,11 +77,11 @@ Public Class PrincipalTests
         Prepara()
         Entra("control", "control", Sub(principal)
                                         Dim antes As Image = principal.BackgroundImage
-                                        Escolle(Path.Combine(Raiz, "src", "Logins", "LoginAzul.jpg"))
+                                        EscolleArquivo(Path.Combine(Raiz, "src", "Logins", "LoginAzul.jpg"))
                                         principal.uxMenuCambiarFondo.PerformClick()
                                         Assert.Equal("Só pode escoller unha das imaxes predeterminadas da aplicación.", Mensaxes.Last())
                                         Assert.Same(antes, principal.BackgroundImage)
-                                        Escolle("FondoAzul.jpg")
+                                        EscolleArquivo("FondoAzul.jpg")
                                         principal.uxMenuCambiarFondo.PerformClick()
                                         Assert.NotSame(antes, principal.BackgroundImage)
                                     End Sub)
@@ -113,7 +94,7 @@ Public Class PrincipalTests
         Prepara()
         Dim login As New LoginForm
         login.Show()
-        Escolle("LoginAzul.jpg")
+        EscolleArquivo("LoginAzul.jpg")
         login.uxMenuCambiarFondo.PerformClick()
         login.Close()
         Dim seguinte As New LoginForm

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 
 ''' <summary>
 ''' Version control (menu "Axuda > Control das versións"): search, view, new/modify/delete as under a
@@ -118,12 +117,15 @@ Public Class VersionesTests
         Entra("control", "control", Sub(principal)
                                         Dim f As ControlVersionesForm = AbreControlVersions(principal)
                                         Dim modi As ControlVersionesModiForm = Nova(principal, f, "2", "5")
-                                        EscolleArquivo(modi, Arquivo("acListados.rar"))
+                                        EscolleArquivo(Arquivo("acListados.rar"))
+                                        modi.uxButtonSeleccionarArchivo.PerformClick()
                                         Assert.StartsWith("O nome do arquivo non cumpre o estándar:", Mensaxes.Last())
-                                        EscolleArquivo(modi, Arquivo("acListados2_4.rar"))
+                                        EscolleArquivo(Arquivo("acListados2_4.rar"))
+                                        modi.uxButtonSeleccionarArchivo.PerformClick()
                                         Assert.Equal("A versión secundaria non coincide coa especificada previamente.", Mensaxes.Last())
                                         Assert.Equal("", modi.uxTextBoxArchivo.Text)
-                                        EscolleArquivo(modi, Arquivo("acListados2_5.rar"))
+                                        EscolleArquivo(Arquivo("acListados2_5.rar"))
+                                        modi.uxButtonSeleccionarArchivo.PerformClick()
                                         Assert.Equal(Arquivo("acListados2_5.rar"), modi.uxTextBoxArchivo.Text)
                                         modi.Close()
                                     End Sub)
@@ -142,7 +144,8 @@ Public Class VersionesTests
                                         Dim f As ControlVersionesForm = AbreControlVersions(principal)
                                         Dim modi As ControlVersionesModiForm = Nova(principal, f, "2", "5")
                                         modi.uxButtonGuardar.PerformClick()
-                                        EscolleArquivo(modi, Arquivo("acListados2_5.rar", 300000))
+                                        EscolleArquivo(Arquivo("acListados2_5.rar", 300000))
+                                        modi.uxButtonSeleccionarArchivo.PerformClick()
                                         modi.uxButtonPublicar.PerformClick()
                                         Assert.True(Espera(Function() Mensaxes.Contains("Operación completada.")))
                                         Assert.Equal(100, modi.uxProgressBar.Value)
@@ -169,7 +172,8 @@ Public Class VersionesTests
                                         Dim f As ControlVersionesForm = AbreControlVersions(principal)
                                         Dim modi As ControlVersionesModiForm = Nova(principal, f, "2", "5")
                                         modi.uxButtonGuardar.PerformClick()
-                                        EscolleArquivo(modi, Arquivo("acListados2_5.rar"))
+                                        EscolleArquivo(Arquivo("acListados2_5.rar"))
+                                        modi.uxButtonSeleccionarArchivo.PerformClick()
                                         modi.uxButtonPublicar.PerformClick()
                                         Assert.True(Espera(Function() Mensaxes.Last().StartsWith("Ocorreu un problema subindo o arquivo:")))
                                         Assert.EndsWith("Non se forzou a versión.", Mensaxes.Last())
@@ -223,33 +227,6 @@ Public Class VersionesTests
         Directory.CreateDirectory(Path.GetDirectoryName(ruta))
         File.WriteAllBytes(ruta, New Byte(bytes - 1) {})
         Return ruta
-    End Function
-
-    ''' <summary>
-    ''' Clicks "Selecc." and answers the file dialog (Mono's dialog form) with the file, as the user
-    ''' types its name and clicks Open: a second after it shows, once its folder view has drawn its
-    ''' thumbnails (closing it while it does so hangs Mono's dialog).
-    ''' </summary>
-    Private Sub EscolleArquivo(ByVal modi As ControlVersionesModiForm, ByVal ruta As String)
-        Dim reloxo As New Timer With {.Interval = 1000}
-        AddHandler reloxo.Tick, Sub()
-                                    Dim dialogo As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm")
-                                    If dialogo Is Nothing Then Exit Sub
-                                    reloxo.Dispose()
-                                    Dim propietario As Object = Campo(dialogo, "owner")
-                                    CType(Campo(propietario, "fileNameComboBox"), ComboBox).Text = ruta
-                                    CType(Campo(propietario, "openSaveButton"), Button).PerformClick()
-                                End Sub
-        reloxo.Start()
-        modi.uxButtonSeleccionarArchivo.PerformClick()
-    End Sub
-
-    Private Function Campo(ByVal obxecto As Object, ByVal nome As String) As Object
-        Dim tipo As Type = obxecto.GetType()
-        Do Until tipo.GetField(nome, BindingFlags.NonPublic Or BindingFlags.Instance) IsNot Nothing
-            tipo = tipo.BaseType
-        Loop
-        Return tipo.GetField(nome, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(obxecto)
     End Function
 
 #End Region

@@ -6,7 +6,7 @@ cd "$(dirname "$0")/.."
 dotnet build -v q -nologo tests/SistemaProduccionPlansFormativos.Tests.vbproj
 bash stubs/inicia.sh
 paquetes=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
-export MONO_IOMAP=all
+export MONO_IOMAP=all MONO_MANAGED_WATCHER=1
 set +e
 xvfb-run -a mono "$paquetes/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
   tests/bin/Debug/net48/SistemaProduccionPlansFormativos.Tests.dll -parallel none -noshadow | tee /tmp/probas.log

@@ -16,7 +16,7 @@ Module Distribucion
         Dim escoita As New HttpListener
         Dim prefixo As String = If(args.Length > 0, args(0), "http://127.0.0.1:8099/")
         ' Without pooling, each call opens its own connection, so a database created anew is seen at once.
-        sCadeaConexion = If(args.Length > 1, args(1), "Host=/var/run/postgresql;Database=forcem2001;Username=postgres") & ";Pooling=false"
+        sCadeaConexion = If(args.Length > 1, args(1), "Host=127.0.0.1;Username=postgres;Password=postgres;Database=forcem2001;Pooling=false")
         escoita.Prefixes.Add(prefixo)
         escoita.Start()
         Console.WriteLine("Servizo de distribución en " & prefixo)
