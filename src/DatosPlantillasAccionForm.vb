@@ -4,8 +4,8 @@ Imports Recursos.Comun.ControlUX
 Imports Recursos.Comun.Datos
 
 ''' <summary>
-''' Lista os módulos de alfabetización e os sectores dos plans FORCEM, e abre para o rexistro
-''' seleccionado o seu formulario de edición.
+''' Lists the literacy modules and the sectors of the FORCEM plans, and opens the edit form of
+''' the selected record.
 ''' </summary>
 Public Class DatosPlantillasAccionForm
 
@@ -14,7 +14,7 @@ Public Class DatosPlantillasAccionForm
     Private myDataTableModulos As New DataTable
     Private myDataTableSectores As New DataTable
 
-#End Region 'Declaracions
+#End Region 'Declarations
 
 #Region " Eventos "
 
@@ -31,7 +31,7 @@ Public Class DatosPlantillasAccionForm
 
     Private Sub uxToolStripButtonNuevo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxToolStripButtonNuevo.Click
         Try
-            ' O Id 0 indica ao formulario de edición que é un rexistro novo.
+            ' Id 0 tells the edit form that the record is new.
             If uxTabControl.SelectedTab Is uxTabPageModulos Then
                 AbreFormulario(New ModulosAlfabetizacionModiForm With {.Id = 0})
             Else
@@ -108,13 +108,13 @@ Public Class DatosPlantillasAccionForm
     End Sub
 
     Private Sub uxTabControl_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxTabControl.SelectedIndexChanged
-        ' Os prezos por ano só os teñen os módulos.
+        ' Only the modules have prices per year.
         uxToolStripButtonPrecios.Visible = uxTabControl.SelectedTab Is uxTabPageModulos
         ActualizaContador()
     End Sub
 
     ''' <summary>
-    ''' Tras gardar calquera formulario de edición vólvense cargar as dúas listas.
+    ''' After any edit form saves, both lists are loaded again.
     ''' </summary>
     Private Sub ModiForm_FinGuardado(ByVal sender As Object, ByVal e As EventArgs)
         Try
@@ -124,7 +124,7 @@ Public Class DatosPlantillasAccionForm
         End Try
     End Sub
 
-#End Region 'Eventos
+#End Region 'Events
 
 #Region " Métodos "
 
@@ -150,6 +150,6 @@ Public Class DatosPlantillasAccionForm
         End If
     End Sub
 
-#End Region 'Métodos
+#End Region 'Methods
 
 End Class

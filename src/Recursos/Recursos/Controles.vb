@@ -5,10 +5,10 @@ Imports Recursos.Comun
 Namespace Recursos
 
     ''' <summary>
-    ''' Caixa de texto que cambia á ColorFoco mentres ten o foco e que valida o escrito segundo
-    ''' TipoDatosValidacion: enteiros, ou decimais e moeda con Decimales cifras decimais, nunca
-    ''' por debaixo de ValorMinimo; baleira queda a cero se ForzarCero. Bloqueado fai que non se
-    ''' poida escribir nela.
+    ''' Text box that changes to ColorFoco while it has the focus and validates what is typed by
+    ''' TipoDatosValidacion: integers, or decimals and currency with Decimales decimal places, never
+    ''' below ValorMinimo; left empty, it becomes zero if ForzarCero. Bloqueado stops anything being
+    ''' typed in it.
     ''' </summary>
     Public Class TextBoxI
         Inherits TextBox
@@ -56,7 +56,7 @@ Namespace Recursos
             If TipoDatosValidacion <> TipoDatos.andfTexto AndAlso Not Char.IsControl(e.KeyChar) AndAlso Not Char.IsDigit(e.KeyChar) Then
                 If TipoDatosValidacion <> TipoDatos.andfEnteros AndAlso Decimales > 0 AndAlso (e.KeyChar = "."c OrElse e.KeyChar = ","c) _
                     AndAlso Not Text.Remove(SelectionStart, SelectionLength).Contains(sSeparador) Then
-                    ' Calquera dos dous separadores escríbese co da cultura.
+                    ' Either of the two separators is written as the culture's separator.
                     SelectedText = sSeparador
                 ElseIf e.KeyChar = "-"c AndAlso ValorMinimo < 0 AndAlso SelectionStart = 0 AndAlso Not Text.Contains("-") Then
                     MyBase.OnKeyPress(e)
@@ -88,10 +88,10 @@ Namespace Recursos
     End Class
 
     ''' <summary>
-    ''' Combo que cambia á ColorFoco mentres ten o foco e que se enche só: coas filas de CustomTable
-    ''' (UsarCustomTable), con Si/Non de valores 1/0 (CargarConSiNo) ou, ao crearse, co
-    ''' procedemento ProcSelect mostrando MiembroMostrar e valendo MiembroValor (AutoCargarDatos).
-    ''' UsarComboEscribe completa o escrito cos elementos da lista.
+    ''' Combo that changes to ColorFoco while it has the focus and fills itself: with the rows of
+    ''' CustomTable (UsarCustomTable), with Si/Non of values 1/0 (CargarConSiNo) or, when created,
+    ''' with the procedure ProcSelect, showing MiembroMostrar and valued by MiembroValor
+    ''' (AutoCargarDatos). UsarComboEscribe completes what is typed from the list's items.
     ''' </summary>
     Public Class ComboBoxI
         Inherits ComboBox
@@ -207,17 +207,17 @@ Namespace Recursos
 
     ''' <summary>
     ''' The context menu of a grid: column settings saved per user.
-    ''' Ao abrirse engade ás opcións do deseñador, con IntegrarMenuAcciones, os botóns das barras
-    ''' de ferramentas do formulario que levan no Tag o EventHandler da súa acción; despois a
-    ''' lista de columnas para amosalas ou escondelas, gardar esa configuración para o usuario e
-    ''' volver á orixinal. A configuración gardada aplícase ao crearse o grid.
+    ''' When it opens it adds to the designer's options, with IntegrarMenuAcciones, the buttons of the
+    ''' form's toolbars that carry their action's EventHandler in the Tag; then the list of columns
+    ''' to show or hide them, saving that configuration for the user, and going back to the original
+    ''' one. The saved configuration is applied when the grid is created.
     ''' </summary>
     Public Class MenuGrid
         Inherits ContextMenuStrip
 
         Private myGrid As DataGridView
         ''' <summary>
-        ''' As opcións que engade este menú, que se refan cada vez que se abre.
+        ''' The options this menu adds, rebuilt every time it opens.
         ''' </summary>
         Private myOpciones As New List(Of ToolStripItem)
         Private myConfiguracionOriginal As String
@@ -261,7 +261,7 @@ Namespace Recursos
         End Function
 
         ''' <summary>
-        ''' "Columna:Visible:Orde:Ancho" de cada columna, separadas por ";".
+        ''' "Column:Visible:Order:Width" of each column, separated by ";".
         ''' </summary>
         Private Function CogeConfiguracion() As String
             Dim myPartes As New List(Of String)
@@ -277,7 +277,7 @@ Namespace Recursos
                 Dim myCampos As String() = sParte.Split(":"c)
                 If myCampos.Length = 4 AndAlso myGrid.Columns.Contains(myCampos(0)) Then myPartes.Add(myCampos)
             Next
-            ' As ordes ponse de menor a maior para que cada unha quede no seu sitio.
+            ' The orders are set from lowest to highest so that each one ends up in its place.
             myPartes.Sort(Function(a, b) CInt(a(2)).CompareTo(CInt(b(2))))
             For Each myCampos As String() In myPartes
                 With myGrid.Columns(myCampos(0))

@@ -10,14 +10,14 @@ Namespace RecursosSPPF.ComunSPPF
         End Enum
 
         ''' <summary>
-        ''' Enche a lista cos sectores (mostra "Sector", vale "IdSector"), sen ningún escollido.
+        ''' Fills the list with the sectors (shows "Sector", value "IdSector"), with none selected.
         ''' </summary>
         Public Function CargaSectores(ByVal lista As ListBox) As DataTable
             Return CargaLista(lista, "up_fx_Sectores_Select", "Sector", "IdSector")
         End Function
 
         ''' <summary>
-        ''' Enche a lista cos tipos de plan (mostra "Descripcion", vale "IdTipoPlan").
+        ''' Fills the list with the plan types (shows "Descripcion", value "IdTipoPlan").
         ''' </summary>
         Public Function CargaPlanTipo(ByVal lista As ListBox) As DataTable
             Return CargaLista(lista, "up_fx_TiposPlanes_Select", "Descripcion", "IdTipoPlan")
@@ -33,15 +33,15 @@ Namespace RecursosSPPF.ComunSPPF
         End Function
 
         ''' <summary>
-        ''' As competencias ("IdCompetencia", "Competencia").
+        ''' The competences ("IdCompetencia", "Competencia").
         ''' </summary>
         Public Function CargaCompetencias() As DataTable
             Return Global.Recursos.Comun.Datos.Select("up_fx_Competencias_Select")
         End Function
 
         ''' <summary>
-        ''' Enche o combo cos anos, do máis recente ao máis antigo (mostra "nombreaño", vale
-        ''' "idaño"); con anoSeleccionado distinto de 0 queda escollido o ano dese id.
+        ''' Fills the combo with the years, from the most recent to the oldest (shows "nombreaño",
+        ''' value "idaño"); with anoSeleccionado other than 0 the year with that id is selected.
         ''' </summary>
         Public Sub CargaAnos(ByVal combo As ComboBox, Optional ByVal anoSeleccionado As Integer = 0)
             combo.DisplayMember = "nombreaño"

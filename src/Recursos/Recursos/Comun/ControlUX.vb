@@ -22,7 +22,7 @@ Namespace Recursos.Comun
         Public Delegate Function CargaLista(ByVal lista As ListBox) As DataTable
 
         ''' <summary>
-        ''' Separador entre os filtros do texto da barra de estado.
+        ''' Separator between the filters in the status bar text.
         ''' </summary>
         Private Const sSeparadorFiltro As String = "; "
 
@@ -51,8 +51,8 @@ Namespace Recursos.Comun
         End Class
 
         ''' <summary>
-        ''' Formulario de busca: lista rexistros nun grid e abre os formularios de edición. Os ids dos
-        ''' rexistros abertos en edición gárdanse en ColeccionIds ata que se pecha o seu formulario.
+        ''' Search form: lists records in a grid and opens the edit forms. The ids of the records open
+        ''' for editing are kept in ColeccionIds until their form is closed.
         ''' </summary>
         Public Class GalvaraFormBusqueda
             Inherits Form
@@ -75,8 +75,8 @@ Namespace Recursos.Comun
             End Property
 
             ''' <summary>
-            ''' Trae o rexistro gardado polo seu id con ProcSelect e engádeo á táboa do grid, ou
-            ''' substitúe a fila que xa tiña ese id.
+            ''' Fetches the saved record by its id with ProcSelect and adds it to the grid's table, or
+            ''' replaces the row that already had that id.
             ''' </summary>
             Public Overridable Sub ActualizaGrid(ByRef id As Integer)
                 Dim myGrid As DataGridView = CogeGrid(Me)
@@ -89,8 +89,8 @@ Namespace Recursos.Comun
                 FormateaDataTable(myDataTableActualizacion, myGrid)
                 myDataTable = CogeTabla(myGrid)
                 If myDataTable.Columns.Count = 0 Then
-                    ' Aínda non se buscou: a táboa do grid colle as columnas e a fila, e vólvese a
-                    ' enlazar para que o grid vexa as columnas novas.
+                    ' No search yet: the grid's table takes the columns and the row, and is bound
+                    ' again so that the grid sees the new columns.
                     myDataTable.Merge(myDataTableActualizacion)
                     myGrid.DataSource = Nothing
                     myGrid.DataSource = myDataTable
@@ -128,8 +128,8 @@ Namespace Recursos.Comun
             End Sub
 
             ''' <summary>
-            ''' Devolve True, despois de avisar co texto dado, se o rexistro está aberto nun
-            ''' formulario de edición.
+            ''' Returns True, after warning with the given text, if the record is open in an edit
+            ''' form.
             ''' </summary>
             Protected Function AvisoEnUso(ByVal mensaje As String, ByVal registro As DataRow) As Boolean
                 If ColeccionIds.Contains(CInt(registro.Item(NombreIdRegistro))) Then
@@ -145,8 +145,8 @@ Namespace Recursos.Comun
         End Class
 
         ''' <summary>
-        ''' Formulario de edición dun rexistro. En ModoVer só se pode consultar: os controis de
-        ''' datos quedan de só lectura e os botóns, agás BotonSalir, desactivados.
+        ''' Edit form of one record. In ModoVer it can only be viewed: the data controls become
+        ''' read-only and the buttons, except BotonSalir, disabled.
         ''' </summary>
         Public Class GalvaraFormModi
             Inherits Form
@@ -214,7 +214,7 @@ Namespace Recursos.Comun
 #Region "Utilidades"
 
         ''' <summary>
-        ''' Pon a cada opción do menú a imaxe que nomea o seu Tag.
+        ''' Gives each menu item the image named by its Tag.
         ''' </summary>
         Public Sub CargaIconosMenuPrincipal(ByVal menu As MenuStrip)
             CargaIconosMenu(menu.Items)
@@ -230,7 +230,7 @@ Namespace Recursos.Comun
         End Sub
 
         ''' <summary>
-        ''' O Tag do formulario nomea a imaxe da súa icona, e o Tag de cada botón a da súa imaxe.
+        ''' The form's Tag names the image of its icon, and each button's Tag that of its image.
         ''' </summary>
         Public Sub CargaIconos(ByVal formulario As Form)
             Dim myImagen As Bitmap
@@ -242,7 +242,7 @@ Namespace Recursos.Comun
         End Sub
 
         ''' <summary>
-        ''' Unha icona (.ico dunha soa imaxe de 32 bits) coa imaxe dada.
+        ''' An icon (.ico with a single 32-bit image) with the given image.
         ''' </summary>
         Private Function CreaIcono(ByVal imagen As Bitmap) As Icon
             Dim iAncho As Integer = imagen.Width
@@ -253,11 +253,11 @@ Namespace Recursos.Comun
             Dim myWriter As New IO.BinaryWriter(myStream)
             Dim myColor As Color
 
-            ' Cabeceira do ficheiro e da súa única imaxe.
+            ' Header of the file and of its only image.
             myWriter.Write(CShort(0)) : myWriter.Write(CShort(1)) : myWriter.Write(CShort(1))
             myWriter.Write(New Byte() {CByte(iAncho Mod 256), CByte(iAlto Mod 256), 0, 0})
             myWriter.Write(CShort(1)) : myWriter.Write(CShort(32)) : myWriter.Write(iDatos) : myWriter.Write(22)
-            ' BITMAPINFOHEADER: a altura conta a imaxe e a súa máscara.
+            ' BITMAPINFOHEADER: the height counts the image and its mask.
             myWriter.Write(40) : myWriter.Write(iAncho) : myWriter.Write(iAlto * 2)
             myWriter.Write(CShort(1)) : myWriter.Write(CShort(32))
             For Each iValor As Integer In New Integer() {0, iDatos - 40, 0, 0, 0, 0}
@@ -284,9 +284,9 @@ Namespace Recursos.Comun
         End Sub
 
         ''' <summary>
-        ''' Enche o combo coas filas do procedemento. Con sinAsignar engade primeiro a fila
-        ''' TextoSinAsignar de valor 0; con seleccionar queda escollida a primeira fila, se non
-        ''' ningunha.
+        ''' Fills the combo with the procedure's rows. With sinAsignar it first adds the row
+        ''' TextoSinAsignar of value 0; with seleccionar the first row is left selected, otherwise
+        ''' none.
         ''' </summary>
         Public Function CargaCombo(ByVal combo As ComboBox, ByVal procedimiento As String, ByVal miembroMostrar As String, ByVal miembroValor As String, ByVal sinAsignar As Boolean, ByVal seleccionar As Boolean) As DataTable
             Dim myDataTable As DataTable = Datos.Select(procedimiento)
@@ -309,8 +309,8 @@ Namespace Recursos.Comun
         End Function
 
         ''' <summary>
-        ''' Enlaza a táboa co grid. Con formatear, as columnas da táboa tómanse das do grid
-        ''' (FormateaDataTable). As columnas combo amosan o texto do elemento do seu valor.
+        ''' Binds the table to the grid. With formatear, the table's columns are taken from the grid's
+        ''' (FormateaDataTable). Combo columns show the text of their value's item.
         ''' </summary>
         Public Sub CargaGrid(ByVal tabla As DataTable, ByVal grid As DataGridView, Optional ByVal formatear As Boolean = True, Optional ByVal metodo As MetodoFormato = MetodoFormato.DesdeColumna)
             If formatear Then FormateaDataTable(tabla, grid)
@@ -334,8 +334,8 @@ Namespace Recursos.Comun
 #Region "Filtros"
 
         ''' <summary>
-        ''' A caixa marcada amosa e activa o control do seu filtro; desmarcada escóndeo e, se é de
-        ''' texto, bórrao. As listas e os combos conservan o escollido.
+        ''' A ticked box shows and enables its filter's control; unticked, it hides it and, if it is a
+        ''' text box, clears it. Lists and combos keep their selection.
         ''' </summary>
         Public Sub CargaFiltro(ByVal chk As CheckBox, ByVal ctrl As Control)
             ctrl.Visible = chk.Checked
@@ -348,7 +348,7 @@ Namespace Recursos.Comun
         End Sub
 
         ''' <summary>
-        ''' Coma a anterior; o combo cárgase do procedemento a primeira vez que se marca.
+        ''' Like the previous one; the combo is loaded from the procedure the first time it is ticked.
         ''' </summary>
         Public Sub CargaFiltro(ByVal chk As CheckBox, ByVal combo As ComboBox, ByVal procedimiento As String, ByVal miembroMostrar As String, ByVal miembroValor As String, ByVal sinAsignar As Boolean)
             If chk.Checked AndAlso combo.DataSource Is Nothing Then
@@ -364,7 +364,7 @@ Namespace Recursos.Comun
         End Sub
 
         ''' <summary>
-        ''' Coma a primeira; a lista énchese co delegado a primeira vez que se marca.
+        ''' Like the first one; the list is filled by the delegate the first time it is ticked.
         ''' </summary>
         Public Sub CargaFiltro(ByVal chk As CheckBox, ByVal lista As ListBox, ByVal carga As CargaLista)
             If chk.Checked AndAlso lista.Items.Count = 0 Then carga(lista)
@@ -380,8 +380,8 @@ Namespace Recursos.Comun
         End Sub
 
         ''' <summary>
-        ''' Amosa ou esconde o panel de filtros que está enriba do grid; o grid sobe ou baixa para
-        ''' ocupar o seu sitio, e o botón (se o hai) segue ao panel.
+        ''' Shows or hides the filter panel above the grid; the grid moves up or down to take its
+        ''' place, and the button (if any) follows the panel.
         ''' </summary>
         Private Sub AlternaPanel(ByVal panel As Control, ByVal grid As DataGridView, ByVal boton As Button)
             Dim iArriba As Integer
@@ -396,7 +396,7 @@ Namespace Recursos.Comun
         End Sub
 
         ''' <summary>
-        ''' Amosa ou esconde a lenda de debaixo do grid, que se estira ou encolle o que ela ocupa.
+        ''' Shows or hides the legend below the grid, which stretches or shrinks by the space it takes.
         ''' </summary>
         Public Sub VisibilidadLeyenda(ByVal grupo As GroupBox, ByVal grid As DataGridView)
             grupo.Visible = Not grupo.Visible
@@ -408,8 +408,8 @@ Namespace Recursos.Comun
         End Sub
 
         ''' <summary>
-        ''' Ao cambiar un filtro, as filas do grid xa non responden aos filtros marcados: amósanse
-        ''' en gris ata a seguinte busca (ThreadConsulta devólvelles a cor).
+        ''' When a filter changes, the grid's rows no longer match the ticked filters: they are shown
+        ''' in grey until the next search (ThreadConsulta gives them their colour back).
         ''' </summary>
         Public Sub CompruebaCoherencia(ByVal ctrl As Control, ByVal grid As DataGridView)
             If grid.Rows.Count > 0 Then grid.DefaultCellStyle.ForeColor = SystemColors.GrayText
@@ -425,7 +425,7 @@ Namespace Recursos.Comun
         End Sub
 
         ''' <summary>
-        ''' Engade "Texto da caixa = valor"; un valor de texto vai entre comiñas.
+        ''' Adds "Box text = value"; a text value goes in quotes.
         ''' </summary>
         Public Sub CreaCadenaFiltro(ByRef filtro As String, ByVal chk As CheckBox, ByVal ctrl As Control, Optional ByVal tipo As CadenaArgs = CadenaArgs.Texto)
             If tipo = CadenaArgs.Texto Then
@@ -448,7 +448,7 @@ Namespace Recursos.Comun
         End Sub
 
         ''' <summary>
-        ''' Os valores dos elementos escollidos da lista, separados polo separador (por exemplo
+        ''' The values of the list's selected items, separated by the separator (for example
         ''' "3 7 12").
         ''' </summary>
         Public Function CreaListaEnteros(ByVal lista As ListBox, ByVal separador As String) As String
@@ -464,7 +464,7 @@ Namespace Recursos.Comun
 #Region "Rexistros"
 
         ''' <summary>
-        ''' A fila de datos da fila actual do grid, ou Nothing se non hai.
+        ''' The data row of the grid's current row, or Nothing if there is none.
         ''' </summary>
         Public Function CogeRegistroActual(ByVal grid As DataGridView) As DataRow
             If grid.CurrentRow Is Nothing Then Return Nothing
@@ -478,7 +478,7 @@ Namespace Recursos.Comun
         End Function
 
         ''' <summary>
-        ''' Marca como borrada a fila actual do grid; queda na táboa ata que se garda.
+        ''' Marks the grid's current row as deleted; it stays in the table until it is saved.
         ''' </summary>
         Public Sub EliminarRegistro(ByVal grid As DataGridView)
             Dim myDataRow As DataRow = CogeRegistroActual(grid)
@@ -486,7 +486,7 @@ Namespace Recursos.Comun
         End Sub
 
         ''' <summary>
-        ''' Id (valor) e nome (texto) de cada elemento escollido da lista.
+        ''' Id (value) and name (text) of each selected item of the list.
         ''' </summary>
         Public Function CogeRegistrosSeleccionados(ByVal lista As ListBox) As ArrayList
             Dim myLista As New ArrayList
@@ -505,8 +505,8 @@ Namespace Recursos.Comun
         End Function
 
         ''' <summary>
-        ''' As filas de datos das filas ou celas escollidas do grid, en orde, ou Nothing se non hai
-        ''' ningunha.
+        ''' The data rows of the grid's selected rows or cells, in order, or Nothing if there are
+        ''' none.
         ''' </summary>
         Public Function CogeListaRegistrosSeleccionados(ByVal grid As DataGridView) As List(Of DataRow)
             Dim myFilas As New List(Of Integer)
@@ -528,7 +528,7 @@ Namespace Recursos.Comun
         End Function
 
         ''' <summary>
-        ''' Pon un valor da base de datos nun control; un nulo deixa o control baleiro.
+        ''' Puts a database value into a control; a null leaves the control empty.
         ''' </summary>
         Public Sub PonerValor(ByVal valor As Object, ByVal ctrl As Control)
             Dim bNulo As Boolean = valor Is Nothing OrElse IsDBNull(valor)
@@ -564,10 +564,10 @@ Namespace Recursos.Comun
 #End Region
 
         ''' <summary>
-        ''' Prepara un formulario de busca: as imaxes (CargaIconos, e a de cada botón das barras de
-        ''' ferramentas, nomeada polo seu Text) e, para todo usuario que non sexa control, as
-        ''' operacións gardadas no editor de seguridade: se hai algunha para o formulario,
-        ''' escóndense as barras, botóns e pestanas que non están e desactívanse os de só lectura.
+        ''' Prepares a search form: the images (CargaIconos, and that of each toolbar button, named
+        ''' by its Text) and, for every user other than control, the operations saved in the
+        ''' security editor: if there are any for the form, the toolbars, buttons and tabs not among
+        ''' them are hidden and the read-only ones are disabled.
         ''' </summary>
         Public Sub InicializaFormulario(ByVal formulario As Form)
             Dim myParametros As New Datos.GestorParametros
@@ -623,7 +623,7 @@ Namespace Recursos.Comun
         End Sub
 
         ''' <summary>
-        ''' As barras de ferramentas do panel superior dos ToolStripContainer do formulario.
+        ''' The toolbars in the top panel of the form's ToolStripContainers.
         ''' </summary>
         Friend Function CogeBarras(ByVal formulario As Form) As List(Of ToolStrip)
             Dim myBarras As New List(Of ToolStrip)
@@ -653,9 +653,9 @@ Namespace Recursos.Comun
         End Function
 
         ''' <summary>
-        ''' Pon ás columnas da táboa o nome exacto do DataPropertyName das columnas do grid que as
-        ''' amosan, e deixa que o grid amose só as súas columnas, así as táboas de distintas buscas
-        ''' quedan iguais e enlazan co grid.
+        ''' Gives the table's columns the exact DataPropertyName of the grid columns that show them,
+        ''' and lets the grid show only its own columns, so the tables of different searches end up
+        ''' alike and bind to the grid.
         ''' </summary>
         Public Sub FormateaDataTable(ByVal tabla As DataTable, ByVal grid As DataGridView)
             For Each myColumna As DataGridViewColumn In grid.Columns

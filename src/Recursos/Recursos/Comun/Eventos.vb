@@ -6,15 +6,15 @@ Namespace Recursos.Comun
     Public Module Eventos
 
         ''' <summary>
-        ''' KeyPress: só deixa escribir díxitos (e as teclas de control, coma o retroceso).
+        ''' KeyPress: lets only digits be typed (and the control keys, such as backspace).
         ''' </summary>
         Public Sub FiltraSoloNumeros(ByVal sender As Object, ByVal e As KeyPressEventArgs)
             If Not Char.IsDigit(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then e.Handled = True
         End Sub
 
         ''' <summary>
-        ''' DataError dun grid: no canto da excepción, avisa de que o valor non vale para a
-        ''' columna e deixa a cela en edición.
+        ''' DataError of a grid: instead of the exception, warns that the value is not valid for the
+        ''' column and leaves the cell in edit mode.
         ''' </summary>
         Public Sub DataGridViewDataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
             Dim myGrid As DataGridView = CType(sender, DataGridView)
@@ -23,7 +23,7 @@ Namespace Recursos.Comun
         End Sub
 
         ''' <summary>
-        ''' GotFocus: escolle todo o texto, para que o que se escriba substitúa o valor.
+        ''' GotFocus: selects all the text, so that what is typed replaces the value.
         ''' </summary>
         Public Sub SeleccionaTodoEnFoco(ByVal sender As Object, ByVal e As EventArgs)
             If TypeOf sender Is UpDownBase Then

@@ -4,10 +4,10 @@ Namespace Recursos.Comun.Threads
 
     ''' <summary>
     ''' Runs a select procedure in the background and shows its rows in a grid.
-    ''' Ejecuta lanza o procedemento cos parámetros de GestorParametros nun fío aparte; ao
-    ''' rematar, no fío do formulario, a táboa nova pasa a DataTable (e ao grid, se o hai), a
-    ''' etiqueta amosa rexistros e tempo, e sae FinBusqueda. Mentres busca, o botón serve para
-    ''' cancelar: unha busca cancelada deixa sen usar o seu resultado e sae FinCancelacion.
+    ''' Ejecuta runs the procedure with the parameters of GestorParametros on a separate thread; when
+    ''' it ends, on the form's thread, the new table goes to DataTable (and to the grid, if any), the
+    ''' label shows records and time, and FinBusqueda is raised. While searching, the button cancels:
+    ''' a cancelled search leaves its result unused and FinCancelacion is raised.
     ''' </summary>
     Public Class ThreadConsulta
 
@@ -29,8 +29,8 @@ Namespace Recursos.Comun.Threads
         Private myDataGridView As DataGridView
         Private myEstado As EstadoThread = EstadoThread.Libre
         ''' <summary>
-        ''' Número da busca en curso: un resultado que chega con outro número é dunha busca
-        ''' cancelada.
+        ''' Number of the search in progress: a result that arrives with another number belongs to a
+        ''' cancelled search.
         ''' </summary>
         Private myBusqueda As Integer
         Private myInicio As DateTime
@@ -44,7 +44,7 @@ Namespace Recursos.Comun.Threads
         End Sub
 
         ''' <summary>
-        ''' O grid amosa desde xa a táboa dada ao crear o fío, que é a do formulario.
+        ''' The grid shows at once the table given when the thread was created, which is the form's.
         ''' </summary>
         Public Property DataGridView As DataGridView
             Get
@@ -75,8 +75,8 @@ Namespace Recursos.Comun.Threads
         End Property
 
         ''' <summary>
-        ''' Lanza a busca. Se xa hai unha en curso, cancélaa; sen botón co que cancelar, lanza
-        ''' despois a nova cos parámetros actuais.
+        ''' Starts the search. If one is already in progress, cancels it; with no button to cancel with,
+        ''' it then starts the new one with the current parameters.
         ''' </summary>
         Public Sub Ejecuta()
             If myEstado = EstadoThread.Buscando Then
@@ -119,7 +119,7 @@ Namespace Recursos.Comun.Threads
             Try
                 myFormulario.BeginInvoke(New Action(Sub() FinConsulta(iBusqueda, myTabla, myExcepcion)))
             Catch ex As InvalidOperationException
-                ' O formulario xa se pechou: non hai onde amosar o resultado.
+                ' The form has already closed: there is nowhere to show the result.
             End Try
         End Sub
 
