@@ -43,21 +43,17 @@ Public Class DatosPlantillasAccionForm
     End Sub
 
     Private Sub uxToolStripButtonModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxToolStripButtonModificar.Click
+        Dim bModulos As Boolean = uxTabControl.SelectedTab Is uxTabPageModulos
         Dim myDataRow As DataRow
         Try
-            If uxTabControl.SelectedTab Is uxTabPageModulos Then
-                myDataRow = CogeRegistroActual(uxDataGridViewModulos)
-                If myDataRow Is Nothing Then
-                    MsgBox("Seleccione un rexistro.", MsgBoxStyle.Information, "Modificación")
-                    Exit Sub
-                End If
+            myDataRow = CogeRegistroActual(If(bModulos, uxDataGridViewModulos, uxDataGridViewSectores))
+            If myDataRow Is Nothing Then
+                MsgBox("Seleccione un rexistro.", MsgBoxStyle.Information, "Modificación")
+                Exit Sub
+            End If
+            If bModulos Then
                 AbreFormulario(New ModulosAlfabetizacionModiForm With {.Id = CInt(myDataRow("IdModuloAlfabetizacion"))})
             Else
-                myDataRow = CogeRegistroActual(uxDataGridViewSectores)
-                If myDataRow Is Nothing Then
-                    MsgBox("Seleccione un rexistro.", MsgBoxStyle.Information, "Modificación")
-                    Exit Sub
-                End If
                 AbreFormulario(New SectoresPlanesForcemModiForm With {.Id = CInt(myDataRow("IdSectorPlanForcem"))})
             End If
         Catch ex As Exception
@@ -83,7 +79,7 @@ Public Class DatosPlantillasAccionForm
         Dim bModulos As Boolean = uxTabControl.SelectedTab Is uxTabPageModulos
         Dim myDataRow As DataRow
         Try
-            myDataRow = CogeRegistroActual(IIf(bModulos, uxDataGridViewModulos, uxDataGridViewSectores))
+            myDataRow = CogeRegistroActual(If(bModulos, uxDataGridViewModulos, uxDataGridViewSectores))
             If myDataRow Is Nothing Then
                 MsgBox("Seleccione un rexistro.", MsgBoxStyle.Information, "Modificación")
                 Exit Sub
@@ -143,11 +139,8 @@ Public Class DatosPlantillasAccionForm
     End Sub
 
     Private Sub ActualizaContador()
-        If uxTabControl.SelectedTab Is uxTabPageModulos Then
-            uxToolStripStatusLabelRegistros.Text = "Mostrando " & myDataTableModulos.Rows.Count & " rexistro(s)"
-        Else
-            uxToolStripStatusLabelRegistros.Text = "Mostrando " & myDataTableSectores.Rows.Count & " rexistro(s)"
-        End If
+        Dim myDataTable As DataTable = If(uxTabControl.SelectedTab Is uxTabPageModulos, myDataTableModulos, myDataTableSectores)
+        uxToolStripStatusLabelRegistros.Text = "Mostrando " & myDataTable.Rows.Count & " rexistro(s)"
     End Sub
 
 #End Region 'Methods

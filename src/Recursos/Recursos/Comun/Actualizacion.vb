@@ -11,6 +11,7 @@ Namespace Recursos.Comun.Actualizacion
     ''' </summary>
     Public Class ModuloInfo
         Private myFileInfo As IO.FileInfo
+        Private myFileVersionInfo As FileVersionInfo
 
         Public Sub New(ByVal rutaArchivo As String)
             myFileInfo = New IO.FileInfo(rutaArchivo)
@@ -34,9 +35,13 @@ Namespace Recursos.Comun.Actualizacion
             End Get
         End Property
 
+        ''' <summary>
+        ''' Read from the file the first time it is asked for.
+        ''' </summary>
         Public ReadOnly Property FileVersionInfo As FileVersionInfo
             Get
-                Return FileVersionInfo.GetVersionInfo(myFileInfo.FullName)
+                If myFileVersionInfo Is Nothing Then myFileVersionInfo = FileVersionInfo.GetVersionInfo(myFileInfo.FullName)
+                Return myFileVersionInfo
             End Get
         End Property
     End Class

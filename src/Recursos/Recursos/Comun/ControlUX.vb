@@ -572,9 +572,10 @@ Namespace Recursos.Comun
         Public Sub InicializaFormulario(ByVal formulario As Form)
             Dim myParametros As New Datos.GestorParametros
             Dim myOperaciones As New Dictionary(Of String, Boolean)
+            Dim myBarras As List(Of ToolStrip) = CogeBarras(formulario)
 
             CargaIconos(formulario)
-            For Each myToolStrip As ToolStrip In CogeBarras(formulario)
+            For Each myToolStrip As ToolStrip In myBarras
                 For Each myItem As ToolStripItem In myToolStrip.Items
                     If TypeOf myItem Is ToolStripButton AndAlso myItem.DisplayStyle = ToolStripItemDisplayStyle.Image Then
                         myItem.Image = CType(GLOBAL_ResourceManager.GetObject(myItem.Text), Image)
@@ -591,7 +592,7 @@ Namespace Recursos.Comun
             Next
             If myOperaciones.Count = 0 Then Exit Sub
 
-            For Each myToolStrip As ToolStrip In CogeBarras(formulario)
+            For Each myToolStrip As ToolStrip In myBarras
                 AplicaOperacion(myToolStrip.Name, myToolStrip, myOperaciones)
                 For Each myItem As ToolStripItem In myToolStrip.Items
                     If TypeOf myItem Is ToolStripButton Then AplicaOperacion(myItem.Name, myItem, myOperaciones)
@@ -600,16 +601,21 @@ Namespace Recursos.Comun
             For Each myControl As Control In formulario.Controls
                 If TypeOf myControl Is ToolStripContainer Then
                     For Each myTab As Control In CType(myControl, ToolStripContainer).ContentPanel.Controls
-                        If TypeOf myTab Is TabControl Then
-                            For Each myTabPage As TabPage In New ArrayList(CType(myTab, TabControl).TabPages)
-                                If Not myOperaciones.ContainsKey(myTabPage.Name) Then
-                                    CType(myTab, TabControl).TabPages.Remove(myTabPage)
-                                ElseIf myOperaciones(myTabPage.Name) Then
-                                    myTabPage.Enabled = False
-                                End If
-                            Next
-                        End If
+                        If TypeOf myTab Is TabControl Then AplicaOperacion(CType(myTab, TabControl), myOperaciones)
                     Next
+                End If
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' Like the one for toolbars, but a tab page cannot be hidden: it is removed.
+        ''' </summary>
+        Private Sub AplicaOperacion(ByVal tab As TabControl, ByVal operaciones As Dictionary(Of String, Boolean))
+            For Each myTabPage As TabPage In New ArrayList(tab.TabPages)
+                If operaciones.ContainsKey(myTabPage.Name) Then
+                    AplicaOperacion(myTabPage.Name, myTabPage, operaciones)
+                Else
+                    tab.TabPages.Remove(myTabPage)
                 End If
             Next
         End Sub

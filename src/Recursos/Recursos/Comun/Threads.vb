@@ -108,11 +108,7 @@ Namespace Recursos.Comun.Threads
             Dim myTabla As DataTable = Nothing
             Dim myExcepcion As Exception = Nothing
             Try
-                If parametros Is Nothing Then
-                    myTabla = Datos.Select(myProcedimiento)
-                Else
-                    myTabla = Datos.Select(myProcedimiento, parametros)
-                End If
+                myTabla = Datos.Select(myProcedimiento, If(parametros, New Datos.GestorParametros))
             Catch ex As Exception
                 myExcepcion = ex
             End Try
