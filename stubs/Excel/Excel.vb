@@ -2,37 +2,25 @@
 ' CreateObject("Excel.Application") (Recursos.Comun.Office.ExportaAExcel), which on this VB runtime
 ' finds the class below by its ProgId in any .dll of the program's folder. It has only the members
 ' the export calls, and writes each sheet (values, merged ranges, fonts, colours, alignment, widths)
-' to an HTML file that the user can open: in the user's documents as <sheet name>.html when Excel
-' is made visible, or where the book is saved.
+' to an HTML file: in the user's documents as <sheet name>.html when Excel is made visible, or where
+' the book is saved.
 Imports System.IO
 Imports System.Runtime.InteropServices
 Imports System.Xml.Linq
 
 <ProgId("Excel.Application")>
 Public Class Aplicacion
-    Private myVisible As Boolean
-
     Public ReadOnly Property Workbooks As New Libros
 
-    ' Showing Excel shows its books: each sheet is written out and opened
-    Public Property Visible As Boolean
-        Get
-            Return myVisible
-        End Get
+    ' Showing Excel shows its books: each sheet is written out
+    Public WriteOnly Property Visible As Boolean
         Set(ByVal value As Boolean)
-            If value AndAlso Not myVisible Then
-                For Each libro As Libro In Workbooks.Lista
-                    Dim ruta As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), libro.ActiveSheet.Name & ".html")
-                    libro.ActiveSheet.Escribe(ruta)
-                    Console.WriteLine("Excel: folla gardada en " & ruta)
-                    Try
-                        Process.Start(ruta)
-                    Catch ex As Exception
-                        ' No program to open it with: the file stays for the user
-                    End Try
-                Next
-            End If
-            myVisible = value
+            If Not value Then Return
+            For Each libro As Libro In Workbooks.Lista
+                Dim ruta As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), libro.ActiveSheet.Name & ".html")
+                libro.ActiveSheet.Escribe(ruta)
+                Console.WriteLine("Excel: folla gardada en " & ruta)
+            Next
         End Set
     End Property
 
@@ -60,21 +48,16 @@ Public Class Libro
 End Class
 
 Public Class Folla
-    ' Excel's default palette (ColorIndex 1 to 56)
-    Private Shared ReadOnly Paleta() As String = {
-        "000000", "FFFFFF", "FF0000", "00FF00", "0000FF", "FFFF00", "FF00FF", "00FFFF",
-        "800000", "008000", "000080", "808000", "800080", "008080", "C0C0C0", "808080",
-        "9999FF", "993366", "FFFFCC", "CCFFFF", "660066", "FF8080", "0066CC", "CCCCFF",
-        "000080", "FF00FF", "FFFF00", "00FFFF", "800080", "800000", "008080", "0000FF",
-        "00CCFF", "CCFFFF", "CCFFCC", "FFFF99", "99CCFF", "FF99CC", "CC99FF", "FFCC99",
-        "3366FF", "33CCCC", "99CC00", "FFCC00", "FF9900", "FF6600", "666699", "969696",
-        "003366", "339966", "003300", "333300", "993300", "993366", "333399", "333333"}
+    ' The colours of Excel's default palette (ColorIndex) that the export uses
+    Private Shared ReadOnly Paleta As New Dictionary(Of Integer, String) From {
+        {1, "000000"}, {2, "FFFFFF"}, {5, "0000FF"}, {6, "FFFF00"}, {11, "000080"},
+        {34, "CCFFFF"}, {36, "FFFF99"}, {37, "99CCFF"}, {45, "FF9900"}}
 
     Friend ReadOnly Celas As New Dictionary(Of (Integer, Integer), Cela)
     Friend ReadOnly Combinadas As New List(Of Rango)
     Friend ReadOnly Anchos As New Dictionary(Of Integer, Double)
 
-    Public Property Name As String = "Folla1"
+    Public Property Name As String
 
     Public ReadOnly Property Cells(ByVal fila As Integer, ByVal columna As Integer) As Rango
         Get
@@ -96,7 +79,7 @@ Public Class Folla
     End Function
 
     Private Shared Function Cor(ByVal indice As Integer) As String
-        Return If(indice >= 1 AndAlso indice <= 56, "#" & Paleta(indice - 1), Nothing)
+        Return If(Paleta.ContainsKey(indice), "#" & Paleta(indice), Nothing)
     End Function
 
     ' The sheet as one table, from A1 to the last cell used; each cell's address is its title
@@ -132,7 +115,6 @@ Public Class Folla
                 Select Case cela.Aliñacion
                     Case -4108 : estilo.Add("text-align:center")
                     Case -4152 : estilo.Add("text-align:right")
-                    Case -4131 : estilo.Add("text-align:left")
                 End Select
                 estilo.Add(If(cela.Axustar, "white-space:normal", "white-space:nowrap"))
                 td.Add(New XAttribute("style", String.Join(";", estilo)), cela.Texto)

@@ -1,9 +1,9 @@
 ' SQL Server stand-in.
 ' SQL Server cannot be had here, so this small console program stands in for it. It listens on
 ' 127.0.0.1, speaks the part of TDS that System.Data.SqlClient uses (pre-login without TLS, login,
-' RPC calls of stored procedures, SQL batches, attention) and runs each stored-procedure call as
-' the PostgreSQL function of the same name, lower-cased, with named arguments, in the database
-' named in the login:   SELECT * FROM x(name1 => $1, name2 => $2, ...)
+' RPC calls of stored procedures, attention; other requests, such as SQL batches, get an error) and
+' runs each stored-procedure call as the PostgreSQL function of the same name, lower-cased, with
+' named arguments, in the database named in the login:   SELECT * FROM x(name1 => $1, name2 => $2, ...)
 ' Every value goes to PostgreSQL as untyped text, so the function's signature decides its type.
 ' Rows come back as one result set; when the call has output parameters they are filled from the
 ' first row instead (by column name); a PostgreSQL error becomes SQL Server error 50000, class 16.
@@ -32,7 +32,6 @@ Module Program
         Dim port = Integer.Parse(If(args.Length > 0, args(0), Setting("port", "1433")))
         PgBase = Setting("postgres", "Host=/var/run/postgresql;Username=postgres")
         Verbose = Setting("verbose", "false").Equals("true", StringComparison.OrdinalIgnoreCase)
-        Encoding.RegisterProvider(CodePagesEncodingProvider.Instance)
         Dim listener As New TcpListener(IPAddress.Loopback, port)
         listener.Start()
         Console.WriteLine($"SQL Server stand-in listening on 127.0.0.1:{port}")
@@ -97,14 +96,10 @@ Class Session
                     Case 18 : w.Prelogin()
                     Case 16 : Login(msg, w)
                     Case 3 : Rpc(msg, w)
-                    Case 1
-                        Dim skip = BitConverter.ToInt32(msg, 0) ' ALL_HEADERS
-                        Console.Error.WriteLine("stand-in: SQL batch answered with no rows: " & Encoding.Unicode.GetString(msg, skip, msg.Length - skip))
-                        w.Done(&HFD, 0, 0, 0)
                     Case 6 : w.Done(&HFD, &H20, 0, 0) ' attention: acknowledge
                     Case Else
                         Console.Error.WriteLine($"stand-in: request of type {type} is not supported")
-                        w.ErrorToken(50000, 16, $"The SQL Server stand-in does not support requests of type {type} (e.g. transactions).", "")
+                        w.ErrorToken(50000, 16, $"The SQL Server stand-in does not support requests of type {type} (e.g. SQL batches, transactions).", "")
                         w.Done(&HFD, 2, 0, 0)
                 End Select
                 Send(w.ToArray())
@@ -256,11 +251,10 @@ Class Session
             For Each p In outs
                 Dim i = cols.FindIndex(Function(c) c.Equals(p.PgName, StringComparison.OrdinalIgnoreCase))
                 Dim value = If(i < 0, p.Value, If(rows.Count > 0, rows(0)(i), Nothing))
-                Dim t = p.Type.ForOutput()
                 o.Write(CByte(&HAC)) : o.Write(CUShort(pars.IndexOf(p))) : o.BVarChar(p.Name) ' RETURNVALUE
                 o.Write(CByte(1)) : o.Write(0UI) : o.Write(CUShort(1)) ' output parameter, user type, flags
-                t.WriteInfo(o)
-                t.WriteValue(o, value)
+                p.Type.WriteInfo(o)
+                p.Type.WriteValue(o, value)
             Next
             o.Done(&HFE, more, &HE0, 0) ' DONEPROC
             w.Write(o.ToArray())
