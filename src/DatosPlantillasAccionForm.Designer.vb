@@ -95,7 +95,7 @@ Partial Class DatosPlantillasAccionForm
         '
         Me.uxToolStripStatusLabelRegistros.Name = "uxToolStripStatusLabelRegistros"
         Me.uxToolStripStatusLabelRegistros.Spring = True
-        Me.uxToolStripStatusLabelRegistros.Text = "Mostrando 0 rexistro(s)"
+        Me.uxToolStripStatusLabelRegistros.Text = "Mostrando 0 registro(s)"
         Me.uxToolStripStatusLabelRegistros.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'uxTabControl

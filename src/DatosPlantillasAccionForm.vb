@@ -13,8 +13,10 @@ Public Class DatosPlantillasAccionForm
 
     Private myDataTableModulos As New DataTable
     Private myDataTableSectores As New DataTable
+    ' Whether the user is granted the prices button (InicializaFormulario hides it otherwise).
+    Private bPreciosPermitido As Boolean
 
-#End Region 'Declarations
+#End Region 'Declaracions
 
 #Region " Eventos "
 
@@ -22,6 +24,7 @@ Public Class DatosPlantillasAccionForm
         Try
             Cursor = Cursors.AppStarting
             InicializaFormulario(Me)
+            bPreciosPermitido = uxToolStripButtonPrecios.Available
             Carga()
             Cursor = Cursors.Default
         Catch ex As Exception
@@ -105,7 +108,7 @@ Public Class DatosPlantillasAccionForm
 
     Private Sub uxTabControl_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxTabControl.SelectedIndexChanged
         ' Only the modules have prices per year.
-        uxToolStripButtonPrecios.Visible = uxTabControl.SelectedTab Is uxTabPageModulos
+        uxToolStripButtonPrecios.Visible = bPreciosPermitido AndAlso uxTabControl.SelectedTab Is uxTabPageModulos
         ActualizaContador()
     End Sub
 
@@ -120,7 +123,7 @@ Public Class DatosPlantillasAccionForm
         End Try
     End Sub
 
-#End Region 'Events
+#End Region 'Eventos
 
 #Region " Métodos "
 
@@ -140,9 +143,9 @@ Public Class DatosPlantillasAccionForm
 
     Private Sub ActualizaContador()
         Dim myDataTable As DataTable = If(uxTabControl.SelectedTab Is uxTabPageModulos, myDataTableModulos, myDataTableSectores)
-        uxToolStripStatusLabelRegistros.Text = "Mostrando " & myDataTable.Rows.Count & " rexistro(s)"
+        uxToolStripStatusLabelRegistros.Text = "Mostrando " & myDataTable.Rows.Count & " registro(s)"
     End Sub
 
-#End Region 'Methods
+#End Region 'Métodos
 
 End Class

@@ -588,10 +588,12 @@ Public Class ParrillasForm
 
             For Each row In uxDataGridView.Rows
                 ' A Restricciones value above zero marks a grid that has at least one template
-                ' with usage restrictions, matching the red legend label. Rows are only ever set
-                ' to red here, never back to the default colour.
+                ' with usage restrictions, matching the red legend label; the others get the
+                ' default colour back.
                 If CInt(row.Cells("uxColumnRestricciones").Value) > 0 Then
                     row.DefaultCellStyle.ForeColor = Color.Red
+                Else
+                    row.DefaultCellStyle.ForeColor = Color.Empty
                 End If
             Next row
         Catch ex As Exception
@@ -607,9 +609,12 @@ Public Class ParrillasForm
 #Region "Emiquetado de elementos GUI"
     ''' <summary>
     ''' The counter reads myDataTable, so it follows whichever table the last search returned.
+    ''' It runs after a save and a delete, which rebuild the grid's rows, so the marking is
+    ''' painted again.
     ''' </summary>
     Public Overrides Sub ActualizaContador()
         uxToolStripStatusLabelRegistros.Text = "Amosando " & myDataTable.Rows.Count & " registro(s)"
+        PintaGrid()
     End Sub
 
     Private Sub TabControlClickElemento(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -476,9 +476,8 @@ Public Class PrincipalForm
         iPos = sRutaFondoPantalla.LastIndexOfAny({"\"c, IO.Path.DirectorySeparatorChar})
         sCarpetaFondo = sRutaFondoPantalla.Substring(0, iPos)
 
-        ' This is a plain string comparison. The folder must equal GLOBAL_Ruta & "\Fondos"
-        ' exactly, so a different casing or path form is rejected.
-        If sCarpetaFondo <> sDirectorioInicial Then
+        ' The folder must equal GLOBAL_Ruta & "\Fondos", whichever separator the dialog used.
+        If sCarpetaFondo.Replace("\"c, IO.Path.DirectorySeparatorChar) <> sDirectorioInicial.Replace("\"c, IO.Path.DirectorySeparatorChar) Then
             MsgBox("Só pode escoller unha das imaxes predeterminadas da aplicación.", MsgBoxStyle.Information, "Atención")
             Exit Sub
         End If

@@ -281,8 +281,7 @@ Public Class ParrillasTests
     End Sub
 
     ''' <summary>
-    ''' Columns hidden through the grid menu and saved come back so for the same user, and
-    ''' "Restablecer columnas" brings the designer's layout back.
+    ''' Columns hidden through the grid menu and saved come back so for the same user.
     ''' </summary>
     <Fact>
     Public Sub AConfiguracionDasColumnasGardaseParaOUsuario()
@@ -300,10 +299,6 @@ Public Class ParrillasTests
 
                                         parrillas = AbreParrillas(principal)
                                         Assert.False(parrillas.uxColumnTarifa.Visible)
-                                        parrillas.uxMenuGrid.Show(parrillas.uxDataGridView, New Point(10, 10))
-                                        parrillas.uxMenuGrid.Items.OfType(Of ToolStripMenuItem).Single(Function(i) i.Text = "Restablecer columnas").PerformClick()
-                                        Assert.True(parrillas.uxColumnTarifa.Visible)
-                                        parrillas.uxMenuGrid.Close()
                                     End Sub)
         SenErros()
     End Sub

@@ -52,7 +52,7 @@ Public Class PlantillasTests
                                         Dim datos As DatosPlantillasAccionForm = AbreDatos(principal)
                                         Dim grid As DataGridView = datos.uxDataGridViewModulos
                                         Assert.Equal({"Iniciación á informática", "Medio ambiente no traballo"}, Columna(grid, "uxColumnNombreModulo"))
-                                        Assert.Equal("Mostrando 2 rexistro(s)", datos.uxToolStripStatusLabelRegistros.Text)
+                                        Assert.Equal("Mostrando 2 registro(s)", datos.uxToolStripStatusLabelRegistros.Text)
 
                                         ' New: the next number is offered, the combos are loaded, the total follows the hours.
                                         datos.uxToolStripButtonNuevo.PerformClick()

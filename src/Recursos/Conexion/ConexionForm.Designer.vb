@@ -23,6 +23,7 @@ Namespace Conexion
             Me.uxDataGridViewConexiones = New System.Windows.Forms.DataGridView()
             Me.uxLabelConexionActual = New System.Windows.Forms.Label()
             Me.uxComboBoxConexionActual = New System.Windows.Forms.ComboBox()
+            Me.uxButtonEngadir = New System.Windows.Forms.Button()
             Me.uxButtonAceptar = New System.Windows.Forms.Button()
             Me.uxButtonCancelar = New System.Windows.Forms.Button()
             CType(Me.uxDataGridViewConexiones, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -59,12 +60,20 @@ Namespace Conexion
             Me.uxComboBoxConexionActual.Size = New System.Drawing.Size(328, 21)
             Me.uxComboBoxConexionActual.TabIndex = 1
             '
+            'uxButtonEngadir
+            '
+            Me.uxButtonEngadir.Location = New System.Drawing.Point(12, 228)
+            Me.uxButtonEngadir.Name = "uxButtonEngadir"
+            Me.uxButtonEngadir.Size = New System.Drawing.Size(75, 23)
+            Me.uxButtonEngadir.TabIndex = 2
+            Me.uxButtonEngadir.Text = "Engadir"
+            '
             'uxButtonAceptar
             '
             Me.uxButtonAceptar.Location = New System.Drawing.Point(292, 228)
             Me.uxButtonAceptar.Name = "uxButtonAceptar"
             Me.uxButtonAceptar.Size = New System.Drawing.Size(75, 23)
-            Me.uxButtonAceptar.TabIndex = 2
+            Me.uxButtonAceptar.TabIndex = 3
             Me.uxButtonAceptar.Text = "Aceptar"
             '
             'uxButtonCancelar
@@ -73,7 +82,7 @@ Namespace Conexion
             Me.uxButtonCancelar.Location = New System.Drawing.Point(373, 228)
             Me.uxButtonCancelar.Name = "uxButtonCancelar"
             Me.uxButtonCancelar.Size = New System.Drawing.Size(75, 23)
-            Me.uxButtonCancelar.TabIndex = 3
+            Me.uxButtonCancelar.TabIndex = 4
             Me.uxButtonCancelar.Text = "Cancelar"
             '
             'ConexionForm
@@ -84,6 +93,7 @@ Namespace Conexion
             Me.Controls.Add(Me.uxDataGridViewConexiones)
             Me.Controls.Add(Me.uxLabelConexionActual)
             Me.Controls.Add(Me.uxComboBoxConexionActual)
+            Me.Controls.Add(Me.uxButtonEngadir)
             Me.Controls.Add(Me.uxButtonAceptar)
             Me.Controls.Add(Me.uxButtonCancelar)
             Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
@@ -102,6 +112,7 @@ Namespace Conexion
         Friend WithEvents uxDataGridViewConexiones As System.Windows.Forms.DataGridView
         Friend WithEvents uxLabelConexionActual As System.Windows.Forms.Label
         Friend WithEvents uxComboBoxConexionActual As System.Windows.Forms.ComboBox
+        Friend WithEvents uxButtonEngadir As System.Windows.Forms.Button
         Friend WithEvents uxButtonAceptar As System.Windows.Forms.Button
         Friend WithEvents uxButtonCancelar As System.Windows.Forms.Button
     End Class

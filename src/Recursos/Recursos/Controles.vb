@@ -58,9 +58,6 @@ Namespace Recursos
                     AndAlso Not Text.Remove(SelectionStart, SelectionLength).Contains(sSeparador) Then
                     ' Either of the two separators is written as the culture's separator.
                     SelectedText = sSeparador
-                ElseIf e.KeyChar = "-"c AndAlso ValorMinimo < 0 AndAlso SelectionStart = 0 AndAlso Not Text.Contains("-") Then
-                    MyBase.OnKeyPress(e)
-                    Exit Sub
                 End If
                 e.Handled = True
             End If
@@ -89,7 +86,7 @@ Namespace Recursos
 
     ''' <summary>
     ''' Combo that changes to ColorFoco while it has the focus and fills itself: with the rows of
-    ''' CustomTable (UsarCustomTable), with Si/Non of values 1/0 (CargarConSiNo) or, when created,
+    ''' CustomTable (UsarCustomTable), with Non/Si of values 0/1 (CargarConSiNo) or, when created,
     ''' with the procedure ProcSelect, showing MiembroMostrar and valued by MiembroValor
     ''' (AutoCargarDatos). UsarComboEscribe completes what is typed from the list's items.
     ''' </summary>
@@ -143,8 +140,8 @@ Namespace Recursos
                 myCargarConSiNo = value
                 If value Then
                     mySiNo = New Datos.DataTableManual("Valor", "Nombre")
-                    mySiNo.Inserta(1, "Si")
                     mySiNo.Inserta(0, "Non")
+                    mySiNo.Inserta(1, "Si")
                     DisplayMember = mySiNo.NombreColumnaMostrar
                     ValueMember = mySiNo.NombreColumnaValor
                     DataSource = mySiNo.DataTable
@@ -209,8 +206,8 @@ Namespace Recursos
     ''' The context menu of a grid: column settings saved per user.
     ''' When it opens it adds to the designer's options, with IntegrarMenuAcciones, the buttons of the
     ''' form's toolbars that carry their action's EventHandler in the Tag; then the list of columns
-    ''' to show or hide them, saving that configuration for the user, and going back to the original
-    ''' one. The saved configuration is applied when the grid is created.
+    ''' to show or hide them and saving that configuration for the user. The saved configuration is
+    ''' applied when the grid is created.
     ''' </summary>
     Public Class MenuGrid
         Inherits ContextMenuStrip
@@ -220,7 +217,6 @@ Namespace Recursos
         ''' The options this menu adds, rebuilt every time it opens.
         ''' </summary>
         Private myOpciones As New List(Of ToolStripItem)
-        Private myConfiguracionOriginal As String
 
         Public Sub New(ByVal container As IContainer)
             MyBase.New(container)
@@ -242,7 +238,6 @@ Namespace Recursos
         Private Sub Grid_HandleCreated(ByVal sender As Object, ByVal e As EventArgs)
             Dim myDataTable As DataTable
             RemoveHandler myGrid.HandleCreated, AddressOf Grid_HandleCreated
-            myConfiguracionOriginal = CogeConfiguracion()
             If String.IsNullOrEmpty(GLOBAL_NombreProcMenuGridSelect) Then Exit Sub
             Try
                 myDataTable = Datos.Select(GLOBAL_NombreProcMenuGridSelect, CreaParametros())
@@ -324,7 +319,6 @@ Namespace Recursos
             Next
             myOpciones.Add(myColumnas)
             myOpciones.Add(New ToolStripMenuItem("Gardar configuración das columnas", Nothing, AddressOf GardaConfiguracion))
-            myOpciones.Add(New ToolStripMenuItem("Restablecer columnas", Nothing, Sub() AplicaConfiguracion(myConfiguracionOriginal)))
             Items.AddRange(myOpciones.ToArray())
 
             e.Cancel = False

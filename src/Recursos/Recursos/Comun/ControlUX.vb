@@ -153,6 +153,7 @@ Namespace Recursos.Comun
 
             Private myToolTipColeccion As New List(Of ToolTipRow)
             Private myToolTip As ToolTip
+            Private WithEvents myBotonSalir As Button
 
             Public Event FinGuardado(ByVal sender As Object, ByVal e As EventArgs)
 
@@ -164,7 +165,19 @@ Namespace Recursos.Comun
             Public Property NombreIdRegistro As String
             Public Property Id As Integer
             Public Property ModoVer As Boolean
+
+            ''' <summary>
+            ''' The button (and Escape) that closes the form, in every mode.
+            ''' </summary>
             Public Property BotonSalir As Button
+                Get
+                    Return myBotonSalir
+                End Get
+                Set(ByVal value As Button)
+                    myBotonSalir = value
+                    CancelButton = value
+                End Set
+            End Property
 
             <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
             Public ReadOnly Property ToolTipColeccion As List(Of ToolTipRow)
@@ -186,6 +199,10 @@ Namespace Recursos.Comun
                     Next
                 End If
                 If ModoVer Then BloqueaControles(Controls)
+            End Sub
+
+            Private Sub myBotonSalir_Click(ByVal sender As Object, ByVal e As EventArgs) Handles myBotonSalir.Click
+                Close()
             End Sub
 
             Private Sub BloqueaControles(ByVal controles As Control.ControlCollection)
@@ -550,10 +567,6 @@ Namespace Recursos.Comun
                 With CType(ctrl, NumericUpDown)
                     If bNulo Then .Value = .Minimum Else .Value = CDec(valor)
                 End With
-            ElseIf TypeOf ctrl Is DateTimePicker Then
-                If Not bNulo Then CType(ctrl, DateTimePicker).Value = CDate(valor)
-            ElseIf TypeOf ctrl Is CheckBox Then
-                CType(ctrl, CheckBox).Checked = Not bNulo AndAlso CBool(valor)
             ElseIf bNulo Then
                 ctrl.Text = ""
             Else
@@ -611,6 +624,7 @@ Namespace Recursos.Comun
         ''' Like the one for toolbars, but a tab page cannot be hidden: it is removed.
         ''' </summary>
         Private Sub AplicaOperacion(ByVal tab As TabControl, ByVal operaciones As Dictionary(Of String, Boolean))
+            Dim mySeleccionada As TabPage = tab.SelectedTab
             For Each myTabPage As TabPage In New ArrayList(tab.TabPages)
                 If operaciones.ContainsKey(myTabPage.Name) Then
                     AplicaOperacion(myTabPage.Name, myTabPage, operaciones)
@@ -618,6 +632,11 @@ Namespace Recursos.Comun
                     tab.TabPages.Remove(myTabPage)
                 End If
             Next
+            ' Mono leaves hidden the page that takes the place of a removed selected one.
+            If tab.TabCount > 0 AndAlso Not tab.TabPages.Contains(mySeleccionada) Then
+                tab.SelectedIndex = -1
+                tab.SelectedIndex = 0
+            End If
         End Sub
 
         Private Sub AplicaOperacion(ByVal nombre As String, ByVal elemento As Object, ByVal operaciones As Dictionary(Of String, Boolean))

@@ -8,14 +8,12 @@ Namespace Recursos.Comun
     Public Module Datos
 
         ''' <summary>
-        ''' Parameters of a stored procedure call, by name. A name without "@" gets one, and Nothing is
-        ''' sent as NULL.
+        ''' Parameters of a stored procedure call, by name ("@Nombre"); Nothing is sent as NULL.
         ''' </summary>
         Public Class GestorParametros
             Private myParametros As New List(Of KeyValuePair(Of String, Object))
 
             Public Sub Add(ByVal nombre As String, ByVal valor As Object)
-                If Not nombre.StartsWith("@") Then nombre = "@" & nombre
                 If valor Is Nothing Then valor = DBNull.Value
                 myParametros.Add(New KeyValuePair(Of String, Object)(nombre, valor))
             End Sub

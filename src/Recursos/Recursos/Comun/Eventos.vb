@@ -14,11 +14,18 @@ Namespace Recursos.Comun
 
         ''' <summary>
         ''' DataError of a grid: instead of the exception, warns that the value is not valid for the
-        ''' column and leaves the cell in edit mode.
+        ''' column and leaves the cell in edit mode. In a combo column the item chosen in the
+        ''' editing combo is stored (Mono parses its text, not its value, into the cell).
         ''' </summary>
         Public Sub DataGridViewDataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
             Dim myGrid As DataGridView = CType(sender, DataGridView)
+            Dim myCombo As ComboBox = TryCast(myGrid.EditingControl, ComboBox)
             e.ThrowException = False
+            If myCombo IsNot Nothing AndAlso TypeOf myGrid.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
+                myGrid.CancelEdit()
+                myGrid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = myCombo.SelectedValue
+                Exit Sub
+            End If
             MsgBox("O valor non é válido para a columna """ & myGrid.Columns(e.ColumnIndex).HeaderText & """.", MsgBoxStyle.Exclamation, "Atención")
         End Sub
 

@@ -9,12 +9,12 @@ Namespace Recursos.Comun
     Public Module Office
 
         ' The sheet's layout: headers in row 4 from column 2, data below them
-        Private Const FILA_CABECERA As Integer = 4
-        Private Const COLUMNA_INICIAL As Integer = 2
+        Private Const iFilaCabecera As Integer = 4
+        Private Const iColumnaInicial As Integer = 2
 
         ' Excel constants (XlDeleteShiftDirection, XlUnderlineStyle)
-        Private Const xlToLeft As Integer = -4159
-        Private Const xlUnderlineStyleSingle As Integer = 2
+        Private Const iXlToLeft As Integer = -4159
+        Private Const iXlUnderlineStyleSingle As Integer = 2
 
         ''' <summary>
         ''' What is done to one range of the sheet after the data are written. Empty texts, zero sizes,
@@ -146,23 +146,23 @@ Namespace Recursos.Comun
 
             hoja.Name = nombre
             If texto <> "" Then
-                hoja.Cells(1, COLUMNA_INICIAL).Value = texto
-                hoja.Cells(1, COLUMNA_INICIAL).Font.Bold = True
+                hoja.Cells(1, iColumnaInicial).Value = texto
+                hoja.Cells(1, iColumnaInicial).Font.Bold = True
             End If
 
             For f As Integer = 0 To datos.GetUpperBound(0)
                 For c As Integer = 0 To datos.GetUpperBound(1)
-                    hoja.Cells(FILA_CABECERA + f, COLUMNA_INICIAL + c).Value = datos(f, c)
+                    hoja.Cells(iFilaCabecera + f, iColumnaInicial + c).Value = datos(f, c)
                 Next
             Next
-            hoja.Range(hoja.Cells(FILA_CABECERA, COLUMNA_INICIAL), hoja.Cells(FILA_CABECERA, COLUMNA_INICIAL + datos.GetUpperBound(1))).Font.Bold = True
+            hoja.Range(hoja.Cells(iFilaCabecera, iColumnaInicial), hoja.Cells(iFilaCabecera, iColumnaInicial + datos.GetUpperBound(1))).Font.Bold = True
             ' Fitted to the data before the ranges, so that a width given by a range stays
             hoja.Columns.AutoFit()
 
             For Each info As InfoRangoExcel In rangos
                 rango = hoja.Range(hoja.Cells(info.Fila1, info.Columna1), hoja.Cells(info.Fila2, info.Columna2))
                 If info.Eliminar Then
-                    rango.Delete(xlToLeft)
+                    rango.Delete(iXlToLeft)
                     Continue For
                 End If
                 If info.Valor IsNot Nothing Then hoja.Cells(info.Fila1, info.Columna1).Value = info.Valor
@@ -171,7 +171,7 @@ Namespace Recursos.Comun
                 If info.Tamano <> 0 Then rango.Font.Size = info.Tamano
                 If info.Negrita Then rango.Font.Bold = True
                 If info.Cursiva Then rango.Font.Italic = True
-                If info.Subrayado Then rango.Font.Underline = xlUnderlineStyleSingle
+                If info.Subrayado Then rango.Font.Underline = iXlUnderlineStyleSingle
                 If info.ColorTexto <> InfoRangoExcel.ColorExcel.NONE Then rango.Font.ColorIndex = CInt(info.ColorTexto)
                 If info.ColorFondo <> InfoRangoExcel.ColorExcel.NONE Then rango.Interior.ColorIndex = CInt(info.ColorFondo)
                 If info.Alineacion <> InfoRangoExcel.AlineacionHorizontalExcel.NONE Then rango.HorizontalAlignment = CInt(info.Alineacion)
