@@ -11,9 +11,11 @@ Public Class ActualizacionTests
     Private Const sAvisoOpcional As String = "Existen actualizaciones opcionales para el programa."
     Private ReadOnly bProceso As Boolean = Environment.GetEnvironmentVariable("SPPF_PROCESO") = "1"
 
+    ''' <summary>With the service answering (through the program's proxy) and every module up to date.</summary>
     <Fact>
     Public Sub LoginConModulosAoDiaNonAvisa()
         Prepara(True)
+        Assert.Equal("Hello World", New com.zalmevia.distribucion.GalvaraDistribucionSrv().HelloWorld())
         Entra("control", "control", Sub(principal)
                                         Espera(Function() False, 1)
                                         Assert.NotEqual(sAvisoOpcional, principal.uxStatusLabelAvisos.Text)

@@ -51,8 +51,36 @@ Public Class ParrillasTests
         Assert.DoesNotContain(Mensaxes, Function(m) m.StartsWith("Produciuse un erro"))
     End Sub
 
+    ''' <summary>Chooses the item in a combo cell through its editing control, as the user does.</summary>
+    Private Sub EscolleNaCela(ByVal grid As DataGridView, ByVal fila As Integer, ByVal columna As String, ByVal texto As String)
+        grid.Focus()
+        grid.CurrentCell = grid.Rows(fila).Cells(columna)
+        grid.BeginEdit(True)
+        Dim combo As ComboBox = CType(grid.EditingControl, ComboBox)
+        combo.SelectedIndex = combo.FindStringExact(texto)
+        grid.CurrentCell = grid.Rows(fila).Cells("uxColumnHoras")
+    End Sub
+
+    ''' <summary>Searches and opens the grid named nome for editing.</summary>
+    Private Function Edita(ByVal principal As PrincipalForm, ByVal nome As String) As ParrillasModiForm
+        Dim parrillas As ParrillasForm = principal.MdiChildren.OfType(Of ParrillasForm).SingleOrDefault()
+        If parrillas Is Nothing Then parrillas = AbreParrillas(principal)
+        Busca(parrillas)
+        Selecciona(parrillas, nome)
+        parrillas.uxToolStripButtonModificar.PerformClick()
+        Return AbertaEdicion(principal)
+    End Function
+
+    Private Function Codigos(ByVal grid As DataGridView) As String()
+        Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(f) CStr(f.Cells("uxColumnCodAccionInc").Value)).ToArray()
+    End Function
+
+    Private Function Vermellas(ByVal parrillas As ParrillasForm) As String()
+        Return parrillas.uxDataGridView.Rows.Cast(Of DataGridViewRow).Where(Function(f) f.DefaultCellStyle.ForeColor = Color.Red).Select(Function(f) CStr(f.Cells("uxColumnNombreParrilla").Value)).ToArray()
+    End Function
+
     <Fact>
-    Public Sub BuscaConCadaFiltro()
+    Public Sub BuscarListaAsParrillasEMarcaAsRestrinxidas()
         Prepara(True)
         Entra("control", "control", Sub(principal)
                                         Dim parrillas As ParrillasForm = AbreParrillas(principal)
@@ -60,12 +88,30 @@ Public Class ParrillasTests
                                         Assert.Equal({"Hostalería básica", "Metal avanzado"}, Nomes(parrillas))
                                         Assert.Equal("Sen filtro", parrillas.uxToolStripStatusLabelFiltro.Text)
                                         ' The grid with a restricted template is red.
-                                        Assert.Equal(Color.Red, parrillas.uxDataGridView.Rows(1).DefaultCellStyle.ForeColor)
-                                        Assert.NotEqual(Color.Red, parrillas.uxDataGridView.Rows(0).DefaultCellStyle.ForeColor)
+                                        Assert.Equal({"Metal avanzado"}, Vermellas(parrillas))
+                                    End Sub)
+        SenErros()
+    End Sub
 
-                                        ' Filters of grids. Changing one greys the rows until the next search.
+    <Fact>
+    Public Sub CambiarUnFiltroPonAsFilasEnGrisAtaBuscar()
+        Prepara()
+        Entra("control", "control", Sub(principal)
+                                        Dim parrillas As ParrillasForm = AbreParrillas(principal)
+                                        Busca(parrillas)
                                         Pulsa(parrillas.uxCheckBoxNombreParrilla)
                                         Assert.Equal(SystemColors.GrayText, parrillas.uxDataGridView.DefaultCellStyle.ForeColor)
+                                        Busca(parrillas)
+                                        Assert.Equal(SystemColors.ControlText, parrillas.uxDataGridView.DefaultCellStyle.ForeColor)
+                                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FiltrosDasParrillas()
+        Prepara()
+        Entra("control", "control", Sub(principal)
+                                        Dim parrillas As ParrillasForm = AbreParrillas(principal)
+                                        parrillas.uxCheckBoxNombreParrilla.Checked = True
                                         parrillas.uxTextBoxNombreParrilla.Text = "metal"
                                         parrillas.uxCheckBoxTarifa.Checked = True
                                         parrillas.uxComboBoxTarifa.SelectedIndex = 1
@@ -79,14 +125,17 @@ Public Class ParrillasTests
                                         Escolle(parrillas.uxListBoxClientes, "Metalúrxica Vigo")
                                         Busca(parrillas)
                                         Assert.Equal({"Metal avanzado"}, Nomes(parrillas))
-                                        Assert.Equal(SystemColors.ControlText, parrillas.uxDataGridView.DefaultCellStyle.ForeColor)
                                         Assert.Equal("Filtro: Nome = ""metal""; Tarifa = ""Sí""; Clientes seleccionados; Sectores seleccionados; Tipos de plan seleccionados", parrillas.uxToolStripStatusLabelFiltro.Text)
                                         Assert.StartsWith("Rexistros: 1", parrillas.uxToolStripStatusLabelRegistros.Text)
+                                    End Sub)
+        SenErros()
+    End Sub
 
-                                        ' Filters of the templates they include.
-                                        For Each filtro As CheckBox In {parrillas.uxCheckBoxNombreParrilla, parrillas.uxCheckBoxTarifa, parrillas.uxCheckBoxSectores, parrillas.uxCheckBoxTiposPlan, parrillas.uxCheckBoxClientes}
-                                            filtro.Checked = False
-                                        Next
+    <Fact>
+    Public Sub FiltrosDasPlantillasIncluidas()
+        Prepara()
+        Entra("control", "control", Sub(principal)
+                                        Dim parrillas As ParrillasForm = AbreParrillas(principal)
                                         parrillas.uxCheckBoxAñoPlantilla.Checked = True
                                         parrillas.uxComboBoxAñoPlantilla.Text = "2024"
                                         parrillas.uxCheckBoxCodigoPlantilla.Checked = True
@@ -103,10 +152,9 @@ Public Class ParrillasTests
     End Sub
 
     <Fact>
-    Public Sub NovaVerModificaEElimina()
+    Public Sub NovaAntesDeBuscarAmosaAParrillaGardada()
         Prepara(True)
         Entra("control", "control", Sub(principal)
-                                        ' New, before any search: the grid shows the saved grid.
                                         Dim parrillas As ParrillasForm = AbreParrillas(principal)
                                         parrillas.uxToolStripButtonNuevo.PerformClick()
                                         AbertaEdicion(principal).uxTextBoxNombreParrilla.Text = "Nova parrilla"
@@ -116,25 +164,33 @@ Public Class ParrillasTests
                                         Assert.Equal("Amosando 1 registro(s)", parrillas.uxToolStripStatusLabelRegistros.Text)
                                         Busca(parrillas)
                                         Assert.Equal({"Hostalería básica", "Metal avanzado", "Nova parrilla"}, Nomes(parrillas))
+                                    End Sub)
+        SenErros()
+    End Sub
 
-                                        ' View: read-only, and the record cannot be deleted while it is open.
-                                        Selecciona(parrillas, "Nova parrilla")
-                                        parrillas.uxToolStripButtonVer.PerformClick()
-                                        Assert.True(AbertaEdicion(principal).uxTextBoxNombreParrilla.ReadOnly)
-                                        Assert.False(AbertaEdicion(principal).uxButtonGuardar.Enabled)
-                                        Assert.True(AbertaEdicion(principal).uxButtonSalir.Enabled)
-                                        parrillas.uxToolStripButtonEliminar.PerformClick()
-                                        Assert.Equal("No se puede eliminar el registro seleccionado porque se está visualizando.", Mensaxes.Last())
-                                        AbertaEdicion(principal).Close()
+    <Fact>
+    Public Sub ModificarRefrescaAFila()
+        Prepara(True)
+        Entra("control", "control", Sub(principal)
+                                        Dim edicion As ParrillasModiForm = Edita(principal, "Hostalería básica")
+                                        edicion.uxTextBoxNombreParrilla.Text = "Hostalería renomeada"
+                                        edicion.uxButtonGuardar.PerformClick()
+                                        Assert.Equal({"Hostalería renomeada", "Metal avanzado"}, Nomes(principal.MdiChildren.OfType(Of ParrillasForm).Single()))
+                                    End Sub)
+        SenErros()
+    End Sub
 
-                                        ' Modify: the row is refreshed in place.
-                                        parrillas.uxToolStripButtonModificar.PerformClick()
-                                        AbertaEdicion(principal).uxTextBoxNombreParrilla.Text = "Parrilla renomeada"
+    ''' <summary>A plain confirmation, or the stronger one for a grid with related records.</summary>
+    <Fact>
+    Public Sub EliminarConfirmaSegundoOsRexistrosRelacionados()
+        Prepara(True)
+        Entra("control", "control", Sub(principal)
+                                        Dim parrillas As ParrillasForm = AbreParrillas(principal)
+                                        parrillas.uxToolStripButtonNuevo.PerformClick()
+                                        AbertaEdicion(principal).uxTextBoxNombreParrilla.Text = "Baleira"
                                         AbertaEdicion(principal).uxButtonGuardar.PerformClick()
-                                        Assert.Equal({"Hostalería básica", "Metal avanzado", "Parrilla renomeada"}, Nomes(parrillas))
-
-                                        ' Delete: plain confirmation, or the stronger one with related records.
-                                        Selecciona(parrillas, "Parrilla renomeada")
+                                        Busca(parrillas)
+                                        Selecciona(parrillas, "Baleira")
                                         parrillas.uxToolStripButtonEliminar.PerformClick()
                                         Assert.Equal("¿Confirma a eliminación do rexistro?", Mensaxes.Last())
                                         Assert.Equal({"Hostalería básica", "Metal avanzado"}, Nomes(parrillas))
@@ -148,23 +204,63 @@ Public Class ParrillasTests
         SenErros()
     End Sub
 
+    ''' <summary>An open grid cannot be deleted; Saír closes its form, in view mode too, and frees it.</summary>
     <Fact>
-    Public Sub EditaListasPlantillasETarifas()
+    Public Sub SairPechaAParrillaVistaEDeixaEliminala()
         Prepara(True)
         Entra("control", "control", Sub(principal)
                                         Dim parrillas As ParrillasForm = AbreParrillas(principal)
                                         Busca(parrillas)
                                         Selecciona(parrillas, "Hostalería básica")
-                                        parrillas.uxToolStripButtonModificar.PerformClick()
-                                        Dim edicion As ParrillasModiForm = AbertaEdicion(principal)
-                                        Dim plantillas As DataGridView = edicion.uxDataGridViewPlantillasIncluidas
+                                        parrillas.uxToolStripButtonVer.PerformClick()
+                                        Dim vista As ParrillasModiForm = AbertaEdicion(principal)
+                                        parrillas.uxToolStripButtonEliminar.PerformClick()
+                                        Assert.Equal("No se puede eliminar el registro seleccionado porque se está visualizando.", Mensaxes.Last())
+                                        vista.uxButtonSalir.PerformClick()
+                                        Assert.True(vista.IsDisposed)
+                                        Selecciona(parrillas, "Hostalería básica")
+                                        parrillas.uxToolStripButtonEliminar.PerformClick()
+                                        Assert.Equal({"Metal avanzado"}, Nomes(parrillas))
+                                    End Sub)
+        SenErros()
+    End Sub
 
-                                        ' Without tariff the tariff columns are hidden.
-                                        Assert.False(plantillas.Columns("uxColumnTarifaPC").Visible)
+    ''' <summary>Saving into a sorted grid and deleting rebuild its rows: the red stays on the restricted one.</summary>
+    <Fact>
+    Public Sub AMarcaVermellaSegueAsFilasTrasGardarEEliminar()
+        Prepara(True)
+        Entra("control", "control", Sub(principal)
+                                        Dim parrillas As ParrillasForm = AbreParrillas(principal)
+                                        Busca(parrillas)
+                                        parrillas.uxDataGridView.Sort(parrillas.uxColumnNombreParrilla, ComponentModel.ListSortDirection.Descending)
+                                        parrillas.uxToolStripButtonNuevo.PerformClick()
+                                        AbertaEdicion(principal).uxTextBoxNombreParrilla.Text = "Xeral"
+                                        AbertaEdicion(principal).uxButtonGuardar.PerformClick()
+                                        Assert.Equal({"Metal avanzado"}, Vermellas(parrillas))
+                                        Selecciona(parrillas, "Xeral")
+                                        parrillas.uxToolStripButtonEliminar.PerformClick()
+                                        Assert.Equal({"Metal avanzado"}, Vermellas(parrillas))
+                                    End Sub)
+        SenErros()
+    End Sub
+
+    <Fact>
+    Public Sub ATarifaAmosaAsColumnasDeTarifa()
+        Prepara()
+        Entra("control", "control", Sub(principal)
+                                        Dim edicion As ParrillasModiForm = Edita(principal, "Hostalería básica")
+                                        Assert.False(edicion.uxDataGridViewPlantillasIncluidas.Columns("uxColumnTarifaPC").Visible)
                                         edicion.uxComboBoxTarifa.SelectedIndex = 1
-                                        Assert.True(plantillas.Columns("uxColumnTarifaPC").Visible)
+                                        Assert.True(edicion.uxDataGridViewPlantillasIncluidas.Columns("uxColumnTarifaPC").Visible)
+                                        edicion.Close()
+                                    End Sub)
+    End Sub
 
-                                        ' Sectors, plan types and clients move between the two lists.
+    <Fact>
+    Public Sub SectoresTiposEClientesGardanseCoaParrilla()
+        Prepara(True)
+        Entra("control", "control", Sub(principal)
+                                        Dim edicion As ParrillasModiForm = Edita(principal, "Hostalería básica")
                                         Escolle(edicion.uxListBoxSectores, "Comercio")
                                         edicion.uxButtonAñadirSector.PerformClick()
                                         Escolle(edicion.uxListBoxSectoresIncluidos, "Hostalería")
@@ -178,8 +274,25 @@ Public Class ParrillasTests
                                         edicion.uxButtonAñadirCliente.PerformClick()
                                         Escolle(edicion.uxListBoxClientesIncluidos, "Hotel Compostela")
                                         edicion.uxButtonEliminarCliente.PerformClick()
+                                        edicion.uxButtonGuardar.PerformClick()
+                                        Assert.True(edicion.IsDisposed)
 
-                                        ' Templates: search, add after the last priority, remove.
+                                        edicion = Edita(principal, "Hostalería básica")
+                                        Assert.Equal({"Comercio"}, Textos(edicion.uxListBoxSectoresIncluidos))
+                                        Assert.Equal({"Plan agrupado", "Plan de empresa"}, Textos(edicion.uxListBoxTiposPlanIncluidos))
+                                        Assert.Equal({"Bodegas Ribeiro"}, Textos(edicion.uxListBoxClientesIncluidos))
+                                        edicion.Close()
+                                    End Sub)
+        SenErros()
+    End Sub
+
+    ''' <summary>A template found by the search goes after the last priority; a selected one is removed.</summary>
+    <Fact>
+    Public Sub PlantillaEngadidaTomaAPrioridadeSeguinte()
+        Prepara()
+        Entra("control", "control", Sub(principal)
+                                        Dim edicion As ParrillasModiForm = Edita(principal, "Hostalería básica")
+                                        Dim plantillas As DataGridView = edicion.uxDataGridViewPlantillasIncluidas
                                         edicion.uxCheckBoxCodigo.Checked = True
                                         edicion.uxTextBoxCodigoPlantilla.Text = "C00"
                                         edicion.uxButtonBuscar.PerformClick()
@@ -190,58 +303,71 @@ Public Class ParrillasTests
                                         plantillas.ClearSelection()
                                         plantillas.Rows(1).Cells("uxColumnDenominacionInc").Selected = True
                                         edicion.uxButtonEliminarPlantilla.PerformClick()
-                                        Assert.Equal({"A001", "C001"}, plantillas.Rows.Cast(Of DataGridViewRow).Select(Function(f) CStr(f.Cells("uxColumnCodAccionInc").Value)))
-                                        Dim nova As DataGridViewRow = plantillas.Rows(1)
-                                        Assert.Equal(3, CInt(nova.Cells("uxColumnPrioridad").Value))
-
-                                        ' Validation: name, competency, negative hours.
-                                        edicion.uxTextBoxNombreParrilla.Text = ""
-                                        nova.Cells("uxColumnHoras").Value = -1
-                                        edicion.uxButtonGuardar.PerformClick()
-                                        Assert.Equal("Por favor, introduza un nome.", edicion.uxErrorProvider.GetError(edicion.uxTextBoxNombreParrilla))
-                                        Dim registro As DataRow = CType(nova.DataBoundItem, DataRowView).Row
-                                        Assert.Equal("Por favor, especifique un valor da lista", registro.GetColumnError("IdCompetencia"))
-                                        Assert.Equal("Por favor, introduza un valor maior que cero", registro.GetColumnError("Horas"))
-
-                                        edicion.uxTextBoxNombreParrilla.Text = "Hostalería completa"
-                                        nova.Cells("uxColumnCompetencia").Value = 3
-                                        nova.Cells("uxColumnHoras").Value = 15
-                                        nova.Cells("uxColumnTarifaPC").Value = 100
-                                        nova.Cells("uxColumnTipoTarifaPC").Value = 2
-                                        edicion.uxButtonGuardar.PerformClick()
-                                        Assert.True(edicion.IsDisposed)
-
-                                        ' Reopened, it shows what was saved.
-                                        Selecciona(parrillas, "Hostalería completa")
-                                        parrillas.uxToolStripButtonModificar.PerformClick()
-                                        edicion = AbertaEdicion(principal)
-                                        plantillas = edicion.uxDataGridViewPlantillasIncluidas
-                                        Assert.Equal(1, edicion.uxComboBoxTarifa.SelectedIndex)
-                                        Assert.Equal({"Comercio"}, Textos(edicion.uxListBoxSectoresIncluidos))
-                                        Assert.Equal({"Plan agrupado", "Plan de empresa"}, Textos(edicion.uxListBoxTiposPlanIncluidos))
-                                        Assert.Equal({"Bodegas Ribeiro"}, Textos(edicion.uxListBoxClientesIncluidos))
-                                        Assert.Equal({"A001", "C001"}, plantillas.Rows.Cast(Of DataGridViewRow).Select(Function(f) CStr(f.Cells("uxColumnCodAccionInc").Value)))
-                                        Assert.Equal({"3", "Idiomas", "15", "100.00", "€/hora"}, {"uxColumnPrioridad", "uxColumnCompetencia", "uxColumnHoras", "uxColumnTarifaPC", "uxColumnTipoTarifaPC"}.Select(Function(c) CStr(plantillas.Rows(1).Cells(c).FormattedValue)))
+                                        Assert.Equal({"A001", "C001"}, Codigos(plantillas))
+                                        Assert.Equal(3, CInt(plantillas.Rows(1).Cells("uxColumnPrioridad").Value))
                                         edicion.Close()
                                     End Sub)
         SenErros()
     End Sub
 
+    <Fact>
+    Public Sub GardarPideNomeCompetenciaEHorasMaioresCaCero()
+        Prepara()
+        Entra("control", "control", Sub(principal)
+                                        Dim edicion As ParrillasModiForm = Edita(principal, "Hostalería básica")
+                                        Dim fila As DataGridViewRow = edicion.uxDataGridViewPlantillasIncluidas.Rows(0)
+                                        edicion.uxTextBoxNombreParrilla.Text = ""
+                                        fila.Cells("uxColumnCompetencia").Value = DBNull.Value
+                                        fila.Cells("uxColumnHoras").Value = -1
+                                        edicion.uxButtonGuardar.PerformClick()
+                                        Assert.False(edicion.IsDisposed)
+                                        Assert.Equal("Por favor, introduza un nome.", edicion.uxErrorProvider.GetError(edicion.uxTextBoxNombreParrilla))
+                                        Dim registro As DataRow = CType(fila.DataBoundItem, DataRowView).Row
+                                        Assert.Equal("Por favor, especifique un valor da lista", registro.GetColumnError("IdCompetencia"))
+                                        Assert.Equal("Por favor, introduza un valor maior que cero", registro.GetColumnError("Horas"))
+                                        edicion.Close()
+                                    End Sub)
+    End Sub
+
+    ''' <summary>The competency and tariff type chosen in their dropdown cells are saved.</summary>
+    <Fact>
+    Public Sub CompetenciaETipoDeTarifaEscollidosNasCelasGardanse()
+        Prepara(True)
+        Entra("control", "control", Sub(principal)
+                                        Dim edicion As ParrillasModiForm = Edita(principal, "Hostalería básica")
+                                        Dim plantillas As DataGridView = edicion.uxDataGridViewPlantillasIncluidas
+                                        edicion.uxComboBoxTarifa.SelectedIndex = 1
+                                        plantillas.Rows(0).Cells("uxColumnTarifaPC").Value = 100
+                                        EscolleNaCela(plantillas, 0, "uxColumnCompetencia", "Idiomas")
+                                        EscolleNaCela(plantillas, 0, "uxColumnTipoTarifaPC", "€/hora")
+                                        edicion.uxButtonGuardar.PerformClick()
+                                        Assert.True(edicion.IsDisposed)
+                                        edicion = Edita(principal, "Hostalería básica")
+                                        Assert.Equal({"Idiomas", "€/hora"}, {"uxColumnCompetencia", "uxColumnTipoTarifaPC"}.Select(Function(c) CStr(edicion.uxDataGridViewPlantillasIncluidas.Rows(0).Cells(c).FormattedValue)))
+                                        edicion.Close()
+                                    End Sub)
+        SenErros()
+        Assert.DoesNotContain(Mensaxes, Function(m) m.StartsWith("O valor non é válido"))
+    End Sub
+
     ''' <summary>
-    ''' Clicking Buscar again while searching cancels: the button is back and the late result is never shown.
+    ''' Clicking Buscar again while searching cancels: the button is back and the late result is never
+    ''' shown, though the next search's is.
     ''' </summary>
     <Fact>
     Public Sub UnhaBuscaCanceladaNonEncheOGrid()
         Prepara()
         Entra("control", "control", Sub(principal)
                                         Dim parrillas As ParrillasForm = AbreParrillas(principal)
+                                        Dim enchidos As Integer = 0
+                                        AddHandler parrillas.uxDataGridView.DataSourceChanged, Sub() enchidos += 1
                                         parrillas.uxButtonBuscar.PerformClick()
                                         Assert.Equal("Cancelar", parrillas.uxButtonBuscar.Text)
                                         parrillas.uxButtonBuscar.PerformClick()
                                         Assert.Equal("Buscar", parrillas.uxButtonBuscar.Text)
-                                        Espera(Function() False, 2)
-                                        Assert.Equal(0, parrillas.uxDataGridView.Rows.Count)
                                         Assert.Equal(Cursors.Default, parrillas.Cursor)
+                                        Busca(parrillas)
+                                        Assert.Equal(1, enchidos)
                                     End Sub)
         SenErros()
     End Sub

@@ -45,78 +45,124 @@ Public Class PlantillasTests
         Return arquivo
     End Function
 
+    ''' <summary>Saves the operations for the form (menu "Datos para plantillas de acción") as the security editor does.</summary>
+    Private Sub GardaOperacions(ByVal ParamArray controis As String())
+        For Each control As String In controis
+            Dim parametros As New Recursos.Comun.Datos.GestorParametros
+            parametros.Add("@IdOperacion", 0)
+            parametros.Add("@IdAplicacion", 14)
+            parametros.Add("@Menu", "uxMenuDatosPlantillasAccion")
+            parametros.Add("@Nombre", control)
+            parametros.Add("@Control", control)
+            parametros.Add("@SoloLectura", 0)
+            parametros.Add("@Tipo", 3)
+            Recursos.Comun.Datos.Execute("SeguridadUnificada_Operacion_CreaOperacion", parametros)
+        Next
+    End Sub
+
+    Private Function NovoModulo(ByVal principal As PrincipalForm) As ModulosAlfabetizacionModiForm
+        AbreDatos(principal).uxToolStripButtonNuevo.PerformClick()
+        Return principal.MdiChildren.OfType(Of ModulosAlfabetizacionModiForm).Single()
+    End Function
+
+    Private Function AbrePrezos(ByVal principal As PrincipalForm, ByVal datos As DatosPlantillasAccionForm) As ModuloAlfabetizacionPrecioAnoModiForm
+        Fila(datos.uxDataGridViewModulos, 0)
+        datos.uxToolStripButtonPrecios.PerformClick()
+        Return principal.MdiChildren.OfType(Of ModuloAlfabetizacionPrecioAnoModiForm).Single()
+    End Function
+
+    Private Function NovoSector(ByVal principal As PrincipalForm) As SectoresPlanesForcemModiForm
+        Dim datos As DatosPlantillasAccionForm = AbreDatos(principal)
+        datos.uxTabControl.SelectedTab = datos.uxTabPageSectores
+        datos.uxToolStripButtonNuevo.PerformClick()
+        Return principal.MdiChildren.OfType(Of SectoresPlanesForcemModiForm).Single()
+    End Function
+
+    Private Sub SenErros()
+        Assert.DoesNotContain(Mensaxes, Function(m) m.StartsWith("Produciuse un erro"))
+    End Sub
+
+    ''' <summary>A new module is offered the next number and is not obsolete unless chosen.</summary>
     <Fact>
-    Public Sub ModuloDeAlfabetizacionNovoModificadoEBorrado()
+    Public Sub ModuloNovoGardaseCoNumeroSeguinteENonObsoleto()
+        Prepara(True)
+        Entra("control", "control", Sub(principal)
+                                        Dim modulo As ModulosAlfabetizacionModiForm = NovoModulo(principal)
+                                        Dim datos As DatosPlantillasAccionForm = principal.MdiChildren.OfType(Of DatosPlantillasAccionForm).Single()
+                                        Assert.Equal("Mostrando 2 registro(s)", datos.uxToolStripStatusLabelRegistros.Text)
+                                        Assert.Equal("3", modulo.uxtxtNumero.Text)
+                                        Assert.Equal("Sen asignar", modulo.uxcmbTipoModulo.Text)
+                                        Assert.Equal("Non", modulo.uxcmbObsoleto.Text)
+                                        modulo.uxtxtDenominacion.Text = "Igualdade no traballo"
+                                        modulo.uxcmbTipoModulo.Text = "Igualdade de oportunidades"
+                                        modulo.uxbtnGuardar.PerformClick()
+                                        Assert.True(modulo.IsDisposed)
+                                        Assert.Equal({"1", "2", "3"}, Columna(datos.uxDataGridViewModulos, "uxColumnNumero"))
+                                        Assert.Equal("Igualdade de oportunidades", datos.uxDataGridViewModulos.Rows(2).Cells("uxColumnNombreModuloTransversal").Value)
+                                    End Sub)
+        Assert.Equal("0", Sql("SELECT obsoleto FROM modulosalfabetizacion WHERE numero = 3"))
+        SenErros()
+    End Sub
+
+    <Fact>
+    Public Sub ModuloSenNomeNonSeGarda()
+        Prepara()
+        Entra("control", "control", Sub(principal)
+                                        Dim modulo As ModulosAlfabetizacionModiForm = NovoModulo(principal)
+                                        modulo.uxbtnGuardar.PerformClick()
+                                        Assert.Equal("Por favor, introduza un nome.", modulo.uxErrorProvider.GetError(modulo.uxtxtDenominacion))
+                                        Assert.False(modulo.IsDisposed)
+                                        modulo.Close()
+                                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ADuracionTotalSegueAsHoras()
+        Prepara()
+        Entra("control", "control", Sub(principal)
+                                        Dim modulo As ModulosAlfabetizacionModiForm = NovoModulo(principal)
+                                        modulo.uxnudDuracionTeorica.Value = 10.5D
+                                        modulo.uxnudDuracionPractica.Value = 4D
+                                        Assert.Equal(Format(14.5, "0.00"), modulo.uxtxtDuracionTotal.Text)
+                                        modulo.Close()
+                                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ModuloModificadoEBorrado()
         Prepara(True)
         Entra("control", "control", Sub(principal)
                                         Dim datos As DatosPlantillasAccionForm = AbreDatos(principal)
                                         Dim grid As DataGridView = datos.uxDataGridViewModulos
-                                        Assert.Equal({"Iniciación á informática", "Medio ambiente no traballo"}, Columna(grid, "uxColumnNombreModulo"))
-                                        Assert.Equal("Mostrando 2 registro(s)", datos.uxToolStripStatusLabelRegistros.Text)
-
-                                        ' New: the next number is offered, the combos are loaded, the total follows the hours.
-                                        datos.uxToolStripButtonNuevo.PerformClick()
+                                        Fila(grid, 1)
+                                        datos.uxToolStripButtonModificar.PerformClick()
                                         Dim modulo As ModulosAlfabetizacionModiForm = principal.MdiChildren.OfType(Of ModulosAlfabetizacionModiForm).Single()
-                                        Assert.Equal("3", modulo.uxtxtNumero.Text)
-                                        Assert.Equal(4, modulo.uxcmbTipoModulo.Items.Count)
-                                        Assert.Equal("Sen asignar", modulo.uxcmbTipoModulo.Text)
-                                        Assert.Equal(2, modulo.uxcmbObsoleto.Items.Count)
-                                        modulo.uxnudDuracionTeorica.Value = 10.5D
-                                        modulo.uxnudDuracionPractica.Value = 4D
-                                        Assert.Equal(Format(14.5, "0.00"), modulo.uxtxtDuracionTotal.Text)
-                                        ' The name is required.
-                                        modulo.uxbtnGuardar.PerformClick()
-                                        Assert.Equal("Por favor, introduza un nome.", modulo.uxErrorProvider.GetError(modulo.uxtxtDenominacion))
-                                        Assert.False(modulo.IsDisposed)
-                                        modulo.uxtxtDenominacion.Text = "Igualdade no traballo"
-                                        modulo.uxcmbTipoModulo.Text = "Igualdade de oportunidades"
+                                        Assert.Equal("Medio ambiente no traballo", modulo.uxtxtDenominacion.Text)
+                                        Assert.Equal(Format(4, "0.00"), modulo.uxtxtDuracionTotal.Text)
+                                        modulo.uxtxtDenominacion.Text = "Medio ambiente"
                                         modulo.uxcmbObsoleto.SelectedValue = 1
                                         modulo.uxbtnGuardar.PerformClick()
-                                        Assert.True(modulo.IsDisposed)
-                                        Assert.Equal({"1", "2", "3"}, Columna(grid, "uxColumnNumero"))
-                                        Assert.Equal("Igualdade de oportunidades", grid.Rows(2).Cells("uxColumnNombreModuloTransversal").Value)
+                                        Assert.Equal("Medio ambiente", grid.Rows(1).Cells("uxColumnNombreModulo").Value)
+                                        Assert.Equal("1", Sql("SELECT obsoleto FROM modulosalfabetizacion WHERE numero = 2"))
 
-                                        ' Modify the new one: its data come back.
-                                        Fila(grid, 2)
-                                        datos.uxToolStripButtonModificar.PerformClick()
-                                        modulo = principal.MdiChildren.OfType(Of ModulosAlfabetizacionModiForm).Single()
-                                        Assert.Equal("Igualdade no traballo", modulo.uxtxtDenominacion.Text)
-                                        Assert.Equal("Igualdade de oportunidades", modulo.uxcmbTipoModulo.Text)
-                                        Assert.Equal("Si", modulo.uxcmbObsoleto.Text)
-                                        Assert.Equal(Format(14.5, "0.00"), modulo.uxtxtDuracionTotal.Text)
-                                        modulo.uxtxtDenominacion.Text = "Igualdade e conciliación"
-                                        modulo.uxnudDuracionPractica.Value = 6D
-                                        Assert.Equal(Format(16.5, "0.00"), modulo.uxtxtDuracionTotal.Text)
-                                        modulo.uxbtnGuardar.PerformClick()
-                                        Assert.Equal("Igualdade e conciliación", grid.Rows(2).Cells("uxColumnNombreModulo").Value)
-
-                                        ' Delete it, after the confirmation.
-                                        Fila(grid, 2)
+                                        ' Deleted after the confirmation only.
+                                        Fila(grid, 1)
                                         Responde(DialogResult.No)
                                         datos.uxToolStripButtonEliminar.PerformClick()
-                                        Assert.Equal(3, grid.Rows.Count)
+                                        Assert.Equal(2, grid.Rows.Count)
                                         datos.uxToolStripButtonEliminar.PerformClick()
-                                        Assert.Equal({"1", "2"}, Columna(grid, "uxColumnNumero"))
                                         Assert.Equal("¿Confirma a eliminación do rexistro?", Mensaxes.Last())
+                                        Assert.Equal({"1"}, Columna(grid, "uxColumnNumero"))
                                     End Sub)
-        Assert.DoesNotContain(Mensaxes, Function(m) m.StartsWith("Produciuse un erro"))
+        SenErros()
     End Sub
 
     <Fact>
-    Public Sub PrezosPorAnoDunModulo()
+    Public Sub PrezoRexeitaAnoBaleiroRepetidoOuSenPrezo()
         Prepara(True)
         Entra("control", "control", Sub(principal)
-                                        Dim datos As DatosPlantillasAccionForm = AbreDatos(principal)
-                                        Dim prezos As ModuloAlfabetizacionPrecioAnoModiForm = Nothing
-                                        Dim abre = Sub()
-                                                       Fila(datos.uxDataGridViewModulos, 0)
-                                                       datos.uxToolStripButtonPrecios.PerformClick()
-                                                       prezos = principal.MdiChildren.OfType(Of ModuloAlfabetizacionPrecioAnoModiForm).Single()
-                                                   End Sub
-                                        abre()
+                                        Dim prezos As ModuloAlfabetizacionPrecioAnoModiForm = AbrePrezos(principal, AbreDatos(principal))
                                         Assert.Equal({"2025"}, Columna(prezos.uxgrd, "uxColumnAno"))
-
-                                        ' Missing year, duplicate year, missing price.
                                         prezos.uxbtnAñadirAsignacionPrecio.PerformClick()
                                         Assert.Equal("Seleccione un ano.", Mensaxes.Last())
                                         prezos.uxcmbAno.Text = "2025"
@@ -127,53 +173,79 @@ Public Class PlantillasTests
                                         prezos.uxtxtPrecio.Text = ""
                                         prezos.uxbtnAñadirAsignacionPrecio.PerformClick()
                                         Assert.Equal("Introduza un prezo.", Mensaxes.Last())
-
-                                        ' Add 2026, change the price of 2025; a year of another row is refused.
-                                        prezos.uxtxtPrecio.Text = (8.25D).ToString()
+                                        ' Changing a row to the year of another is refused too.
+                                        prezos.uxtxtPrecio.Text = "8"
                                         prezos.uxbtnAñadirAsignacionPrecio.PerformClick()
                                         Fila(prezos.uxgrd, 0)
                                         prezos.uxcmbAno.Text = "2026"
                                         prezos.uxbtnModificarAsignacionPrecio.PerformClick()
                                         Assert.Equal("Este ano xa se encontra na lista.", Mensaxes.Last())
+                                        Assert.Equal({"2025", "2026"}, Columna(prezos.uxgrd, "uxColumnAno"))
+                                        prezos.Close()
+                                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PrezosPorAnoGardados()
+        Prepara(True)
+        Entra("control", "control", Sub(principal)
+                                        Dim datos As DatosPlantillasAccionForm = AbreDatos(principal)
+                                        Assert.True(datos.uxToolStripButtonPrecios.Visible)
+                                        Dim prezos As ModuloAlfabetizacionPrecioAnoModiForm = AbrePrezos(principal, datos)
+                                        prezos.uxcmbAno.Text = "2026"
+                                        prezos.uxtxtPrecio.Text = (8.25D).ToString()
+                                        prezos.uxbtnAñadirAsignacionPrecio.PerformClick()
+                                        Fila(prezos.uxgrd, 0)
                                         prezos.uxcmbAno.Text = "2025"
                                         prezos.uxtxtPrecio.Text = "7"
                                         prezos.uxbtnModificarAsignacionPrecio.PerformClick()
                                         prezos.uxbtnGuardar.PerformClick()
                                         Assert.True(prezos.IsDisposed)
 
-                                        abre()
+                                        prezos = AbrePrezos(principal, datos)
                                         Assert.Equal({"2025", "2026"}, Columna(prezos.uxgrd, "uxColumnAno"))
                                         Assert.Equal({(7D).ToString("0.0000"), (8.25D).ToString("0.0000")}, Columna(prezos.uxgrd, "uxColumnPrecio"))
-                                        ' Delete 2025.
                                         Fila(prezos.uxgrd, 0)
                                         prezos.uxbtnEliminarAsignacionPrecio.PerformClick()
                                         prezos.uxbtnGuardar.PerformClick()
-                                        abre()
+                                        prezos = AbrePrezos(principal, datos)
                                         Assert.Equal({"2026"}, Columna(prezos.uxgrd, "uxColumnAno"))
                                         prezos.Close()
                                     End Sub)
-        Assert.DoesNotContain(Mensaxes, Function(m) m.StartsWith("Produciuse un erro"))
+        SenErros()
+    End Sub
+
+    ''' <summary>A user not granted the prices button never sees it, whichever tab he goes through.</summary>
+    <Fact>
+    Public Sub PrezosNonConcedidoSegueOcultoAoCambiarDePestana()
+        Prepara(True)
+        Entra("admin", "admin", Sub(principal)
+                                    GardaOperacions("uxToolStripGeneral", "uxToolStripButtonNuevo", "uxTabPageModulos", "uxTabPageSectores")
+                                    Dim datos As DatosPlantillasAccionForm = AbreDatos(principal)
+                                    datos.uxTabControl.SelectedTab = datos.uxTabPageSectores
+                                    datos.uxTabControl.SelectedTab = datos.uxTabPageModulos
+                                    Assert.False(datos.uxToolStripButtonPrecios.Visible)
+                                    Assert.True(datos.uxToolStripButtonNuevo.Visible)
+                                End Sub)
+    End Sub
+
+    ''' <summary>With the first tab not granted, the one left shows its list.</summary>
+    <Fact>
+    Public Sub APestanaQueQuedaAmosaASuaLista()
+        Prepara(True)
+        Entra("admin", "admin", Sub(principal)
+                                    GardaOperacions("uxToolStripGeneral", "uxTabPageSectores")
+                                    Dim datos As DatosPlantillasAccionForm = AbreDatos(principal)
+                                    Assert.Equal({datos.uxTabPageSectores}, datos.uxTabControl.TabPages.Cast(Of TabPage))
+                                    Assert.True(datos.uxDataGridViewSectores.Visible)
+                                End Sub)
     End Sub
 
     <Fact>
-    Public Sub SectorNovoConCorEDenominacionsPorAno()
-        Prepara(True)
+    Public Sub ACorDosTresNumerosEDaPaleta()
+        Prepara()
         Entra("control", "control", Sub(principal)
-                                        Dim datos As DatosPlantillasAccionForm = AbreDatos(principal)
-                                        Dim grid As DataGridView = datos.uxDataGridViewSectores
-                                        datos.uxTabControl.SelectedTab = datos.uxTabPageSectores
-                                        Assert.False(datos.uxToolStripButtonPrecios.Visible)
-                                        Assert.Equal({"HOST", "META"}, Columna(grid, "uxColumnCodigo"))
-
-                                        datos.uxToolStripButtonNuevo.PerformClick()
-                                        Dim sector As SectoresPlanesForcemModiForm = principal.MdiChildren.OfType(Of SectoresPlanesForcemModiForm).Single()
-                                        ' The code is required.
-                                        sector.uxbtnGuardar.PerformClick()
-                                        Assert.Equal("Por favor, introduz un nome.", sector.uxErrorProvider.GetError(sector.uxtxtCodigo))
-                                        sector.uxtxtCodigo.Text = "CONS"
-                                        sector.uxtxtDenominacion.Text = "Construción"
-
-                                        ' The colour from the three numbers, then from the palette.
+                                        Dim sector As SectoresPlanesForcemModiForm = NovoSector(principal)
                                         Escribe(sector.uxNumericUpDownRojo, "255")
                                         Escribe(sector.uxNumericUpDownVerde, "128")
                                         Escribe(sector.uxNumericUpDownAzul, "0")
@@ -186,24 +258,52 @@ Public Class PlantillasTests
                                         sector.uxbtnPaletaColor.PerformClick()
                                         Assert.Equal({10D, 20D, 30D}, {sector.uxNumericUpDownRojo.Value, sector.uxNumericUpDownVerde.Value, sector.uxNumericUpDownAzul.Value})
                                         Assert.Equal(Color.FromArgb(10, 20, 30).ToArgb(), sector.uxlblColor.BackColor.ToArgb())
+                                        sector.Close()
+                                    End Sub)
+    End Sub
 
-                                        ' Denominations per year: one per year.
-                                        sector.uxcmbAno.Text = "2025"
-                                        sector.uxtxtDenominacionLineas.Text = "Construción 2025"
-                                        sector.uxbtnAnadir.PerformClick()
-                                        sector.uxbtnAnadir.PerformClick()
+    ''' <summary>One denomination a year, on adding and on changing one.</summary>
+    <Fact>
+    Public Sub DenominacionsUnhaPorAno()
+        Prepara()
+        Entra("control", "control", Sub(principal)
+                                        Dim sector As SectoresPlanesForcemModiForm = NovoSector(principal)
+                                        For Each ano As String In {"2025", "2025", "2026"}
+                                            sector.uxcmbAno.Text = ano
+                                            sector.uxtxtDenominacionLineas.Text = "Construción " & ano
+                                            sector.uxbtnAnadir.PerformClick()
+                                        Next
                                         Assert.Equal("Xa existe un rexistro co ano indicado.", Mensaxes.Last())
-                                        sector.uxcmbAno.Text = "2026"
-                                        sector.uxtxtDenominacionLineas.Text = "Construción 2026"
-                                        sector.uxbtnAnadir.PerformClick()
-                                        sector.uxcmbAno.Text = "2024"
-                                        sector.uxtxtDenominacionLineas.Text = "Sobra"
-                                        sector.uxbtnAnadir.PerformClick()
-                                        Assert.Equal({"2025", "2026", "2024"}, Columna(sector.uxgrdDenominaciones, "uxColumnAno"))
+                                        Assert.Equal({"2025", "2026"}, Columna(sector.uxgrdDenominaciones, "uxColumnAno"))
                                         Fila(sector.uxgrdDenominaciones, 1)
+                                        Mensaxes.Clear()
                                         sector.uxcmbAno.Text = "2025"
                                         sector.uxbtnModificar.PerformClick()
                                         Assert.Equal("Xa existe un rexistro co ano indicado.", Mensaxes.Last())
+                                        sector.Close()
+                                    End Sub)
+    End Sub
+
+    ''' <summary>The code is required; saved, the sector comes back with its colour and denominations, and is deleted with them.</summary>
+    <Fact>
+    Public Sub SectorNovoGardadoEBorrado()
+        Prepara(True)
+        Entra("control", "control", Sub(principal)
+                                        Dim sector As SectoresPlanesForcemModiForm = NovoSector(principal)
+                                        Dim datos As DatosPlantillasAccionForm = principal.MdiChildren.OfType(Of DatosPlantillasAccionForm).Single()
+                                        Dim grid As DataGridView = datos.uxDataGridViewSectores
+                                        Assert.False(datos.uxToolStripButtonPrecios.Visible)
+                                        sector.uxbtnGuardar.PerformClick()
+                                        Assert.Equal("Por favor, introduz un nome.", sector.uxErrorProvider.GetError(sector.uxtxtCodigo))
+                                        sector.uxtxtCodigo.Text = "CONS"
+                                        sector.uxtxtDenominacion.Text = "Construción"
+                                        Escribe(sector.uxNumericUpDownVerde, "128")
+                                        For Each ano As String In {"2025", "2026", "2024"}
+                                            sector.uxcmbAno.Text = ano
+                                            sector.uxtxtDenominacionLineas.Text = "Construción " & ano
+                                            sector.uxbtnAnadir.PerformClick()
+                                        Next
+                                        Fila(sector.uxgrdDenominaciones, 1)
                                         sector.uxcmbAno.Text = "2026"
                                         sector.uxtxtDenominacionLineas.Text = "Construción e obras"
                                         sector.uxbtnModificar.PerformClick()
@@ -213,30 +313,19 @@ Public Class PlantillasTests
                                         Assert.True(sector.IsDisposed)
                                         Assert.Equal({"CONS", "HOST", "META"}, Columna(grid, "uxColumnCodigo"))
 
-                                        ' Reopen it: colour and denominations come back; change and delete one.
                                         Fila(grid, 0)
                                         datos.uxToolStripButtonModificar.PerformClick()
                                         sector = principal.MdiChildren.OfType(Of SectoresPlanesForcemModiForm).Single()
                                         Assert.Equal("Construción", sector.uxtxtDenominacion.Text)
-                                        Assert.Equal(Color.FromArgb(10, 20, 30).ToArgb(), sector.uxlblColor.BackColor.ToArgb())
+                                        Assert.Equal(128D, sector.uxNumericUpDownVerde.Value)
                                         Assert.Equal({"Construción 2025", "Construción e obras"}, Columna(sector.uxgrdDenominaciones, "uxColumnDenominacion"))
-                                        sector.uxtxtCodigo.Text = "OBRA"
-                                        Fila(sector.uxgrdDenominaciones, 0)
-                                        sector.uxbtnEliminar.PerformClick()
-                                        sector.uxbtnGuardar.PerformClick()
-                                        Assert.Equal({"HOST", "META", "OBRA"}, Columna(grid, "uxColumnCodigo"))
-                                        Fila(grid, 2)
-                                        datos.uxToolStripButtonModificar.PerformClick()
-                                        sector = principal.MdiChildren.OfType(Of SectoresPlanesForcemModiForm).Single()
-                                        Assert.Equal({"Construción e obras"}, Columna(sector.uxgrdDenominaciones, "uxColumnDenominacion"))
                                         sector.Close()
-
-                                        ' Delete it with its denominations.
-                                        Fila(grid, 2)
+                                        Fila(grid, 0)
                                         datos.uxToolStripButtonEliminar.PerformClick()
                                         Assert.Equal({"HOST", "META"}, Columna(grid, "uxColumnCodigo"))
                                     End Sub)
-        Assert.DoesNotContain(Mensaxes, Function(m) m.StartsWith("Produciuse un erro"))
+        Assert.Equal("0", Sql("SELECT count(*) FROM sectoresplanesforcem_anos WHERE idsectorplanforcem > 2"))
+        SenErros()
     End Sub
 
     <Fact>

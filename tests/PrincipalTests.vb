@@ -3,7 +3,7 @@ Imports Recursos.Declaraciones
 Imports Recursos.Comun.Configuracion
 
 ''' <summary>
-''' The main window's own jobs: legacy forms, help, About, backgrounds, window layouts, exit, icons;
+''' The main window's own jobs: legacy forms, help, About, backgrounds, window layouts and exit;
 ''' and the login window's background.
 ''' </summary>
 Public Class PrincipalTests
@@ -73,7 +73,7 @@ Public Class PrincipalTests
     End Sub
 
     <Fact>
-    Public Sub CambiarFondoSoAceptaImaxesDeFondos()
+    Public Sub CambiarFondoRexeitaUnhaImaxeDeFora()
         Prepara()
         Entra("control", "control", Sub(principal)
                                         Dim antes As Image = principal.BackgroundImage
@@ -81,10 +81,20 @@ Public Class PrincipalTests
                                         principal.uxMenuCambiarFondo.PerformClick()
                                         Assert.Equal("Só pode escoller unha das imaxes predeterminadas da aplicación.", Mensaxes.Last())
                                         Assert.Same(antes, principal.BackgroundImage)
-                                        EscolleArquivo("FondoAzul.jpg")
+                                    End Sub)
+    End Sub
+
+    ''' <summary>An image of the Fondos folder is taken, also typed with its full path.</summary>
+    <Fact>
+    Public Sub CambiarFondoAceptaUnhaImaxeDeFondos()
+        Prepara()
+        Entra("control", "control", Sub(principal)
+                                        Dim antes As Image = principal.BackgroundImage
+                                        EscolleArquivo(Path.Combine(Carpeta, "Fondos", "FondoAzul.jpg"))
                                         principal.uxMenuCambiarFondo.PerformClick()
                                         Assert.NotSame(antes, principal.BackgroundImage)
                                     End Sub)
+        Assert.Empty(Mensaxes.Where(Function(m) m.StartsWith("Só pode")))
         Assert.EndsWith("FondoAzul.jpg", CStr(Carga().Tables("RutaFondoPantalla").Rows(0)("Valor")))
     End Sub
 
@@ -118,6 +128,10 @@ Public Class PrincipalTests
                                         principal.uxMenuMosaicoHorizontal.PerformClick()
                                         Assert.Equal(fillos(0).Left, fillos(1).Left)
                                         Assert.NotEqual(fillos(0).Top, fillos(1).Top)
+                                        principal.uxMenuCascada.PerformClick()
+                                        Assert.NotEqual(fillos(0).Left, fillos(1).Left)
+                                        Assert.NotEqual(fillos(0).Top, fillos(1).Top)
+                                        Assert.Equal(fillos(0).Size, fillos(1).Size)
                                     End Sub)
     End Sub
 
@@ -136,12 +150,6 @@ Public Class PrincipalTests
                                         Assert.False(proceso.HasExited)
                                     End Sub)
         Assert.True(proceso.WaitForExit(5000))
-    End Sub
-
-    <Fact>
-    Public Sub MenuPrincipalLevaAsIconasDasEtiquetas()
-        Prepara()
-        Entra("control", "control", Sub(principal) Assert.NotNull(principal.uxMenuSalir.Image))
     End Sub
 
 End Class

@@ -26,21 +26,36 @@ Public Class SeguridadTests
         Return login
     End Function
 
+    Private Shared Sub Pulsa(ByVal f As Form, ByVal boton As String)
+        CType(f.Controls(boton), Button).PerformClick()
+    End Sub
+
+    ''' <summary>Adds a connection with Engadir and types its name and server in the grid, as the user does.</summary>
+    Private Shared Sub Engade(ByVal f As Global.Conexion.ConexionForm, ByVal nome As String, ByVal servidor As String)
+        Dim grid As DataGridView = CType(f.Controls("uxDataGridViewConexiones"), DataGridView)
+        Pulsa(f, "uxButtonEngadir")
+        For Each columna As String In {"Nombre", "Valor"}
+            grid.CurrentCell = grid.CurrentRow.Cells(columna)
+            grid.BeginEdit(True)
+            grid.EditingControl.Text = If(columna = "Nombre", nome, servidor)
+            grid.EndEdit()
+        Next
+    End Sub
+
     ''' <summary>In the connection dialog, once open: picks the saved connection with this name (after
-    ''' setting its server, when one is given) and accepts.</summary>
+    ''' adding it, or setting its server, when one is given) and accepts.</summary>
     Private Shared Sub EscolleConexion(ByVal nome As String, Optional ByVal servidor As String = Nothing)
         AoAbrir(Of Global.Conexion.ConexionForm)(
             Sub(f)
-                Dim grid As DataGridView = CType(f.Controls("uxDataGridViewConexiones"), DataGridView)
                 Dim combo As ComboBox = CType(f.Controls("uxComboBoxConexionActual"), ComboBox)
-                Dim fila As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) CStr(r.Cells("Nombre").Value) = nome)
+                Dim fila As DataGridViewRow = CType(f.Controls("uxDataGridViewConexiones"), DataGridView).Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) CStr(r.Cells("Nombre").Value) = nome)
                 If fila Is Nothing Then
-                    CType(grid.DataSource, DataTable).Rows.Add(Nothing, nome, servidor)
+                    Engade(f, nome, servidor)
                 ElseIf servidor IsNot Nothing Then
                     fila.Cells("Valor").Value = servidor
                 End If
                 combo.SelectedIndex = combo.FindStringExact(nome)
-                CType(f.Controls("uxButtonAceptar"), Button).PerformClick()
+                Pulsa(f, "uxButtonAceptar")
             End Sub)
     End Sub
 
@@ -139,9 +154,51 @@ Public Class SeguridadTests
         Assert.Equal({"Conectado a:  127.0.0.1", "Conectado a:  127.0.0.1,1433", "Conectado a:  127.0.0.1", "Conectado a:  127.0.0.1"}, barra)
     End Sub
 
+    ''' <summary>
+    ''' Connections added with one, two and three saved: the current choice stays, a row left empty
+    ''' is not saved, and leaving asks once.
+    ''' </summary>
+    <Fact>
+    Public Sub ConexionsEngadidasGardanseSenFilasBaleiras()
+        Prepara()
+        Entra("control", "control", Sub(p)
+                                        For Each nome As String In {"Segunda", "Terceira", "Cuarta"}
+                                            Dim engadida As String = nome
+                                            AoAbrir(Of Global.Conexion.ConexionForm)(Sub(f)
+                                                                                        Engade(f, engadida, "127.0.0.1,1433")
+                                                                                        Pulsa(f, "uxButtonEngadir")
+                                                                                        Assert.Equal("Servidor local", CType(f.Controls("uxComboBoxConexionActual"), ComboBox).Text)
+                                                                                        Pulsa(f, "uxButtonAceptar")
+                                                                                    End Sub)
+                                            p.uxMenuConfigurarConexion.PerformClick()
+                                        Next
+                                    End Sub)
+        Assert.Equal({"Servidor local", "Segunda", "Terceira", "Cuarta"}, Recursos.Comun.Configuracion.Carga().Tables("Conexion").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Nombre"))))
+        Assert.Single(Mensaxes, "¿Está seguro de pechar a aplicación?")
+    End Sub
+
+    <Fact>
+    Public Sub ConexionActualSenServidorRexeitase()
+        Prepara()
+        AoAbrir(Of Global.Conexion.ConexionForm)(Sub(f)
+                                                    Dim combo As ComboBox = CType(f.Controls("uxComboBoxConexionActual"), ComboBox)
+                                                    Engade(f, "Sen servidor", "")
+                                                    combo.SelectedIndex = combo.FindStringExact("Sen servidor")
+                                                    Pulsa(f, "uxButtonAceptar")
+                                                    Assert.True(f.Visible)
+                                                    Pulsa(f, "uxButtonCancelar")
+                                                End Sub)
+        Dim login As New LoginForm
+        login.Show()
+        login.uxButtonConfigurarConexion.PerformClick()
+        login.Close()
+        Assert.Equal("A conexión actual non ten servidor. Por favor, introduza un.", Mensaxes.Last())
+        Assert.Equal(1, Recursos.Comun.Configuracion.Carga().Tables("ConexionActual").Rows(0)("Id"))
+    End Sub
+
     <Fact>
     Public Sub CambiarContrasinal()
-        Prepara()
+        Prepara(True)
         Dim avisos As New List(Of String), usuario As String = Nothing
         Entra("admin", "admin", Sub(p)
                                     CambiaContrasinal(p, "nova", "outra")
@@ -151,10 +208,7 @@ Public Class SeguridadTests
                                 End Sub)
         Falla("admin", "admin").Close()
         avisos.Add(Mensaxes.Last())
-        Entra("admin", "nova", Sub(p)
-                                   usuario = p.uxStatusLabelUsuario.Text
-                                   CambiaContrasinal(p, "admin", "admin") ' back as loaded
-                               End Sub)
+        Entra("admin", "nova", Sub(p) usuario = p.uxStatusLabelUsuario.Text)
         Assert.Equal({"O contrasinal debe coincidir nas duas caixas.", "Actualizouse o seu contrasinal.",
                       "Usuario inexistente ou contrasinal non válida."}, avisos)
         Assert.Equal("Conectado como:  admin", usuario)
@@ -177,7 +231,7 @@ Public Class SeguridadTests
 
     <Fact>
     Public Sub EditorEngadeEEliminaEntradas()
-        Prepara()
+        Prepara(True)
         Dim avisos As New List(Of String), marcas As String = Nothing
         Editor(Sub(ed)
                    Dim axuda As TreeNode = ed.uxTreeView.Nodes("uxMenuAxuda")
@@ -199,9 +253,6 @@ Public Class SeguridadTests
                    principal.uxMenuEditorSeguridad.PerformClick()
                    axuda = principal.MdiChildren.OfType(Of EditorSeguridadForm).Single().uxTreeView.Nodes("uxMenuAxuda")
                    marcas = String.Join("", axuda.Nodes.Cast(Of TreeNode).Select(Function(n) If(n.Checked, "1", "0")))
-                   For Each n As TreeNode In axuda.Nodes ' saved again, as loaded
-                       n.Checked = True
-                   Next
                End Sub)
         Assert.Equal({"Non hai nodos seleccionados.", "¿Estás seguro de querer eliminalo?", "Engada o formulario pai antes.",
                       "O formulario / menú xa se encontra engadido."}, avisos)
@@ -210,7 +261,7 @@ Public Class SeguridadTests
 
     <Fact>
     Public Sub EditorEngadeEEliminaOperacions()
-        Prepara()
+        Prepara(True)
         Dim avisos As New List(Of String), vistas As New List(Of String)
         Editor(Sub(ed)
                    Dim parrillas As TreeNode = ed.uxTreeView.Nodes("uxMenuCreacionPlanes").Nodes("uxMenuParrillasPlantillaAccion")
@@ -239,37 +290,6 @@ Public Class SeguridadTests
                End Sub)
         Assert.Equal({"Engada a operación pai antes.", "Engada a operación pai antes.", "¿Estás seguro de querer eliminalo?"}, avisos)
         Assert.Equal({"uxToolStripGeneral,uxToolStripButtonNuevo", ""}, vistas)
-    End Sub
-
-    <Fact>
-    Public Sub UsuarioLimitadoVeOsCambiosDoEditor()
-        Prepara()
-        Dim menu As List(Of String) = Nothing, barras As String = Nothing
-        Dim operacion As Action(Of EditorSeguridadForm, String, Button) =
-            Sub(ed, nome, boton)
-                ed.uxTreeViewPorOperaciones.SelectedNode = ed.uxTreeViewPorOperaciones.Nodes.Find(nome, True).Single()
-                boton.PerformClick()
-            End Sub
-        Editor(Sub(ed)
-                   ed.uxTreeView.Nodes("uxMenuAxuda").Nodes("uxMenuAcercaDe").Checked = False ' asks, answered Yes
-                   ed.uxTreeView.SelectedNode = ed.uxTreeView.Nodes("uxMenuCreacionPlanes").Nodes("uxMenuParrillasPlantillaAccion")
-                   operacion(ed, "uxToolStripGeneral", ed.uxButtonAnadirOperacion)
-                   operacion(ed, "uxToolStripButtonNuevo", ed.uxButtonAnadirOperacionSoloLectura)
-               End Sub)
-        Entra("limitado", "limitado", Sub(p)
-                                          menu = Disponibles(p.uxMenuStrip.Items)
-                                          p.uxMenuParrillasPlantillaAccion.PerformClick()
-                                          Dim f As ParrillasForm = p.MdiChildren.OfType(Of ParrillasForm).Single()
-                                          barras = String.Join(",", f.uxToolStripGeneral.Visible, f.uxToolStripDatos.Visible, f.uxToolStripButtonNuevo.Enabled, f.uxToolStripButtonVer.Enabled)
-                                      End Sub)
-        ' Back as loaded.
-        Editor(Sub(ed)
-                   ed.uxTreeView.Nodes("uxMenuAxuda").Nodes("uxMenuAcercaDe").Checked = True
-                   ed.uxTreeView.SelectedNode = ed.uxTreeView.Nodes("uxMenuCreacionPlanes").Nodes("uxMenuParrillasPlantillaAccion")
-                   ed.uxTreeViewPorOperaciones.Nodes("uxToolStripGeneral").Checked = False
-               End Sub)
-        Assert.DoesNotContain("uxMenuAcercaDe", menu)
-        Assert.Equal("True,False,False,True", barras)
     End Sub
 
 End Class

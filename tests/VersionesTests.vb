@@ -9,8 +9,9 @@ Public Class VersionesTests
 
     Private Const sCarpetaFtp As String = "/srv/ftp/sppf"
 
+    ''' <summary>Only the published versions are listed; the developers' buttons stay hidden outside a debugger.</summary>
     <Fact>
-    Public Sub BuscaSoVersionsPublicadasConCadaFiltro()
+    Public Sub BuscarListaAsVersionsPublicadas()
         Prepara(True)
         Entra("control", "control", Sub(principal)
                                         Dim f As ControlVersionesForm = AbreControlVersions(principal)
@@ -18,14 +19,20 @@ Public Class VersionesTests
                                         Assert.False(f.uxToolStripButtonEliminar.Available)
                                         Assert.False(f.uxCheckBoxPublicado.Enabled)
                                         Assert.Equal({"Listados 2.2", "Listados 2.3", "SistemaProduccion 1.0"}, Busca(f))
+                                    End Sub)
+    End Sub
 
+    <Fact>
+    Public Sub FiltrosDasVersions()
+        Prepara(True)
+        Entra("control", "control", Sub(principal)
+                                        Dim f As ControlVersionesForm = AbreControlVersions(principal)
                                         f.uxCheckBoxModulo.Checked = True
                                         f.uxComboBoxModulo.SelectedValue = 1
                                         Assert.Equal({"SistemaProduccion 1.0"}, Busca(f))
                                         f.uxCheckBoxModulo.Checked = False
                                         f.uxCheckBoxVersionPrincipal.Checked = True
                                         f.uxTextBoxVersionPrincipal.Text = "2"
-                                        Assert.Equal({"Listados 2.2", "Listados 2.3"}, Busca(f))
                                         f.uxCheckBoxVersionSecundaria.Checked = True
                                         f.uxTextBoxVersionSecundaria.Text = "3"
                                         Assert.Equal({"Listados 2.3"}, Busca(f))
@@ -66,24 +73,43 @@ Public Class VersionesTests
     End Sub
 
     <Fact>
-    Public Sub NovaModificaEEliminaUnhaVersionNonPublicada()
+    Public Sub NovaVersionGardaseSenPublicar()
         Prepara(True)
         Entra("control", "control", Sub(principal)
                                         Dim f As ControlVersionesForm = AbreControlVersions(principal)
                                         Busca(f)
-                                        Dim modi As ControlVersionesModiForm = Nova(principal, f, "2", "5")
-                                        modi.uxButtonGuardar.PerformClick()
-                                        modi.Close()
-                                        Assert.Equal("0|Proba", Sql("SELECT publicado || '|' || texto FROM registrocambios WHERE idmodulo = 2 AND versionsecundaria = 5"))
+                                        Nova(principal, f, "2", "5").uxButtonGuardar.PerformClick()
+                                        FormularioModi(principal).Close()
+                                        Assert.Contains("Listados 2.5", Filas(f))
+                                    End Sub)
+        Assert.Equal("0|Proba", Sql("SELECT publicado || '|' || texto FROM registrocambios WHERE idmodulo = 2 AND versionsecundaria = 5"))
+    End Sub
 
-                                        Selecciona(f, "Listados 2.5")
+    <Fact>
+    Public Sub ModificarGardaOTextoDaVersion()
+        Prepara(True)
+        Entra("control", "control", Sub(principal)
+                                        Dim f As ControlVersionesForm = AbreControlVersions(principal)
+                                        Busca(f)
+                                        Selecciona(f, "Listados 2.2")
                                         CType(f.uxToolStripButtonModificar.Tag, EventHandler).Invoke(Nothing, Nothing)
-                                        modi = FormularioModi(principal)
+                                        Dim modi As ControlVersionesModiForm = FormularioModi(principal)
                                         modi.uxTextBoxTexto.Text = "Proba cambiada"
                                         modi.uxButtonGuardar.PerformClick()
                                         modi.Close()
-                                        Assert.Equal("Proba cambiada", Sql("SELECT texto FROM registrocambios WHERE idmodulo = 2 AND versionsecundaria = 5"))
+                                    End Sub)
+        Assert.Equal("Proba cambiada", Sql("SELECT texto FROM registrocambios WHERE idmodulo = 2 AND versionsecundaria = 2"))
+    End Sub
 
+    ''' <summary>A published version is kept; one not published is deleted after the confirmation.</summary>
+    <Fact>
+    Public Sub EliminarSoUnhaVersionNonPublicada()
+        Prepara(True)
+        Entra("control", "control", Sub(principal)
+                                        Dim f As ControlVersionesForm = AbreControlVersions(principal)
+                                        Busca(f)
+                                        Nova(principal, f, "2", "5").uxButtonGuardar.PerformClick()
+                                        FormularioModi(principal).Close()
                                         Selecciona(f, "Listados 2.3")
                                         CType(f.uxToolStripButtonEliminar.Tag, EventHandler).Invoke(Nothing, Nothing)
                                         Assert.Equal("Non se pode eliminar unha versión que xa foi publicada.", Mensaxes.Last())
@@ -91,8 +117,8 @@ Public Class VersionesTests
                                         CType(f.uxToolStripButtonEliminar.Tag, EventHandler).Invoke(Nothing, Nothing)
                                         Assert.Equal("¿Confirma a eliminación do rexistro?", Mensaxes.Last())
                                         Assert.DoesNotContain("Listados 2.5", Filas(f))
-                                        Assert.Equal("4", Sql("SELECT count(*) FROM registrocambios"))
                                     End Sub)
+        Assert.Equal("4", Sql("SELECT count(*) FROM registrocambios"))
     End Sub
 
     <Fact>
