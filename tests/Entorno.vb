@@ -111,6 +111,24 @@ Public Module Entorno
         Return True
     End Function
 
+    ''' <summary>No error was shown (ControlErrores.Log).</summary>
+    Public Sub SenErros()
+        Assert.DoesNotContain(Mensaxes, Function(m) m.StartsWith("Produciuse un erro"))
+    End Sub
+
+    ''' <summary>Saves an operation of the form opened by the menu item, as the security editor does.</summary>
+    Public Sub GardaOperacion(ByVal menu As String, ByVal control As String, Optional ByVal soloLectura As Integer = 0)
+        Dim parametros As New Recursos.Comun.Datos.GestorParametros
+        parametros.Add("@IdOperacion", 0)
+        parametros.Add("@IdAplicacion", 14)
+        parametros.Add("@Menu", menu)
+        parametros.Add("@Nombre", control)
+        parametros.Add("@Control", control)
+        parametros.Add("@SoloLectura", soloLectura)
+        parametros.Add("@Tipo", 3)
+        Recursos.Comun.Datos.Execute("SeguridadUnificada_Operacion_CreaOperacion", parametros)
+    End Sub
+
     ''' <summary>
     ''' Logs in through the login window as the user does and runs the action on the main window,
     ''' which is then closed (its confirmation answered Yes).

@@ -46,11 +46,6 @@ Public Class ParrillasTests
         Return lista.Items.Cast(Of Object).Select(Function(i) lista.GetItemText(i)).ToArray()
     End Function
 
-    ''' <summary>No error was shown (ControlErrores.Log).</summary>
-    Private Sub SenErros()
-        Assert.DoesNotContain(Mensaxes, Function(m) m.StartsWith("Produciuse un erro"))
-    End Sub
-
     ''' <summary>Chooses the item in a combo cell through its editing control, as the user does.</summary>
     Private Sub EscolleNaCela(ByVal grid As DataGridView, ByVal fila As Integer, ByVal columna As String, ByVal texto As String)
         grid.Focus()
@@ -381,17 +376,10 @@ Public Class ParrillasTests
     Public Sub AsOperacionsGardadasLimitanOFormulario()
         Prepara(True)
         Entra("admin", "admin", Sub(principal)
-                                    For Each operacion As String() In {({"uxToolStripGeneral", "0"}), ({"uxToolStripButtonVer", "0"}), ({"uxToolStripButtonModificar", "1"}), ({"uxTabPageFiltrosParrillas", "0"})}
-                                        Dim parametros As New Recursos.Comun.Datos.GestorParametros
-                                        parametros.Add("@IdOperacion", 0)
-                                        parametros.Add("@IdAplicacion", 14)
-                                        parametros.Add("@Menu", "uxMenuParrillasPlantillaAccion")
-                                        parametros.Add("@Nombre", operacion(0))
-                                        parametros.Add("@Control", operacion(0))
-                                        parametros.Add("@SoloLectura", operacion(1))
-                                        parametros.Add("@Tipo", 3)
-                                        Recursos.Comun.Datos.Execute("SeguridadUnificada_Operacion_CreaOperacion", parametros)
-                                    Next
+                                    GardaOperacion("uxMenuParrillasPlantillaAccion", "uxToolStripGeneral")
+                                    GardaOperacion("uxMenuParrillasPlantillaAccion", "uxToolStripButtonVer")
+                                    GardaOperacion("uxMenuParrillasPlantillaAccion", "uxToolStripButtonModificar", 1)
+                                    GardaOperacion("uxMenuParrillasPlantillaAccion", "uxTabPageFiltrosParrillas")
                                     Dim parrillas As ParrillasForm = AbreParrillas(principal)
                                     Assert.False(parrillas.uxToolStripDatos.Visible)
                                     Assert.False(parrillas.uxToolStripOtros.Visible)

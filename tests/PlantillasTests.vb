@@ -45,21 +45,6 @@ Public Class PlantillasTests
         Return arquivo
     End Function
 
-    ''' <summary>Saves the operations for the form (menu "Datos para plantillas de acción") as the security editor does.</summary>
-    Private Sub GardaOperacions(ByVal ParamArray controis As String())
-        For Each control As String In controis
-            Dim parametros As New Recursos.Comun.Datos.GestorParametros
-            parametros.Add("@IdOperacion", 0)
-            parametros.Add("@IdAplicacion", 14)
-            parametros.Add("@Menu", "uxMenuDatosPlantillasAccion")
-            parametros.Add("@Nombre", control)
-            parametros.Add("@Control", control)
-            parametros.Add("@SoloLectura", 0)
-            parametros.Add("@Tipo", 3)
-            Recursos.Comun.Datos.Execute("SeguridadUnificada_Operacion_CreaOperacion", parametros)
-        Next
-    End Sub
-
     Private Function NovoModulo(ByVal principal As PrincipalForm) As ModulosAlfabetizacionModiForm
         AbreDatos(principal).uxToolStripButtonNuevo.PerformClick()
         Return principal.MdiChildren.OfType(Of ModulosAlfabetizacionModiForm).Single()
@@ -77,10 +62,6 @@ Public Class PlantillasTests
         datos.uxToolStripButtonNuevo.PerformClick()
         Return principal.MdiChildren.OfType(Of SectoresPlanesForcemModiForm).Single()
     End Function
-
-    Private Sub SenErros()
-        Assert.DoesNotContain(Mensaxes, Function(m) m.StartsWith("Produciuse un erro"))
-    End Sub
 
     ''' <summary>A new module is offered the next number and is not obsolete unless chosen.</summary>
     <Fact>
@@ -220,7 +201,9 @@ Public Class PlantillasTests
     Public Sub PrezosNonConcedidoSegueOcultoAoCambiarDePestana()
         Prepara(True)
         Entra("admin", "admin", Sub(principal)
-                                    GardaOperacions("uxToolStripGeneral", "uxToolStripButtonNuevo", "uxTabPageModulos", "uxTabPageSectores")
+                                    For Each control As String In {"uxToolStripGeneral", "uxToolStripButtonNuevo", "uxTabPageModulos", "uxTabPageSectores"}
+                                        GardaOperacion("uxMenuDatosPlantillasAccion", control)
+                                    Next
                                     Dim datos As DatosPlantillasAccionForm = AbreDatos(principal)
                                     datos.uxTabControl.SelectedTab = datos.uxTabPageSectores
                                     datos.uxTabControl.SelectedTab = datos.uxTabPageModulos
@@ -234,7 +217,8 @@ Public Class PlantillasTests
     Public Sub APestanaQueQuedaAmosaASuaLista()
         Prepara(True)
         Entra("admin", "admin", Sub(principal)
-                                    GardaOperacions("uxToolStripGeneral", "uxTabPageSectores")
+                                    GardaOperacion("uxMenuDatosPlantillasAccion", "uxToolStripGeneral")
+                                    GardaOperacion("uxMenuDatosPlantillasAccion", "uxTabPageSectores")
                                     Dim datos As DatosPlantillasAccionForm = AbreDatos(principal)
                                     Assert.Equal({datos.uxTabPageSectores}, datos.uxTabControl.TabPages.Cast(Of TabPage))
                                     Assert.True(datos.uxDataGridViewSectores.Visible)
@@ -372,7 +356,7 @@ Public Class PlantillasTests
                                         Assert.All(imaxes(), Sub(i) Assert.Null(i))
                                         sector.Close()
                                     End Sub)
-        Assert.DoesNotContain(Mensaxes, Function(m) m.StartsWith("Produciuse un erro"))
+        SenErros()
     End Sub
 
 End Class
