@@ -60,6 +60,7 @@ Public Class ParrillasModiForm
 
             ' Establecemos la gestión de errores
             AddHandler uxDataGridViewPlantillasIncluidas.DataError, AddressOf Comun.Eventos.DataGridViewDataError
+            AddHandler uxDataGridViewPlantillasIncluidas.EditingControlShowing, AddressOf Comun.Eventos.DataGridViewEditingControlShowing
             ' Creamos el hilo de búsqueda de plantillas y clientes
             myThreadPlantillas = New Comun.Threads.ThreadConsulta(Me, "up_fx_PlantillaAccion_Select", myDataTablePlantillas)
             myThreadPlantillas.FormatearColumnas = True

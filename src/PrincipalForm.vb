@@ -412,16 +412,16 @@ Public Class PrincipalForm
         'Enumeramos los procesos ejecutándose en el ordenador del usuario actual.
         procesos = Process.GetProcesses(Environment.MachineName)
         For Each p As Process In procesos
-            If p.ProcessName = sNombreProcesoTelrivel Or p.ProcessName = sNombreProcesoProyectos Then
-                Try
+            Try
+                If p.ProcessName = sNombreProcesoTelrivel Or p.ProcessName = sNombreProcesoProyectos Then
                     If Recursos.Comun.WindowsAPI.IsCurrentUserProcessWMI(p) Then
                         ' Cerramos los procesos de TELRIVEL que corresponden al usuario actual.
                         p.Kill()
                     End If
-                Catch
+                End If
+            Catch
 
-                End Try
-            End If
+            End Try
         Next
     End Sub
 

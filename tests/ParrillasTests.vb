@@ -324,7 +324,10 @@ Public Class ParrillasTests
                                     End Sub)
     End Sub
 
-    ''' <summary>The competency and tariff type chosen in their dropdown cells are saved.</summary>
+    ''' <summary>
+    ''' The competency and tariff type chosen in their dropdown cells are saved. A cell opened and left
+    ''' without choosing opens on its own item, or on none when empty, and keeps its value.
+    ''' </summary>
     <Fact>
     Public Sub CompetenciaETipoDeTarifaEscollidosNasCelasGardanse()
         Prepara(True)
@@ -335,6 +338,16 @@ Public Class ParrillasTests
                                         plantillas.Rows(0).Cells("uxColumnTarifaPC").Value = 100
                                         EscolleNaCela(plantillas, 0, "uxColumnCompetencia", "Idiomas")
                                         EscolleNaCela(plantillas, 0, "uxColumnTipoTarifaPC", "€/hora")
+                                        For Each cela In {("uxColumnCompetencia", "Competencia técnica"), ("uxColumnTipoTarifaPCS", "")}
+                                            plantillas.CurrentCell = plantillas.Rows(1).Cells(cela.Item1)
+                                            plantillas.BeginEdit(True)
+                                            Dim combo As ComboBox = CType(plantillas.EditingControl, ComboBox)
+                                            Assert.Equal(cela.Item2, combo.Text)
+                                            combo.DroppedDown = True
+                                            combo.DroppedDown = False
+                                            plantillas.CurrentCell = plantillas.Rows(1).Cells("uxColumnHoras")
+                                            Assert.Equal(cela.Item2, CStr(plantillas.Rows(1).Cells(cela.Item1).FormattedValue))
+                                        Next
                                         edicion.uxButtonGuardar.PerformClick()
                                         Assert.True(edicion.IsDisposed)
                                         edicion = Edita(principal, "Hostalería básica")

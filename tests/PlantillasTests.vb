@@ -97,6 +97,23 @@ Public Class PlantillasTests
                                     End Sub)
     End Sub
 
+    ''' <summary>Escape in an open list closes the list only: the form stays with what was typed.</summary>
+    <Fact>
+    Public Sub EscapeNaListaAbertaNonPechaOFormulario()
+        Prepara()
+        Entra("control", "control", Sub(principal)
+                                        Dim modulo As ModulosAlfabetizacionModiForm = NovoModulo(principal)
+                                        modulo.uxtxtDenominacion.Text = "Igualdade no traballo"
+                                        modulo.uxcmbTipoModulo.Focus()
+                                        modulo.uxcmbTipoModulo.DroppedDown = True
+                                        ' The key as the message loop hands it on, to the focused list first.
+                                        modulo.uxcmbTipoModulo.PreProcessMessage(Message.Create(modulo.uxcmbTipoModulo.Handle, &H100, New IntPtr(Keys.Escape), IntPtr.Zero))
+                                        Assert.False(modulo.IsDisposed)
+                                        Assert.Equal("Igualdade no traballo", modulo.uxtxtDenominacion.Text)
+                                        modulo.Close()
+                                    End Sub)
+    End Sub
+
     <Fact>
     Public Sub ADuracionTotalSegueAsHoras()
         Prepara()

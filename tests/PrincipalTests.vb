@@ -135,20 +135,29 @@ Public Class PrincipalTests
                                     End Sub)
     End Sub
 
-    ''' <summary>"Non" keeps the window open; "Si" closes it and ends the user's related processes.</summary>
+    ''' <summary>
+    ''' "Non" keeps the window open; "Si" closes it and ends the user's related processes, asked once
+    ''' each time though other processes end meanwhile.
+    ''' </summary>
     <Fact>
     Public Sub SairPreguntaEPechaOsProcesosRelacionados()
         Prepara()
         Dim programa As String = Path.Combine(Path.GetTempPath(), "femxaca")
         File.Copy("/bin/sleep", programa, True)
         Dim proceso As Process = Process.Start(programa, "60")
-        Entra("control", "control", Sub(principal)
-                                        Responde(DialogResult.No)
-                                        principal.uxMenuSalir.PerformClick()
-                                        Assert.Equal("¿Está seguro de pechar a aplicación?", Mensaxes.Last())
-                                        Assert.True(principal.Visible)
-                                        Assert.False(proceso.HasExited)
-                                    End Sub)
+        Dim breves As Process = Process.Start("bash", "-c ""while :; do sleep 0.05 & done""")
+        Try
+            Entra("control", "control", Sub(principal)
+                                            Responde(DialogResult.No)
+                                            principal.uxMenuSalir.PerformClick()
+                                            Assert.Equal("¿Está seguro de pechar a aplicación?", Mensaxes.Last())
+                                            Assert.True(principal.Visible)
+                                            Assert.False(proceso.HasExited)
+                                        End Sub)
+        Finally
+            breves.Kill()
+        End Try
+        Assert.Equal(2, Mensaxes.Count)
         Assert.True(proceso.WaitForExit(5000))
     End Sub
 

@@ -167,7 +167,7 @@ Namespace Recursos.Comun
             Public Property ModoVer As Boolean
 
             ''' <summary>
-            ''' The button (and Escape) that closes the form, in every mode.
+            ''' The button that closes the form, in every mode.
             ''' </summary>
             Public Property BotonSalir As Button
                 Get
@@ -175,7 +175,6 @@ Namespace Recursos.Comun
                 End Get
                 Set(ByVal value As Button)
                     myBotonSalir = value
-                    CancelButton = value
                 End Set
             End Property
 

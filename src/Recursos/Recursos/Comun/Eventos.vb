@@ -15,7 +15,8 @@ Namespace Recursos.Comun
         ''' <summary>
         ''' DataError of a grid: instead of the exception, warns that the value is not valid for the
         ''' column and leaves the cell in edit mode. In a combo column the item chosen in the
-        ''' editing combo is stored (Mono parses its text, not its value, into the cell).
+        ''' editing combo is stored (Mono parses its text, not its value, into the cell), and with
+        ''' none chosen the cell keeps its value.
         ''' </summary>
         Public Sub DataGridViewDataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
             Dim myGrid As DataGridView = CType(sender, DataGridView)
@@ -23,10 +24,23 @@ Namespace Recursos.Comun
             e.ThrowException = False
             If myCombo IsNot Nothing AndAlso TypeOf myGrid.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
                 myGrid.CancelEdit()
-                myGrid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = myCombo.SelectedValue
+                If myCombo.SelectedIndex > -1 Then myGrid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = myCombo.SelectedValue
                 Exit Sub
             End If
             MsgBox("O valor non é válido para a columna """ & myGrid.Columns(e.ColumnIndex).HeaderText & """.", MsgBoxStyle.Exclamation, "Atención")
+        End Sub
+
+        ''' <summary>
+        ''' EditingControlShowing of a grid: the editing combo opens on the cell's own item, or on
+        ''' none when the cell is empty (Mono leaves it on the item last chosen from its list).
+        ''' </summary>
+        Public Sub DataGridViewEditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs)
+            Dim myCombo As ComboBox = TryCast(e.Control, ComboBox)
+            If myCombo Is Nothing Then Exit Sub
+            Dim iIndice As Integer = myCombo.FindStringExact(CStr(CType(sender, DataGridView).CurrentCell.FormattedValue))
+            ' Twice: sent to none, a bound combo moves its list to the first item, which selects it.
+            myCombo.SelectedIndex = iIndice
+            myCombo.SelectedIndex = iIndice
         End Sub
 
         ''' <summary>
