@@ -139,10 +139,10 @@ LANGUAGE sql AS $$
 $$;
 
 -- Removes the operation and those beneath it (a toolbar's buttons).
-CREATE FUNCTION SeguridadUnificada_Operacion_EliminaOperacion(control varchar, idaplicacion integer)
+CREATE FUNCTION SeguridadUnificada_Operacion_EliminaOperacion(control varchar, idaplicacion integer, menu varchar)
 RETURNS void LANGUAGE sql AS $$
     DELETE FROM SeguridadUnificada_Operacion o
-    WHERE o.IdAplicacion = $2 AND (o.Control = $1 OR o.ControlPadre = $1)
+    WHERE o.IdAplicacion = $2 AND o.Menu = $3 AND (o.Control = $1 OR o.ControlPadre = $1)
 $$;
 
 CREATE FUNCTION SeguridadUnificada_Operacion_Select_PorNombreFormulario(idaplicacion integer, menu varchar)

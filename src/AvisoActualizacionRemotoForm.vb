@@ -35,8 +35,9 @@ Public Class AvisoActualizacionRemotoForm
             ' La imagen central es un gráfico de exclamación
             uxPictureBox.Image = CType(GLOBAL_ResourceManager.GetObject("Atencion"), Image)
 
-            ' Pasados 30 segundos desde que se lanza el aviso se cierra el formulario automáticamente
-            myTimer = New Timer
+            ' Pasados 30 segundos desde que se lanza el aviso se cierra el formulario automáticamente.
+            ' The timer belongs to the form's components, so it is disposed with the form.
+            myTimer = New Timer(components)
             myTimer.Interval = 1000
             myTimer.Enabled = True
 

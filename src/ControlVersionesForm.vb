@@ -159,6 +159,7 @@ Public Class ControlVersionesForm
                 Cursor = Cursors.Default
             End If
         Catch ex As Exception
+            Cursor = Cursors.Default
             Log(ex, Me)
         End Try
     End Sub
@@ -332,8 +333,9 @@ Public Class ControlVersionesForm
             'actualizase o datable principal con add ou import row
             'e en ambos casos o datarow pasa a segmento e non pertence ó datatable secundario
             If myDataTable.Rows.Count = 0 Then
-                'Engádese o rexistro á táboa principal
+                'Engádese o rexistro á táboa principal, e a grella pasa a amosala
                 myDataTable = myDataTableActualizacion
+                uxDataGridView.DataSource = myDataTable
             Else
                 ' Rows(0) requires the select by id to return the record. An empty result throws
                 ' here and in the update branch.

@@ -17,6 +17,9 @@ Public Class ControlVersionesModiForm
     'Esta variable nos sirve para determinar si se ha publicado o no el módulo
     Private bFuePublicado As Boolean
 
+    'Esta variable indica si el último guardado terminó bien
+    Private bGuardado As Boolean
+
     'Programa dedicado a subir los programas a la FTP
     Private WithEvents myUploader As New UploaderAsync
 
@@ -134,6 +137,7 @@ Public Class ControlVersionesModiForm
         Dim drwDatos As DataRow
         Dim myDataRow As DataRow
         Dim gBD As New Datos.GestorEnlaces
+        bGuardado = False
         Try
             Cursor = Cursors.WaitCursor
             ' After FuerzaVersion the publish was already confirmed, so the question is skipped.
@@ -197,6 +201,7 @@ Public Class ControlVersionesModiForm
             ' Publishing refuses while Id is 0, so reading the key back from the saved row is what
             ' allows uxButtonPublicar afterwards.
             Id = myDataRow(NombreIdRegistro)
+            bGuardado = True
 
             'Provocamos el evento guardado con éxito para que se cierre al formulario padre
             OnFinGuardado()
@@ -248,9 +253,9 @@ Public Class ControlVersionesModiForm
                             bResultado = False
                         End If
                     Else
-                        ' When editing, the record's own row matches its own module and versions,
-                        ' so only a second row counts as a duplicate.
-                        If myDataTablePrueba.Rows.Count >= 2 Then
+                        ' When editing, the record's own row may match its own module and versions,
+                        ' so only a row of another record counts as a duplicate.
+                        If myDataTablePrueba.Select(NombreIdRegistro & " <> " & Id).Length >= 1 Then
                             MsgBox("A versión que introduciu xa existe.", _
                                     MsgBoxStyle.Information, "Atención")
                             bResultado = False
@@ -259,6 +264,8 @@ Public Class ControlVersionesModiForm
                 End If
             End If
         Catch ex As Exception
+            ' Without the duplicate check nothing is saved.
+            bResultado = False
             ControlErrores.Log(ex, Me)
         End Try
         Return bResultado
@@ -365,11 +372,11 @@ Public Class ControlVersionesModiForm
         Dim oArchivoSubirInfoList As New List(Of ArchivoSubirInfo), oArchivoSubirInfo As ArchivoSubirInfo
 
         'Creamos la dirección del servidor
-        sServidor = "ftp://" + myUploader.Usuario + ":" + myUploader.Contrasena + "@" _
-                  + myUploader.Servidor + "/"
+        sServidor = "ftp://" + myUploader.Servidor + "/"
 
         'Creamos un webrequest para mirar los directorios de los archivos y enumerar los que se encuentren en el directorio raiz
         myWebRequest = CType(WebRequest.Create(sServidor), FtpWebRequest)
+        myWebRequest.Credentials = New NetworkCredential(myUploader.Usuario, myUploader.Contrasena)
         ' NLST lists only names in the server root, one per line, so files in subfolders are never
         ' considered.
         myWebRequest.Method = "NLST"
@@ -388,7 +395,8 @@ Public Class ControlVersionesModiForm
                 oArchivoSubirInfoList.Add(CreaInformacionArchivo(sLinea))
                 sLinea = oStreamReader.ReadLine
             Catch
-                'El formato del archivo no cumple el patrón de borrado
+                'La lectura del listado ha fallado: se tratan los nombres leídos hasta ahora
+                Exit Do
             End Try
         Loop
 
@@ -415,8 +423,9 @@ Public Class ControlVersionesModiForm
                             'para cosas opcionales y para versiones muy antigüas
                             EliminaVersionAntigua(oArchivoSubirInfo.Nombre)
                         End If
-                        If (oArchivoSubirInfo.VersionSecundaria < (myArchivoSubirInfoActual.VersionSecundaria - 1)) Then
-                            'Tiene versiones anteriores, las eliminamos
+                        If oArchivoSubirInfo.VersionPrincipal = myArchivoSubirInfoActual.VersionPrincipal _
+                           AndAlso (oArchivoSubirInfo.VersionSecundaria < (myArchivoSubirInfoActual.VersionSecundaria - 1)) Then
+                            'Tiene versiones secundarias anteriores de la misma versión principal, las eliminamos
                             EliminaVersionAntigua(oArchivoSubirInfo.Nombre)
                         End If
                     End If
@@ -492,7 +501,8 @@ Public Class ControlVersionesModiForm
         bFuePublicado = True
         'Guardamos la información del formulario y nos salimos del formulario
         uxButtonGuardar_Click(Me, New EventArgs)
-        MsgBox("Operación completada.", MsgBoxStyle.Information, "Completado")
+        ' A save that failed has already shown its error or its marks, so completion is not told.
+        If bGuardado Then MsgBox("Operación completada.", MsgBoxStyle.Information, "Completado")
 
     End Sub
 
@@ -503,8 +513,7 @@ Public Class ControlVersionesModiForm
         Dim myWebRequest As FtpWebRequest, sServidor As String
 
         'Creamos la dirección del servidor
-        sServidor = "ftp://" + myUploader.Usuario + ":" + myUploader.Contrasena + "@" _
-                  + myUploader.Servidor + "/" + sArchivo
+        sServidor = "ftp://" + myUploader.Servidor + "/" + sArchivo
 
         'Preguntamos si queremos eliminar la versión antigua
         If MsgBox("Vaise eliminar a versión antiga " & sArchivo & "., ¿desexa continuar?", _
@@ -512,11 +521,12 @@ Public Class ControlVersionesModiForm
                   "Atención") = MsgBoxResult.Yes Then
             'La borramos
             myWebRequest = CType(WebRequest.Create(sServidor), FtpWebRequest)
+            myWebRequest.Credentials = New NetworkCredential(myUploader.Usuario, myUploader.Contrasena)
             'Eliminamos el archivo
             myWebRequest.Method = "DELE"
-            ' The response is requested only to send DELE; a failure throws to the caller, where
-            ' the Catch in CompruebaVersionAntigua skips that file.
-            myWebRequest.GetResponse()
+            ' The response is requested only to send DELE, and closed at once; a failure throws to
+            ' the caller, where the Catch in CompruebaVersionAntigua skips that file.
+            myWebRequest.GetResponse().Close()
         End If
 
     End Sub
@@ -548,9 +558,13 @@ Public Class ControlVersionesModiForm
                     & vbNewLine & vbNewLine & "Non se forzou a versión.", MsgBoxStyle.Exclamation, "Erro")
         Else
             MsgBox("O arquivo foi subido correctamente.", MsgBoxStyle.Information, "Completado")
-            ' The old-version cleanup runs before the version is forced; an exception while
-            ' listing the server is not caught here, so FuerzaVersion is skipped in that case.
-            CompruebaVersionAntigua()
+            ' The old-version cleanup runs before the version is forced; a failure while listing the
+            ' server is shown, and the version is forced all the same.
+            Try
+                CompruebaVersionAntigua()
+            Catch ex As Exception
+                ControlErrores.Log(ex, Me)
+            End Try
             FuerzaVersion()
         End If
     End Sub

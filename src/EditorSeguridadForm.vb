@@ -375,9 +375,9 @@ Public Class EditorSeguridadForm
                     myCurrentTreeNode.Checked = False
                 Next
 
-                ' The operation is removed by @Control and @IdAplicacion only. The nombre argument
-                ' is not sent, and neither is the menu.
-                EliminaOperacion(e.Node.Text, e.Node.Name)
+                ' The operation is removed by @Control, @IdAplicacion and the selected form's @Menu.
+                ' The nombre argument is not sent.
+                EliminaOperacion(myElementoMenu, e.Node.Text, e.Node.Name)
             Else
                 e.Node.Checked = True
             End If
@@ -459,7 +459,7 @@ Public Class EditorSeguridadForm
         cmdSeguridad.Connection.Close()
     End Sub
 
-    Private Sub EliminaOperacion(ByVal nombre As String, ByVal control As String)
+    Private Sub EliminaOperacion(ByRef elementoMenu As ElementoMenu, ByVal nombre As String, ByVal control As String)
         Dim cmdSeguridad As New SqlCommand
 
         cmdSeguridad.CommandType = CommandType.StoredProcedure
@@ -468,6 +468,7 @@ Public Class EditorSeguridadForm
 
         cmdSeguridad.Parameters.AddWithValue("@Control", control)
         cmdSeguridad.Parameters.AddWithValue("@IdAplicacion", GLOBAL_IdAplicacion)
+        cmdSeguridad.Parameters.AddWithValue("@Menu", elementoMenu.Nombre)
 
         cmdSeguridad.Connection.Open()
         cmdSeguridad.ExecuteNonQuery()

@@ -48,10 +48,11 @@ Public Class LoginForm
         GLOBAL_Conexion = New ConexionSQL
         GLOBAL_Conexion.BaseDatos = "forcem2001"
         GLOBAL_Conexion.Servidor = ""
-        GLOBAL_Conexion.Contrasena = "<db-password>"
-        GLOBAL_Conexion.ContrasenaLimitado = "<db-limited-password>"
-        GLOBAL_Conexion.Usuario = "usu_ges"
-        GLOBAL_Conexion.UsuarioLimitado = "intecoflatron"
+        ' The database accounts come from the program's settings (App.config), not from the binary.
+        GLOBAL_Conexion.Contrasena = My.Settings.ConexionContrasena
+        GLOBAL_Conexion.ContrasenaLimitado = My.Settings.ConexionContrasenaLimitado
+        GLOBAL_Conexion.Usuario = My.Settings.ConexionUsuario
+        GLOBAL_Conexion.UsuarioLimitado = My.Settings.ConexionUsuarioLimitado
 
         ' The form has no border, so this region clips the window to a rounded rectangle over the
         ' 368 by 510 client area, with 30 by 30 corner ellipses.
@@ -235,15 +236,15 @@ Public Class LoginForm
                 If moduloinfo.EstaInstalado Then
                     ' This writes only into the local copy of the service data.
                     drModulo.Item("VersionInstalada") = CStr(moduloinfo.VersionPrincipalListados) & "." & CStr(moduloinfo.VersionSecundariaListados)
-                    ' The minor part is compared only when the major part is not lower. Installed
-                    ' 1.9 against required 2.0 is mandatory, and installed 2.3 against required
-                    ' 2.5 is optional.
+                    ' The minor part is compared only when the major parts are equal. Installed
+                    ' 1.9 against required 2.0 is mandatory, installed 2.3 against required 2.5 is
+                    ' optional, and installed 3.1 against required 2.5 needs nothing.
                     If moduloinfo.VersionPrincipalListados < CInt(drModulo.Item("VersionPrincipal")) Then
                         moduloinfo.NecesitaActualizar = Actualizacion.NecesitaActualizar.moduloNoInstalado
                         actualizacionGalvara = Actualizacion.NecesitaActualizar.moduloNoInstalado
                         Return actualizacionGalvara
                     Else
-                        If moduloinfo.VersionSecundariaListados < CInt(drModulo.Item("VersionSecundaria")) Then
+                        If moduloinfo.VersionPrincipalListados = CInt(drModulo.Item("VersionPrincipal")) AndAlso moduloinfo.VersionSecundariaListados < CInt(drModulo.Item("VersionSecundaria")) Then
                             actualizacionGalvara = Actualizacion.NecesitaActualizar.moduloNecesitaActualizarOpcional
                         End If
                     End If
@@ -260,7 +261,7 @@ Public Class LoginForm
                         actualizacionGalvara = Actualizacion.NecesitaActualizar.moduloNoInstalado
                         Return actualizacionGalvara
                     Else
-                        If moduloinfo.FileVersionInfo.FileMinorPart < CInt(drModulo.Item("VersionSecundaria")) Then
+                        If moduloinfo.FileVersionInfo.FileMajorPart = CInt(drModulo.Item("VersionPrincipal")) AndAlso moduloinfo.FileVersionInfo.FileMinorPart < CInt(drModulo.Item("VersionSecundaria")) Then
                             moduloinfo.NecesitaActualizar = Actualizacion.NecesitaActualizar.moduloNecesitaActualizarOpcional
                             actualizacionGalvara = Actualizacion.NecesitaActualizar.moduloNecesitaActualizarOpcional
                         End If
@@ -278,8 +279,8 @@ Public Class LoginForm
     End Function
 
     Private Sub AccesoDirecto()
-        uxTextBoxUsuario.Text = "control"
-        uxTextBoxContraseña.Text = "<debug-password>"
+        uxTextBoxUsuario.Text = My.Settings.AccesoDirectoUsuario
+        uxTextBoxContraseña.Text = My.Settings.AccesoDirectoContrasena
         uxButtonAceptar_Click(Nothing, Nothing)
     End Sub
 
@@ -384,7 +385,15 @@ Public Class LoginForm
 
         posicionSlash = rutaArchivo.LastIndexOf("\")
 
-        imagenLogin = Image.FromFile(rutaArchivo.Replace("\"c, IO.Path.DirectorySeparatorChar))
+        ' A file that is not an image only shows a notice, and the background stays as it was.
+        Try
+            imagenLogin = Image.FromFile(rutaArchivo.Replace("\"c, IO.Path.DirectorySeparatorChar))
+        Catch ex As Exception
+            MsgBox("O arquivo escollido non é unha imaxe.", MsgBoxStyle.Information, "Atención")
+            Exit Sub
+        End Try
+        ' The previous image is released, so its file is no longer held open.
+        If uxPictureBoxLogo.Image IsNot Nothing Then uxPictureBoxLogo.Image.Dispose()
         uxPictureBoxLogo.Image = imagenLogin
 
         datosConfiguracion = Configuracion.Carga()

@@ -81,6 +81,7 @@ Public Class ModuloAlfabetizacionPrecioAnoModiForm
             Me.Close()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Recursos.Comun.ControlErrores.Log(ex, Me)
         End Try
     End Sub

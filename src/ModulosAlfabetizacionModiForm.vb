@@ -103,6 +103,7 @@ Public Class ModulosAlfabetizacionModiForm
             Close()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Log(ex, Me)
         End Try
     End Sub
@@ -110,9 +111,9 @@ Public Class ModulosAlfabetizacionModiForm
         Try
 
             Validacion = True
-            ' Only the name is required. Clearing the error after a valid check removes the mark
+            ' Only the name is required, and spaces alone are no name. Clearing the error after a valid check removes the mark
             ' left by an earlier failed save.
-            If String.IsNullOrEmpty(uxtxtDenominacion.Text) Then
+            If String.IsNullOrWhiteSpace(uxtxtDenominacion.Text) Then
                 uxErrorProvider.SetError(uxtxtDenominacion, "Por favor, introduza un nome.")
                 Validacion = False
                 Exit Function
@@ -139,12 +140,12 @@ Public Class ModulosAlfabetizacionModiForm
         SumaHoras()
     End Sub
     ''' <summary>
-    ''' Missing values count as zero, and the total always shows two decimals: 10.5 theory hours
+    ''' Missing or partly typed values (a lone sign or separator) count as zero, and the total always shows two decimals: 10.5 theory hours
     ''' plus 4 practice hours shows as 14.50, using the current culture's decimal separator.
     ''' </summary>
     Private Sub SumaHoras()
-        Dim nDP As Double = IIf(uxnudDuracionPractica.Text = String.Empty, 0, uxnudDuracionPractica.Text)
-        Dim nDT As Double = IIf(uxnudDuracionTeorica.Text = String.Empty, 0, uxnudDuracionTeorica.Text)
+        Dim nDP As Double = IIf(Not IsNumeric(uxnudDuracionPractica.Text), 0, uxnudDuracionPractica.Text)
+        Dim nDT As Double = IIf(Not IsNumeric(uxnudDuracionTeorica.Text), 0, uxnudDuracionTeorica.Text)
         uxtxtDuracionTotal.Text = Format(nDP + nDT, "0.00")
     End Sub
 

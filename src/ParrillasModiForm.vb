@@ -270,8 +270,9 @@ Public Class ParrillasModiForm
             ' the grid are not stored. This runs after Validacion, which checks the rates only for
             ' "Sí".
             If uxComboBoxTarifa.SelectedIndex() = 0 Then
-                ' Si la parrilla no tiene tarifa, borramos los datos de las plantillas
+                ' Si la parrilla no tiene tarifa, borramos los datos de las plantillas (las quitadas no se tocan)
                 For Each registro As DataRow In myDataTablePlantillasIncluidas.Rows
+                    If registro.RowState = DataRowState.Deleted Then Continue For
                     registro.Item("TarifaPC") = 0
                     registro.Item("TipoTarifaPC") = DBNull.Value
                     registro.Item("TarifaPCS") = 0
@@ -555,7 +556,7 @@ Public Class ParrillasModiForm
             ' Removing is refused for the same reason as adding, because the available list is
             ' rebuilt when the query ends.
             If myThreadClientes.Estado = Comun.Threads.ThreadConsulta.EstadoThread.Buscando Then
-                Me.Cursor = Cursors.WaitCursor
+                Me.Cursor = Cursors.Default
                 Exit Sub
             End If
             lista = Comun.ControlUX.CogeRegistrosSeleccionados(uxListBoxClientesIncluidos)
@@ -844,7 +845,9 @@ Public Class ParrillasModiForm
 
             ' Fila del nombre de los sectores incluidos
             For i = 0 To myDataTableSectoresIncluidos.Rows.Count - 1
-                ' Sector names are joined with ", " and no leading separator, for example "A, B".
+                ' Sector names are joined with ", " and no leading separator, for example "A, B";
+                ' removed sectors are left out.
+                If myDataTableSectoresIncluidos.Rows(i).RowState = DataRowState.Deleted Then Continue For
                 If sectores.ToString <> "" Then sectores.Append(", ")
                 sectores.Append(CStr(myDataTableSectoresIncluidos.Rows(i).Item("Sector")))
             Next

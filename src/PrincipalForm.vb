@@ -484,7 +484,15 @@ Public Class PrincipalForm
 
         ' The image is applied before saving, so if the save fails the background still changes
         ' for this session.
-        i = Image.FromFile(sRutaFondoPantalla.Replace("\"c, IO.Path.DirectorySeparatorChar))
+        ' A file that is not an image only shows a notice, and the background stays as it was.
+        Try
+            i = Image.FromFile(sRutaFondoPantalla.Replace("\"c, IO.Path.DirectorySeparatorChar))
+        Catch ex As Exception
+            MsgBox("O arquivo escollido non é unha imaxe.", MsgBoxStyle.Information, "Atención")
+            Exit Sub
+        End Try
+        ' The previous image is released, so its file is no longer held open.
+        If Me.BackgroundImage IsNot Nothing Then Me.BackgroundImage.Dispose()
         Me.BackgroundImage = i
 
         'Guardamos en el archivo de config la rutaFondoPantalla

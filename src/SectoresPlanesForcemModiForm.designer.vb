@@ -423,7 +423,7 @@ Partial Class SectoresPlanesForcemModiForm
         '
         'uxbtnBorrarFondoAccionesFormativas
         '
-        Me.uxbtnBorrarFondoAccionesFormativas.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.uxbtnBorrarFondoAccionesFormativas.DialogResult = System.Windows.Forms.DialogResult.None
         Me.uxbtnBorrarFondoAccionesFormativas.Location = New System.Drawing.Point(255, 177)
         Me.uxbtnBorrarFondoAccionesFormativas.Name = "uxbtnBorrarFondoAccionesFormativas"
         Me.uxbtnBorrarFondoAccionesFormativas.Size = New System.Drawing.Size(31, 24)
@@ -433,7 +433,7 @@ Partial Class SectoresPlanesForcemModiForm
         '
         'uxbtnFondoAccionesFormativas
         '
-        Me.uxbtnFondoAccionesFormativas.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.uxbtnFondoAccionesFormativas.DialogResult = System.Windows.Forms.DialogResult.None
         Me.uxbtnFondoAccionesFormativas.Location = New System.Drawing.Point(223, 177)
         Me.uxbtnFondoAccionesFormativas.Name = "uxbtnFondoAccionesFormativas"
         Me.uxbtnFondoAccionesFormativas.Size = New System.Drawing.Size(31, 24)
@@ -473,7 +473,7 @@ Partial Class SectoresPlanesForcemModiForm
         '
         'uxbtnBorrarFondoIndice
         '
-        Me.uxbtnBorrarFondoIndice.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.uxbtnBorrarFondoIndice.DialogResult = System.Windows.Forms.DialogResult.None
         Me.uxbtnBorrarFondoIndice.Location = New System.Drawing.Point(255, 176)
         Me.uxbtnBorrarFondoIndice.Name = "uxbtnBorrarFondoIndice"
         Me.uxbtnBorrarFondoIndice.Size = New System.Drawing.Size(31, 24)
@@ -483,7 +483,7 @@ Partial Class SectoresPlanesForcemModiForm
         '
         'uxbtnFondoIndice
         '
-        Me.uxbtnFondoIndice.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.uxbtnFondoIndice.DialogResult = System.Windows.Forms.DialogResult.None
         Me.uxbtnFondoIndice.Location = New System.Drawing.Point(223, 176)
         Me.uxbtnFondoIndice.Name = "uxbtnFondoIndice"
         Me.uxbtnFondoIndice.Size = New System.Drawing.Size(31, 24)
@@ -523,7 +523,7 @@ Partial Class SectoresPlanesForcemModiForm
         '
         'uxbtnBorrarLogo
         '
-        Me.uxbtnBorrarLogo.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.uxbtnBorrarLogo.DialogResult = System.Windows.Forms.DialogResult.None
         Me.uxbtnBorrarLogo.Location = New System.Drawing.Point(255, 177)
         Me.uxbtnBorrarLogo.Name = "uxbtnBorrarLogo"
         Me.uxbtnBorrarLogo.Size = New System.Drawing.Size(31, 24)
@@ -533,7 +533,7 @@ Partial Class SectoresPlanesForcemModiForm
         '
         'uxbtnLogo
         '
-        Me.uxbtnLogo.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.uxbtnLogo.DialogResult = System.Windows.Forms.DialogResult.None
         Me.uxbtnLogo.Location = New System.Drawing.Point(223, 177)
         Me.uxbtnLogo.Name = "uxbtnLogo"
         Me.uxbtnLogo.Size = New System.Drawing.Size(31, 24)
@@ -573,7 +573,7 @@ Partial Class SectoresPlanesForcemModiForm
         '
         'uxbtnBorrarPortada
         '
-        Me.uxbtnBorrarPortada.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.uxbtnBorrarPortada.DialogResult = System.Windows.Forms.DialogResult.None
         Me.uxbtnBorrarPortada.Location = New System.Drawing.Point(255, 178)
         Me.uxbtnBorrarPortada.Name = "uxbtnBorrarPortada"
         Me.uxbtnBorrarPortada.Size = New System.Drawing.Size(31, 24)
@@ -583,7 +583,7 @@ Partial Class SectoresPlanesForcemModiForm
         '
         'uxbtnPortada
         '
-        Me.uxbtnPortada.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.uxbtnPortada.DialogResult = System.Windows.Forms.DialogResult.None
         Me.uxbtnPortada.Location = New System.Drawing.Point(223, 178)
         Me.uxbtnPortada.Name = "uxbtnPortada"
         Me.uxbtnPortada.Size = New System.Drawing.Size(31, 24)

@@ -201,7 +201,7 @@ Public Class SectoresPlanesForcemModiForm
         Try
             Validacion = True
             ' Validaciones. Utilizo el control "uxErrorProvider" para informar del error.
-            If String.IsNullOrEmpty(uxtxtCodigo.Text) Then
+            If String.IsNullOrWhiteSpace(uxtxtCodigo.Text) Then
                 uxErrorProvider.SetError(uxtxtCodigo, "Por favor, introduz un nome.")
                 Validacion = False
                 Exit Function
@@ -223,9 +223,10 @@ Public Class SectoresPlanesForcemModiForm
     ''' <remarks></remarks>
     Public Sub MuestraColor(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If Not bCambiandoColor Then
-            ' All three components are limited to 0..255 by the designer Maximum, which is the
-            ' range Color.FromArgb accepts. For example, 255, 128, 0 gives orange.
-            myColor = Color.FromArgb(CInt(uxNumericUpDownRojo.Text), CInt(uxNumericUpDownVerde.Text), CInt(uxNumericUpDownAzul.Text))
+            ' All three values are limited to 0..255 by the designer Maximum, which is the range
+            ' Color.FromArgb accepts; the typed text may be empty or out of range until validated,
+            ' so it is not read. For example, 255, 128, 0 gives orange.
+            myColor = Color.FromArgb(CInt(uxNumericUpDownRojo.Value), CInt(uxNumericUpDownVerde.Value), CInt(uxNumericUpDownAzul.Value))
             uxlblColor.BackColor = myColor
         End If
     End Sub
@@ -280,9 +281,9 @@ Public Class SectoresPlanesForcemModiForm
                     Exit Sub
                 End If
                 uxtxtPortada.Text = openFD.FileName
-                ' The stream is left open because an Image created from a stream needs that stream
-                ' for as long as the image is used.
-                uxPictureBoxPortada.Image = Image.FromStream(openFD.OpenFile())
+                ' An Image created from a stream needs that stream for as long as the image is used,
+                ' so it is read from a copy in memory and the file is not held open.
+                uxPictureBoxPortada.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(openFD.FileName)))
             End If
         Catch ex As Exception
             Log(ex, Me)
@@ -311,7 +312,7 @@ Public Class SectoresPlanesForcemModiForm
                     Exit Sub
                 End If
                 uxtxtLogo.Text = openFD.FileName
-                uxPictureBoxLogo.Image = Image.FromStream(openFD.OpenFile())
+                uxPictureBoxLogo.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(openFD.FileName)))
             End If
         Catch ex As Exception
             Log(ex, Me)
@@ -340,7 +341,7 @@ Public Class SectoresPlanesForcemModiForm
                     Exit Sub
                 End If
                 uxtxtFondoIndice.Text = openFD.FileName
-                uxPictureBoxFondoIndice.Image = Image.FromStream(openFD.OpenFile())
+                uxPictureBoxFondoIndice.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(openFD.FileName)))
             End If
         Catch ex As Exception
             Log(ex, Me)
@@ -369,7 +370,7 @@ Public Class SectoresPlanesForcemModiForm
                     Exit Sub
                 End If
                 uxtxtFondoAccionesFormativas.Text = openFD.FileName
-                uxPictureBoxFondoAccionesFormativas.Image = Image.FromStream(openFD.OpenFile())
+                uxPictureBoxFondoAccionesFormativas.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(openFD.FileName)))
             End If
         Catch ex As Exception
             Log(ex, Me)

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports System.Xml.Linq
 
 ''' <summary>
 ''' What the tests share: a fresh settings file and database, the answers to the program's message
@@ -40,6 +41,10 @@ Public Module Entorno
     ''' </summary>
     Public Sub Prepara(Optional ByVal cargaBase As Boolean = False)
         File.Copy(Path.Combine(Raiz, "src", "Configuracion.xml"), Path.Combine(Carpeta, "Configuracion.xml"), True)
+        ' The program's settings from its App.config, which Mono reads for the program's own exe only.
+        For Each axuste As XElement In XDocument.Load(Path.Combine(Raiz, "src", "App.config")).Descendants("setting")
+            Global.SistemaProduccionPlansFormativos.My.MySettings.Default(axuste.@name) = axuste.<value>.Value
+        Next
         If cargaBase Then
             Dim carga As Process = Process.Start("bash", Path.Combine(Raiz, "db", "carga.sh"))
             carga.WaitForExit()

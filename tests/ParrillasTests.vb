@@ -269,6 +269,11 @@ Public Class ParrillasTests
                                         edicion.uxButtonAñadirCliente.PerformClick()
                                         Escolle(edicion.uxListBoxClientesIncluidos, "Hotel Compostela")
                                         edicion.uxButtonEliminarCliente.PerformClick()
+                                        ' The removed sector is not exported, and a removed template is saved as removed.
+                                        edicion.uxMenuExportarExcel.PerformClick()
+                                        edicion.uxDataGridViewPlantillasIncluidas.ClearSelection()
+                                        edicion.uxDataGridViewPlantillasIncluidas.Rows(1).Cells("uxColumnDenominacionInc").Selected = True
+                                        edicion.uxButtonEliminarPlantilla.PerformClick()
                                         edicion.uxButtonGuardar.PerformClick()
                                         Assert.True(edicion.IsDisposed)
 
@@ -276,6 +281,7 @@ Public Class ParrillasTests
                                         Assert.Equal({"Comercio"}, Textos(edicion.uxListBoxSectoresIncluidos))
                                         Assert.Equal({"Plan agrupado", "Plan de empresa"}, Textos(edicion.uxListBoxTiposPlanIncluidos))
                                         Assert.Equal({"Bodegas Ribeiro"}, Textos(edicion.uxListBoxClientesIncluidos))
+                                        Assert.Equal(1, edicion.uxDataGridViewPlantillasIncluidas.Rows.Count)
                                         edicion.Close()
                                     End Sub)
         SenErros()
@@ -284,7 +290,7 @@ Public Class ParrillasTests
     ''' <summary>A template found by the search goes after the last priority; a selected one is removed.</summary>
     <Fact>
     Public Sub PlantillaEngadidaTomaAPrioridadeSeguinte()
-        Prepara()
+        Prepara(True)
         Entra("control", "control", Sub(principal)
                                         Dim edicion As ParrillasModiForm = Edita(principal, "Hostalería básica")
                                         Dim plantillas As DataGridView = edicion.uxDataGridViewPlantillasIncluidas

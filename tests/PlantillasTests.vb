@@ -122,6 +122,9 @@ Public Class PlantillasTests
                                         modulo.uxnudDuracionTeorica.Value = 10.5D
                                         modulo.uxnudDuracionPractica.Value = 4D
                                         Assert.Equal(Format(14.5, "0.00"), modulo.uxtxtDuracionTotal.Text)
+                                        ' A lone sign, as typed before the digits, counts as zero.
+                                        modulo.uxnudDuracionTeorica.Controls.OfType(Of TextBox)().Single().Text = "-"
+                                        Assert.Equal(Format(4, "0.00"), modulo.uxtxtDuracionTotal.Text)
                                         modulo.Close()
                                     End Sub)
     End Sub
@@ -251,6 +254,10 @@ Public Class PlantillasTests
                                         Escribe(sector.uxNumericUpDownVerde, "128")
                                         Escribe(sector.uxNumericUpDownAzul, "0")
                                         Assert.Equal(Color.FromArgb(255, 128, 0).ToArgb(), sector.uxlblColor.BackColor.ToArgb())
+                                        ' A box emptied and then clicked keeps the colour.
+                                        sector.uxNumericUpDownRojo.Controls.OfType(Of TextBox)().Single().Text = ""
+                                        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(sector.uxNumericUpDownRojo, {EventArgs.Empty})
+                                        Assert.Equal(Color.FromArgb(255, 128, 0).ToArgb(), sector.uxlblColor.BackColor.ToArgb())
                                         AoAbrirDialogo(Of ColorDialog)(Sub(d)
                                                                            Assert.Equal(Color.FromArgb(255, 128, 0).ToArgb(), d.Color.ToArgb())
                                                                            CType(Campo(d, "selectedColorPanel"), Panel).BackColor = Color.FromArgb(10, 20, 30)
@@ -374,6 +381,29 @@ Public Class PlantillasTests
                                         sector.Close()
                                     End Sub)
         SenErros()
+    End Sub
+
+    ''' <summary>Shown as a dialog, the form is not closed by choosing or clearing an image.</summary>
+    <Fact>
+    Public Sub ImaxesNonPechanOSectorAbertoComoDialogo()
+        Dim pequena As String = Jpeg()
+        Dim resultados As New List(Of DialogResult)
+        Prepara()
+        Entra("control", "control", Sub(principal)
+                                        AoAbrir(Of SectoresPlanesForcemModiForm)(Sub(sector)
+                                                                                     sector.TabControl1.SelectedTab = sector.uxTabPageImagenes
+                                                                                     For Each boton As Button In {sector.uxbtnPortada, sector.uxbtnBorrarPortada, sector.uxbtnLogo, sector.uxbtnBorrarLogo, sector.uxbtnFondoIndice, sector.uxbtnBorrarFondoIndice, sector.uxbtnFondoAccionesFormativas, sector.uxbtnBorrarFondoAccionesFormativas}
+                                                                                         If Not boton.Name.StartsWith("uxbtnBorrar") Then EscolleArquivo(pequena)
+                                                                                         boton.PerformClick()
+                                                                                         resultados.Add(sector.DialogResult)
+                                                                                     Next
+                                                                                     sector.Close()
+                                                                                 End Sub)
+                                        Using sector As New SectoresPlanesForcemModiForm
+                                            sector.ShowDialog(principal)
+                                        End Using
+                                    End Sub)
+        Assert.Equal(Enumerable.Repeat(DialogResult.None, 8), resultados)
     End Sub
 
 End Class

@@ -81,6 +81,13 @@ Public Class PrincipalTests
                                         principal.uxMenuCambiarFondo.PerformClick()
                                         Assert.Equal("Só pode escoller unha das imaxes predeterminadas da aplicación.", Mensaxes.Last())
                                         Assert.Same(antes, principal.BackgroundImage)
+                                        Dim texto As String = Path.Combine(Carpeta, "Fondos", "Notas.txt")
+                                        File.WriteAllText(texto, "")
+                                        EscolleArquivo(texto)
+                                        principal.uxMenuCambiarFondo.PerformClick()
+                                        File.Delete(texto)
+                                        Assert.Equal("O arquivo escollido non é unha imaxe.", Mensaxes.Last())
+                                        Assert.Same(antes, principal.BackgroundImage)
                                     End Sub)
     End Sub
 
@@ -104,6 +111,10 @@ Public Class PrincipalTests
         Prepara()
         Dim login As New LoginForm
         login.Show()
+        EscolleArquivo(Path.Combine(Carpeta, "Configuracion.xml"))
+        login.uxMenuCambiarFondo.PerformClick()
+        Assert.Equal("O arquivo escollido non é unha imaxe.", Mensaxes.Single())
+        Mensaxes.Clear()
         EscolleArquivo("LoginAzul.jpg")
         login.uxMenuCambiarFondo.PerformClick()
         login.Close()

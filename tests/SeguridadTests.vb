@@ -264,6 +264,8 @@ Public Class SeguridadTests
         Prepara(True)
         Dim avisos As New List(Of String), vistas As New List(Of String)
         Editor(Sub(ed)
+                   ' The same control saved for another form stays when this form's is removed.
+                   GardaOperacion("uxMenuControlVersions", "uxToolStripGeneral")
                    Dim parrillas As TreeNode = ed.uxTreeView.Nodes("uxMenuCreacionPlanes").Nodes("uxMenuParrillasPlantillaAccion")
                    Dim operacions As TreeNodeCollection = ed.uxTreeViewPorOperaciones.Nodes
                    Dim xeral As TreeNode
@@ -290,6 +292,7 @@ Public Class SeguridadTests
                End Sub)
         Assert.Equal({"Engada a operación pai antes.", "Engada a operación pai antes.", "¿Estás seguro de querer eliminalo?"}, avisos)
         Assert.Equal({"uxToolStripGeneral,uxToolStripButtonNuevo", ""}, vistas)
+        Assert.Equal("1", Sql("SELECT count(*) FROM seguridadunificada_operacion WHERE menu = 'uxMenuControlVersions'"))
     End Sub
 
 End Class

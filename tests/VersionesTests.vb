@@ -85,6 +85,22 @@ Public Class VersionesTests
         Assert.Equal("0|Proba", Sql("SELECT publicado || '|' || texto FROM registrocambios WHERE idmodulo = 2 AND versionsecundaria = 5"))
     End Sub
 
+    ''' <summary>A new version saved after a search that found nothing is shown in the grid.</summary>
+    <Fact>
+    Public Sub NovaVersionAmosaseTrasUnhaBusquedaBaleira()
+        Prepara(True)
+        Entra("control", "control", Sub(principal)
+                                        Dim f As ControlVersionesForm = AbreControlVersions(principal)
+                                        f.uxCheckBoxVersionPrincipal.Checked = True
+                                        f.uxTextBoxVersionPrincipal.Text = "9"
+                                        Assert.Empty(Busca(f))
+                                        Nova(principal, f, "2", "5").uxButtonGuardar.PerformClick()
+                                        FormularioModi(principal).Close()
+                                        Assert.Equal({"Listados 2.5"}, Filas(f))
+                                        Assert.Equal("Mostrando 1 registro(s)", f.uxToolStripStatusLabelRegistros.Text)
+                                    End Sub)
+    End Sub
+
     <Fact>
     Public Sub ModificarGardaOTextoDaVersion()
         Prepara(True)
@@ -134,7 +150,17 @@ Public Class VersionesTests
                                         Assert.Equal("Por favor, introduza a versión secundaria.", modi.uxErrorProvider.GetError(modi.uxTextBoxVersionSecundaria))
                                         Assert.Equal("4", Sql("SELECT count(*) FROM registrocambios"))
                                         modi.Close()
+                                        Busca(f)
+                                        Selecciona(f, "Listados 2.2")
+                                        CType(f.uxToolStripButtonModificar.Tag, EventHandler).Invoke(Nothing, Nothing)
+                                        modi = FormularioModi(principal)
+                                        modi.uxTextBoxVersionSecundaria.Text = "3"
+                                        Mensaxes.Clear()
+                                        modi.uxButtonGuardar.PerformClick()
+                                        Assert.Equal("A versión que introduciu xa existe.", Mensaxes.Last())
+                                        modi.Close()
                                     End Sub)
+        Assert.Equal("1", Sql("SELECT count(*) FROM registrocambios WHERE idmodulo = 2 AND versionsecundaria = 2"))
     End Sub
 
     <Fact>
@@ -163,7 +189,7 @@ Public Class VersionesTests
         For Each vello As String In Directory.GetFiles(sCarpetaFtp)
             File.Delete(vello)
         Next
-        For Each nome As String In {"acListados2_3.rar", "acListados2_4.rar", "acSistemaProduccion1_0.rar"}
+        For Each nome As String In {"acListados1_2.rar", "acListados2_3.rar", "acListados2_4.rar", "acSistemaProduccion1_0.rar"}
             File.WriteAllText(Path.Combine(sCarpetaFtp, nome), nome)
         Next
         Entra("control", "control", Sub(principal)
@@ -177,9 +203,10 @@ Public Class VersionesTests
                                         Assert.Equal(100, modi.uxProgressBar.Value)
                                         Assert.Equal("Completados 0,29 de 0,29 MB", modi.uxLabelBytes.Text.Replace(".", ","))
                                         Assert.Contains("Vaise eliminar a versión antiga acListados2_3.rar., ¿desexa continuar?", Mensaxes)
+                                        Assert.Single(Mensaxes, Function(m) m.StartsWith("Vaise eliminar"))
                                         modi.Close()
                                     End Sub)
-        Assert.Equal({"acListados2_4.rar", "acListados2_5.rar", "acSistemaProduccion1_0.rar"}, Directory.GetFiles(sCarpetaFtp).Select(Function(a) Path.GetFileName(a)).OrderBy(Function(a) a))
+        Assert.Equal({"acListados1_2.rar", "acListados2_4.rar", "acListados2_5.rar", "acSistemaProduccion1_0.rar"}, Directory.GetFiles(sCarpetaFtp).Select(Function(a) Path.GetFileName(a)).OrderBy(Function(a) a))
         Assert.Equal(300000, New FileInfo(Path.Combine(sCarpetaFtp, "acListados2_5.rar")).Length)
         Try
             Assert.Equal("2.5 acListados2_5.rar", Sql("SELECT versionprincipal || '.' || versionsecundaria || ' ' || archivorar FROM modulo WHERE idmodulo = 2"))

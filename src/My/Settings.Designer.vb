@@ -26,6 +26,54 @@ Namespace My
                 Return CType(Me("SistemaProduccionPlansFormativos_com_zalmevia_distribucion_GalvaraDistribucionSrv"), String)
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>
+        Public ReadOnly Property ConexionUsuario() As String
+            Get
+                Return CType(Me("ConexionUsuario"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>
+        Public ReadOnly Property ConexionContrasena() As String
+            Get
+                Return CType(Me("ConexionContrasena"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>
+        Public ReadOnly Property ConexionUsuarioLimitado() As String
+            Get
+                Return CType(Me("ConexionUsuarioLimitado"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>
+        Public ReadOnly Property ConexionContrasenaLimitado() As String
+            Get
+                Return CType(Me("ConexionContrasenaLimitado"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>
+        Public ReadOnly Property AccesoDirectoUsuario() As String
+            Get
+                Return CType(Me("AccesoDirectoUsuario"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>
+        Public ReadOnly Property AccesoDirectoContrasena() As String
+            Get
+                Return CType(Me("AccesoDirectoContrasena"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
