@@ -111,8 +111,8 @@ Public Class ModulosAlfabetizacionModiForm
         Try
 
             Validacion = True
-            ' Only the name is required, and spaces alone are no name. Clearing the error after a valid check removes the mark
-            ' left by an earlier failed save.
+            ' Only the name is required, and spaces alone are no name. Clearing the error after a
+            ' valid check removes the mark left by an earlier failed save.
             If String.IsNullOrWhiteSpace(uxtxtDenominacion.Text) Then
                 uxErrorProvider.SetError(uxtxtDenominacion, "Por favor, introduza un nome.")
                 Validacion = False
@@ -140,12 +140,13 @@ Public Class ModulosAlfabetizacionModiForm
         SumaHoras()
     End Sub
     ''' <summary>
-    ''' Missing or partly typed values (a lone sign or separator) count as zero, and the total always shows two decimals: 10.5 theory hours
-    ''' plus 4 practice hours shows as 14.50, using the current culture's decimal separator.
+    ''' Missing or partly typed values (a lone sign or separator) count as zero, and the total
+    ''' always shows two decimals: 10.5 theory hours plus 4 practice hours shows as 14.50, using the
+    ''' current culture's decimal separator.
     ''' </summary>
     Private Sub SumaHoras()
-        Dim nDP As Double = IIf(Not IsNumeric(uxnudDuracionPractica.Text), 0, uxnudDuracionPractica.Text)
-        Dim nDT As Double = IIf(Not IsNumeric(uxnudDuracionTeorica.Text), 0, uxnudDuracionTeorica.Text)
+        Dim nDP As Double = IIf(IsNumeric(uxnudDuracionPractica.Text), uxnudDuracionPractica.Text, 0)
+        Dim nDT As Double = IIf(IsNumeric(uxnudDuracionTeorica.Text), uxnudDuracionTeorica.Text, 0)
         uxtxtDuracionTotal.Text = Format(nDP + nDT, "0.00")
     End Sub
 
