@@ -35,7 +35,7 @@ Public Class AboutForm
 #Region "Botones"
 
 
-    Private Sub AceptarButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxButtonAceptar.Click
+    Private Sub uxButtonAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxButtonAceptar.Click
         ' Close also covers a modeless Show, where the button's Cancel DialogResult would not
         ' close the form.
         Me.Close()

@@ -53,7 +53,7 @@ Public Class AvisoActualizacionRemotoForm
 #End Region
 #Region "Eventos"
 
-    Private Sub myTimer_Tick1(ByVal sender As Object, ByVal e As EventArgs) Handles myTimer.Tick
+    Private Sub myTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles myTimer.Tick
         ' The first tick, one second after load, shows "30 seg."; the counter reaches 0 after the
         ' 30th tick, so the 31st tick, about 31 s in, closes the form.
         If iContador = 0 Then

@@ -182,7 +182,7 @@ Public Class ControlVersionesForm
         End If
     End Sub
 
-    Private Sub PlantillaForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ControlVersionesForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Cursor = Cursors.AppStarting
             Me.SuspendLayout()

@@ -85,7 +85,7 @@ Public Class ControlVersionesModiForm
 #End Region
 
 
-    Private Sub PlantillaModiForm_Load(ByVal sender As Object, _
+    Private Sub ControlVersionesModiForm_Load(ByVal sender As Object, _
                                        ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Me.Cursor = Cursors.AppStarting

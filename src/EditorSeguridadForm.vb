@@ -29,7 +29,7 @@ Public Class EditorSeguridadForm
 
 #Region " Form Events "
 
-    Private Sub SeguridadForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub EditorSeguridadForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim myCommandSeguridad As New SqlCommand
 
         ' poner cursor en modo espera

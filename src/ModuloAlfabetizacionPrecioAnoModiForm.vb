@@ -15,7 +15,7 @@ Public Class ModuloAlfabetizacionPrecioAnoModiForm
     End Property
 #End Region
 
-    Private Sub PlantillaModiForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ModuloAlfabetizacionPrecioAnoModiForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             'Cambio el puntero del mouse a carga
             Me.Cursor = Cursors.AppStarting

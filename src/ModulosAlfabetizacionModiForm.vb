@@ -7,7 +7,7 @@ Public Class ModulosAlfabetizacionModiForm
     ''' </summary>
     Private myDataTable As DataTable
 
-    Private Sub PlantillaModiForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub ModulosAlfabetizacionModiForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             Me.Cursor = Cursors.AppStarting
             Me.SuspendLayout()

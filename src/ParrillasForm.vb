@@ -385,7 +385,7 @@ Public Class ParrillasForm
         End Try
     End Sub
 
-    Private Sub PlantillaForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub ParrillasForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             Me.Cursor = Cursors.AppStarting
             Me.SuspendLayout()

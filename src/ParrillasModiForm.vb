@@ -47,7 +47,7 @@ Public Class ParrillasModiForm
     Private WithEvents myThreadClientes As Comun.Threads.ThreadConsulta
     Private WithEvents myContextMenuStrip As New ContextMenuStrip
 
-    Private Sub PlantillaModiForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub ParrillasModiForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             Me.Cursor = Cursors.AppStarting
             Me.SuspendLayout()

@@ -256,7 +256,7 @@ Public Class PrincipalForm
         Me.LayoutMdi(MdiLayout.TileVertical)
     End Sub
 
-    Private Sub uxMenuOrdenar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxMenuOrdearIconos.Click
+    Private Sub uxMenuOrdearIconos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxMenuOrdearIconos.Click
         Me.LayoutMdi(MdiLayout.ArrangeIcons)
     End Sub
 
@@ -317,7 +317,7 @@ Public Class PrincipalForm
         myForm.Show()
     End Sub
 
-    Private Sub uxMenuAyuda1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxMenuAxuda1.Click
+    Private Sub uxMenuAxuda1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxMenuAxuda1.Click
         'Ayuda del programa
         HtmlHelp(Me.Handle, GLOBAL_RutaArchivoAyuda, ComandoAyuda.HH_DISPLAY_TOPIC, 0)
     End Sub
@@ -508,7 +508,7 @@ Public Class PrincipalForm
         myForm.Show()
     End Sub
 
-    Private Sub uxFileSystemWatcher_Changed(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs) Handles myFileSystemWatcher.Changed
+    Private Sub myFileSystemWatcher_Changed(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs) Handles myFileSystemWatcher.Changed
         'Evento de actualizaciones automaticas por noticicación de acceso remoto.
         If Me.bIntentoActualizacionDetectado = False Then
             ' The flag is set before the notice is shown. One write usually raises several Changed

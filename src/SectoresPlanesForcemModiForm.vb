@@ -34,7 +34,7 @@ Public Class SectoresPlanesForcemModiForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub PlantillaModiForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SectoresPlanesForcemModiForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Cursor = Cursors.AppStarting
             ' Con esto consigo que se cargue más rápido.
