@@ -7,14 +7,14 @@ Public Class AboutForm
 
   Private Sub AboutForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim _NombreCompañia As String
+        Dim tituloAplicacion As String
 
-        _NombreCompañia = My.Application.Info.Title
+        tituloAplicacion = My.Application.Info.Title
 
         Me.uxPictureBoxLogo.Image = CType(Recursos.Declaraciones.GLOBAL_ResourceManager.GetObject("FondoLateral"), System.Drawing.Image)
 
 
-        Me.Text = String.Format("Acerca de {0}", _NombreCompañia)
+        Me.Text = String.Format("Acerca de {0}", tituloAplicacion)
 
         Me.uxLabelNombreProducto.Text = My.Application.Info.ProductName
         Me.uxLabelVersion.Text = String.Format("Versión {0}", My.Application.Info.Version.ToString())

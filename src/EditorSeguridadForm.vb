@@ -23,7 +23,7 @@ Public Class EditorSeguridadForm
     ''' ignored, so setting Checked on a node never re-enters the handler to insert again or to ask
     ''' about deleting.
     ''' </summary>
-    Private bSwitch As Boolean
+    Private bMarcandoNodos As Boolean
 
 #End Region
 
@@ -36,7 +36,7 @@ Public Class EditorSeguridadForm
         Me.Cursor = Cursors.AppStarting
         ' The guard is on while the trees are built, so ticks restored from saved rows do not
         ' trigger inserts.
-        bSwitch = True
+        bMarcandoNodos = True
         CargaIconos(Me)
 
         ' poner los datos en el treeview
@@ -76,7 +76,7 @@ Public Class EditorSeguridadForm
         'contraer el treeview entero
         uxTreeView.CollapseAll()
 
-        bSwitch = False
+        bMarcandoNodos = False
         ' poner cursor en modo normal
         Me.Cursor = Cursors.Default
     End Sub
@@ -178,9 +178,9 @@ Public Class EditorSeguridadForm
 
         ' Re-entry guard. This handler sets Checked on ancestors and children itself, and each of
         ' those changes raises AfterCheck again.
-        If bSwitch = True Then Exit Sub
+        If bMarcandoNodos = True Then Exit Sub
 
-        bSwitch = True
+        bMarcandoNodos = True
 
         Dim myElementoMenu As ElementoMenu
         Dim myCurrentTreeNode As TreeNode
@@ -201,8 +201,8 @@ Public Class EditorSeguridadForm
 
                 If myCurrentTreeNode.Checked = False Then
                     InsertaFormulario(myElementoMenu)
-                    ' The ancestor is ticked while bSwitch is True, so it is not inserted a second
-                    ' time by a nested AfterCheck.
+                    ' The ancestor is ticked while bMarcandoNodos is True, so it is not inserted a
+                    ' second time by a nested AfterCheck.
                     myCurrentTreeNode.Checked = True
                 End If
             Loop
@@ -226,7 +226,7 @@ Public Class EditorSeguridadForm
 
         End If
 
-        bSwitch = False
+        bMarcandoNodos = False
 
     End Sub
 
@@ -248,17 +248,17 @@ Public Class EditorSeguridadForm
                 Exit Sub
             End If
 
-            Dim act As Object
-            Dim sub2 As Object
+            Dim myControl As Object
+            Dim myElemento As Object
             Dim ctrl As Object
 
             ' Only ToolStripContainers placed directly on the form are scanned. Toolstrips are
             ' taken only from the top panel, and tab controls only from ContentPanel.
-            For Each act In myForm.Controls
+            For Each myControl In myForm.Controls
                 ' TypeName gives the runtime class name, so subclasses of ToolStrip,
                 ' ToolStripButton or TabControl do not match and are left out.
-                If TypeName(act) = "ToolStripContainer" Then
-                    Dim tsc As ToolStripContainer = DirectCast(act, ToolStripContainer)
+                If TypeName(myControl) = "ToolStripContainer" Then
+                    Dim tsc As ToolStripContainer = DirectCast(myControl, ToolStripContainer)
 
                     For Each ctrl In tsc.TopToolStripPanel.Controls
                         If TypeName(ctrl) = "ToolStrip" Then
@@ -273,9 +273,9 @@ Public Class EditorSeguridadForm
                             ' for a toolbar button, 4 for a tab.
                             myTreeNode.Tag = 2
 
-                            For Each sub2 In ts.Items
-                                If TypeName(sub2) = "ToolStripButton" Then
-                                    Dim tb As ToolStripButton = DirectCast(sub2, ToolStripButton)
+                            For Each myElemento In ts.Items
+                                If TypeName(myElemento) = "ToolStripButton" Then
+                                    Dim tb As ToolStripButton = DirectCast(myElemento, ToolStripButton)
                                     Dim subNode As TreeNode = myTreeNode.Nodes.Add(tb.Name, tb.ToolTipText, "Boton")
 
                                     subNode.SelectedImageKey = "Boton"
@@ -289,8 +289,8 @@ Public Class EditorSeguridadForm
                         If TypeName(ctrl) = "TabControl" Then
 
                             Dim tc As TabControl = DirectCast(ctrl, TabControl)
-                            For Each sub2 In tc.TabPages
-                                Dim tp As TabPage = DirectCast(sub2, TabPage)
+                            For Each myElemento In tc.TabPages
+                                Dim tp As TabPage = DirectCast(myElemento, TabPage)
                                 ' Tab pages become root nodes at the same level as toolbars, so
                                 ' they are saved with no @ControlPadre.
                                 Dim subNode As TreeNode = Me.uxTreeViewPorOperaciones.Nodes.Add(tp.Name, tp.Text, "Tab")
@@ -313,9 +313,9 @@ Public Class EditorSeguridadForm
 
     Private Sub uxTreeViewPorOperaciones_AfterCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles uxTreeViewPorOperaciones.AfterCheck
 
-        If bSwitch = True Then Exit Sub
+        If bMarcandoNodos = True Then Exit Sub
 
-        bSwitch = True
+        bMarcandoNodos = True
 
         Dim myCurrentTreeNode As TreeNode
         Dim myList As New ArrayList
@@ -331,7 +331,7 @@ Public Class EditorSeguridadForm
                 e.Node.Checked = False
                 ' The guard must be reset before this early exit, or every later tick in either
                 ' tree would be ignored.
-                bSwitch = False
+                bMarcandoNodos = False
                 Exit Sub
             End If
         End If
@@ -384,7 +384,7 @@ Public Class EditorSeguridadForm
 
         End If
 
-        bSwitch = False
+        bMarcandoNodos = False
 
     End Sub
 
@@ -506,9 +506,9 @@ Public Class EditorSeguridadForm
                     ' The guard wraps each tick so that restoring a saved operation does not
                     ' insert it again. It is set back to False afterwards whatever its value was
                     ' before.
-                    bSwitch = True
+                    bMarcandoNodos = True
                     myTreeNode.Checked = True
-                    bSwitch = False
+                    bMarcandoNodos = False
                     Exit For
                 End If
             Next
@@ -523,9 +523,9 @@ Public Class EditorSeguridadForm
         For Each myTreeNode As TreeNode In treeNodePadre.Nodes
             For Each myDataRow In myDataTableOperaciones.Rows
                 If myTreeNode.Name = CType(myDataRow("Control"), String) Then
-                    bSwitch = True
+                    bMarcandoNodos = True
                     myTreeNode.Checked = True
-                    bSwitch = False
+                    bMarcandoNodos = False
                     Exit For
                 End If
             Next
@@ -556,12 +556,12 @@ Public Class EditorSeguridadForm
         myElementoMenu = CType(uxTreeView.SelectedNode.Tag, ElementoMenu)
 
         InsertaFormulario(myElementoMenu)
-        bSwitch = True
+        bMarcandoNodos = True
         ' The entry was already inserted just above, so the tick is made with the guard on to
         ' avoid a second insert through AfterCheck. Ancestors are not inserted here because the
         ' parent must already be ticked.
         uxTreeView.SelectedNode.Checked = True
-        bSwitch = False
+        bMarcandoNodos = False
     End Sub
 
 #Region " Operaciones PorMenu"
@@ -584,7 +584,7 @@ Public Class EditorSeguridadForm
             End If
         End If
 
-        bSwitch = True
+        bMarcandoNodos = True
 
         'tratar datos para añadir a bbdd
         Dim myCurrentTreeNode As TreeNode
@@ -625,7 +625,7 @@ Public Class EditorSeguridadForm
         End If
         uxTreeViewPorOperaciones.SelectedNode.Checked = True
 
-        bSwitch = False
+        bMarcandoNodos = False
     End Sub
 
 #End Region
@@ -650,7 +650,7 @@ Public Class EditorSeguridadForm
             End If
         End If
 
-        bSwitch = True
+        bMarcandoNodos = True
 
         'tratar datos para añadir a bbdd
         Dim myElementoMenu As ElementoMenu = CType(uxTreeView.SelectedNode.Tag, ElementoMenu)
@@ -687,7 +687,7 @@ Public Class EditorSeguridadForm
         End If
         uxTreeViewPorOperaciones.SelectedNode.Checked = True
 
-        bSwitch = False
+        bMarcandoNodos = False
     End Sub
 
 

@@ -159,13 +159,13 @@ Public Class LoginForm
                         procesoActualizar.WaitForExit()
                     End If
 
-                    Dim cajaActualizacion As Process
-                    cajaActualizacion = New Process
-                    cajaActualizacion.StartInfo.FileName = GLOBAL_Ruta & "\LoaderActualizacion.exe"
-                    cajaActualizacion.StartInfo.Arguments = "\m 1"
+                    Dim procesoLoader As Process
+                    procesoLoader = New Process
+                    procesoLoader.StartInfo.FileName = GLOBAL_Ruta & "\LoaderActualizacion.exe"
+                    procesoLoader.StartInfo.Arguments = "\m 1"
                     ' The loader is started without waiting, and the End that follows terminates
                     ' the application, so the login window is never used on this path.
-                    cajaActualizacion.Start()
+                    procesoLoader.Start()
 
                     End
 

@@ -332,7 +332,7 @@ Public Class ParrillasForm
     End Sub
 
     Private Sub ExcelPlantillasIncluidas(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim los_datos As Recursos.Comun.Office.InfoRangoExcelColeccion = New Recursos.Comun.Office.InfoRangoExcelColeccion
+        Dim informacionRangos As Recursos.Comun.Office.InfoRangoExcelColeccion = New Recursos.Comun.Office.InfoRangoExcelColeccion
         Dim row_actual As Integer, idParrilla As Integer
         Dim dtPlantillas As DataTable, dtSectores As DataTable
         ' Necesario para pasar un array al entrar en la función
@@ -350,9 +350,9 @@ Public Class ParrillasForm
                 ' Templates fill rows 5 to Count + 4. For example, 3 templates occupy rows 5 to 7.
                 ' Row 2 holds the grid name and row 3 the sectors, both across columns 2 to 6, and
                 ' row 4 holds the headers.
-                los_datos.Add("5,4", 5, 4, dtPlantillas.Rows.Count + 4, 4, "", 0, True)
-                los_datos.Add("4,4", 4, 4, "Acciones formativas", "", 0, Recursos.Comun.Office.InfoRangoExcel.AlineacionHorizontalExcel.NONE, False, False, False, Recursos.Comun.Office.InfoRangoExcel.ColorExcel.BLACK, Recursos.Comun.Office.InfoRangoExcel.ColorExcel.PALE_BLUE, False)
-                los_datos.Add("2,2", 2, 2, 2, 6, CogeRegistroActual(uxDataGridView).Item("nombreparrilla"), "Verdana", 12, Recursos.Comun.Office.InfoRangoExcel.AlineacionHorizontalExcel.CENTER, True, True, True, Recursos.Comun.Office.InfoRangoExcel.ColorExcel.BLACK, Recursos.Comun.Office.InfoRangoExcel.ColorExcel.LIGHT_ORANGE, True)
+                informacionRangos.Add("5,4", 5, 4, dtPlantillas.Rows.Count + 4, 4, "", 0, True)
+                informacionRangos.Add("4,4", 4, 4, "Acciones formativas", "", 0, Recursos.Comun.Office.InfoRangoExcel.AlineacionHorizontalExcel.NONE, False, False, False, Recursos.Comun.Office.InfoRangoExcel.ColorExcel.BLACK, Recursos.Comun.Office.InfoRangoExcel.ColorExcel.PALE_BLUE, False)
+                informacionRangos.Add("2,2", 2, 2, 2, 6, CogeRegistroActual(uxDataGridView).Item("nombreparrilla"), "Verdana", 12, Recursos.Comun.Office.InfoRangoExcel.AlineacionHorizontalExcel.CENTER, True, True, True, Recursos.Comun.Office.InfoRangoExcel.ColorExcel.BLACK, Recursos.Comun.Office.InfoRangoExcel.ColorExcel.LIGHT_ORANGE, True)
 
                 For row_actual = 0 To dtSectores.Rows.Count - 1
                     ' The separator is added only after the first sector, so two sectors give "A,
@@ -363,12 +363,12 @@ Public Class ParrillasForm
                     sectores.Append(CStr(dtSectores.Rows(row_actual).Item("Sector")))
                 Next
 
-                los_datos.Add("3,2", 3, 2, 3, 6, sectores.ToString, "Verdana", 10, Recursos.Comun.Office.InfoRangoExcel.AlineacionHorizontalExcel.CENTER, False, False, False, Recursos.Comun.Office.InfoRangoExcel.ColorExcel.DARK_BLUE, Recursos.Comun.Office.InfoRangoExcel.ColorExcel.LIGHT_TURQUOISE, True)
-                los_datos.Add("4,3", 4, 3, "Código - Grupo acciones", "", 0, Recursos.Comun.Office.InfoRangoExcel.AlineacionHorizontalExcel.NONE, False, False, False, Recursos.Comun.Office.InfoRangoExcel.ColorExcel.NONE, Recursos.Comun.Office.InfoRangoExcel.ColorExcel.PALE_BLUE, False)
+                informacionRangos.Add("3,2", 3, 2, 3, 6, sectores.ToString, "Verdana", 10, Recursos.Comun.Office.InfoRangoExcel.AlineacionHorizontalExcel.CENTER, False, False, False, Recursos.Comun.Office.InfoRangoExcel.ColorExcel.DARK_BLUE, Recursos.Comun.Office.InfoRangoExcel.ColorExcel.LIGHT_TURQUOISE, True)
+                informacionRangos.Add("4,3", 4, 3, "Código - Grupo acciones", "", 0, Recursos.Comun.Office.InfoRangoExcel.AlineacionHorizontalExcel.NONE, False, False, False, Recursos.Comun.Office.InfoRangoExcel.ColorExcel.NONE, Recursos.Comun.Office.InfoRangoExcel.ColorExcel.PALE_BLUE, False)
                 ' These ranges right-align columns 2 and 6 over the same data rows as the template
                 ' range.
-                los_datos.Add("5,2", 5, 2, dtPlantillas.Rows.Count + 4, 2, Recursos.Comun.Office.InfoRangoExcel.AlineacionHorizontalExcel.RIGHT)
-                los_datos.Add("5,6", 5, 6, dtPlantillas.Rows.Count + 4, 6, Recursos.Comun.Office.InfoRangoExcel.AlineacionHorizontalExcel.RIGHT)
+                informacionRangos.Add("5,2", 5, 2, dtPlantillas.Rows.Count + 4, 2, Recursos.Comun.Office.InfoRangoExcel.AlineacionHorizontalExcel.RIGHT)
+                informacionRangos.Add("5,6", 5, 6, dtPlantillas.Rows.Count + 4, 6, Recursos.Comun.Office.InfoRangoExcel.AlineacionHorizontalExcel.RIGHT)
 
                 ' In VB, New String(4) declares an upper bound of 4, giving five slots, 0 to 4.
                 ' This order is the column order of the exported sheet.
@@ -378,7 +378,7 @@ Public Class ParrillasForm
                 columnas.SetValue("Denominacion", 2)
                 columnas.SetValue("Modalidad", 3)
                 columnas.SetValue("Horas", 4)
-                Recursos.Comun.Office.ExportaAExcel(dtPlantillas, columnas, "", los_datos, "PlantillasEnParrilla", False)
+                Recursos.Comun.Office.ExportaAExcel(dtPlantillas, columnas, "", informacionRangos, "PlantillasEnParrilla", False)
             End If
         Catch ex As Exception
             Log(ex, Me)

@@ -115,11 +115,11 @@ Public Class PrincipalForm
             Guarda(DatosConfiguracion)
         End If
 
-        Dim i As Image
+        Dim imagenFondo As Image
         Try
             ' Image.FromFile keeps the file open for as long as the image is in use.
-            i = Image.FromFile(sWallpaperPath.Replace("\"c, IO.Path.DirectorySeparatorChar))
-            Me.BackgroundImage = i
+            imagenFondo = Image.FromFile(sWallpaperPath.Replace("\"c, IO.Path.DirectorySeparatorChar))
+            Me.BackgroundImage = imagenFondo
         Catch
             MsgBox("Non se pode encontrar o fondo de aplicación.", MsgBoxStyle.Information, "Atención")
         End Try
@@ -272,27 +272,27 @@ Public Class PrincipalForm
     Private Sub uxMenuActualizarPrograma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxMenuActualizarPrograma.Click
         Dim loader As Process
         Dim updater As Process
-        Dim ActualizadorDescargas As FileVersionInfo
-        Dim bErrorDescarga As Boolean
+        Dim versionActualizador As FileVersionInfo
+        Dim bActualizarActualizador As Boolean
 
         If MsgBox("Se continúa cerrarase a aplicación para actualizar, recomendase que garde o seu traballo antes.", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Atención") = MsgBoxResult.Yes Then
             CerrarProcesos()
 
             If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.ProgramFiles & "\Galvara Sistemas\Actualizador\Actualizacion.exe") = False Then
                 'ejecutamos el actualizador del actualizador en caso de no existir el archivo.
-                bErrorDescarga = True
+                bActualizarActualizador = True
             Else
                 ' obtenemos la versión del fichero.
-                ActualizadorDescargas = FileVersionInfo.GetVersionInfo(My.Computer.FileSystem.SpecialDirectories.ProgramFiles & "\Galvara Sistemas\Actualizador\Actualizacion.exe")
+                versionActualizador = FileVersionInfo.GetVersionInfo(My.Computer.FileSystem.SpecialDirectories.ProgramFiles & "\Galvara Sistemas\Actualizador\Actualizacion.exe")
                 ' A missing updater or a major version below 17 runs the intermediate updater
                 ' first.
-                If ActualizadorDescargas.FileMajorPart < 17 Then
-                    bErrorDescarga = True
+                If versionActualizador.FileMajorPart < 17 Then
+                    bActualizarActualizador = True
                 End If
             End If
 
             ' si detectamos una versión < 17, ejecutamos el actualizador indirecto.
-            If bErrorDescarga = True Then
+            If bActualizarActualizador = True Then
                 updater = New Process
                 updater.StartInfo.FileName = GLOBAL_Ruta & "\Actualizacion\acActualizador17_0.exe"
                 updater.Start()
@@ -455,7 +455,7 @@ Public Class PrincipalForm
 
         Dim DatosConfiguracion As DataSet
         Dim OpenFileDlg As New OpenFileDialog
-        Dim i As Image
+        Dim imagenFondo As Image
 
         sDirectorioInicial = GLOBAL_Ruta & "\Fondos"
 
@@ -486,14 +486,14 @@ Public Class PrincipalForm
         ' for this session.
         ' A file that is not an image only shows a notice, and the background stays as it was.
         Try
-            i = Image.FromFile(sRutaFondoPantalla.Replace("\"c, IO.Path.DirectorySeparatorChar))
+            imagenFondo = Image.FromFile(sRutaFondoPantalla.Replace("\"c, IO.Path.DirectorySeparatorChar))
         Catch ex As Exception
             MsgBox("O arquivo escollido non é unha imaxe.", MsgBoxStyle.Information, "Atención")
             Exit Sub
         End Try
         ' The previous image is released, so its file is no longer held open.
         If Me.BackgroundImage IsNot Nothing Then Me.BackgroundImage.Dispose()
-        Me.BackgroundImage = i
+        Me.BackgroundImage = imagenFondo
 
         'Guardamos en el archivo de config la rutaFondoPantalla
         DatosConfiguracion = Carga()

@@ -476,9 +476,9 @@ Public Class SectoresPlanesForcemModiForm
         ' and only a different row with the same year blocks the change.
         Dim myRows As List(Of DataRow) = CompruebaValorRegistros(myDataTableDenominaciones, "IdAno", CStr(uxcmbAno.SelectedValue))
         If myRows.Count <> 0 Then
-            Dim myRA As DataRow
-            For Each myRA In myRows
-                If myRA IsNot myRow Then
+            Dim myRowMismoAno As DataRow
+            For Each myRowMismoAno In myRows
+                If myRowMismoAno IsNot myRow Then
                     duplicated = True
                     Exit For
                 End If
