@@ -42,7 +42,7 @@ Partial Class ModulosAlfabetizacionModiForm
         Me.uxlblMaterialesDidacticos = New System.Windows.Forms.Label
         Me.uxlblContenidosModulos = New System.Windows.Forms.Label
         Me.uxlblMetodologiaPractica = New System.Windows.Forms.Label
-        Me.MetodologiaTeorica = New System.Windows.Forms.Label
+        Me.uxlblMetodologiaTeorica = New System.Windows.Forms.Label
         Me.uxlblObjetivosEspecificos = New System.Windows.Forms.Label
         Me.uxlblObjetivosGenerales = New System.Windows.Forms.Label
         Me.uxlblDescripcionCaracteristicasCentro = New System.Windows.Forms.Label
@@ -110,7 +110,7 @@ Partial Class ModulosAlfabetizacionModiForm
         Me.uxGroupBox.Controls.Add(Me.uxlblMaterialesDidacticos)
         Me.uxGroupBox.Controls.Add(Me.uxlblContenidosModulos)
         Me.uxGroupBox.Controls.Add(Me.uxlblMetodologiaPractica)
-        Me.uxGroupBox.Controls.Add(Me.MetodologiaTeorica)
+        Me.uxGroupBox.Controls.Add(Me.uxlblMetodologiaTeorica)
         Me.uxGroupBox.Controls.Add(Me.uxlblObjetivosEspecificos)
         Me.uxGroupBox.Controls.Add(Me.uxlblObjetivosGenerales)
         Me.uxGroupBox.Controls.Add(Me.uxlblDescripcionCaracteristicasCentro)
@@ -331,17 +331,17 @@ Partial Class ModulosAlfabetizacionModiForm
         Me.uxlblMetodologiaPractica.Text = "Engadir a metodoloxía práctica"
         Me.uxlblMetodologiaPractica.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'MetodologiaTeorica
+        'uxlblMetodologiaTeorica
         '
-        Me.MetodologiaTeorica.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
+        Me.uxlblMetodologiaTeorica.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.MetodologiaTeorica.AutoSize = True
-        Me.MetodologiaTeorica.Location = New System.Drawing.Point(12, 335)
-        Me.MetodologiaTeorica.Name = "MetodologiaTeorica"
-        Me.MetodologiaTeorica.Size = New System.Drawing.Size(149, 13)
-        Me.MetodologiaTeorica.TabIndex = 22
-        Me.MetodologiaTeorica.Text = "Engadir a metodoloxía teórica"
-        Me.MetodologiaTeorica.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.uxlblMetodologiaTeorica.AutoSize = True
+        Me.uxlblMetodologiaTeorica.Location = New System.Drawing.Point(12, 335)
+        Me.uxlblMetodologiaTeorica.Name = "uxlblMetodologiaTeorica"
+        Me.uxlblMetodologiaTeorica.Size = New System.Drawing.Size(149, 13)
+        Me.uxlblMetodologiaTeorica.TabIndex = 22
+        Me.uxlblMetodologiaTeorica.Text = "Engadir a metodoloxía teórica"
+        Me.uxlblMetodologiaTeorica.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'uxlblObjetivosEspecificos
         '
@@ -568,7 +568,7 @@ Partial Class ModulosAlfabetizacionModiForm
     Friend WithEvents uxlblMaterialesDidacticos As System.Windows.Forms.Label
     Friend WithEvents uxlblContenidosModulos As System.Windows.Forms.Label
     Friend WithEvents uxlblMetodologiaPractica As System.Windows.Forms.Label
-    Friend WithEvents MetodologiaTeorica As System.Windows.Forms.Label
+    Friend WithEvents uxlblMetodologiaTeorica As System.Windows.Forms.Label
     Friend WithEvents uxlblObjetivosEspecificos As System.Windows.Forms.Label
     Friend WithEvents uxlblObjetivosGenerales As System.Windows.Forms.Label
     Friend WithEvents uxlblDescripcionCaracteristicasCentro As System.Windows.Forms.Label

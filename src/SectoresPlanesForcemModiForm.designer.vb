@@ -29,7 +29,7 @@ Partial Class SectoresPlanesForcemModiForm
         Me.uxbtnSalir = New System.Windows.Forms.Button
         Me.uxErrorProvider = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.uxMenuGrid = New Recursos.MenuGrid(Me.components)
-        Me.TabControl1 = New System.Windows.Forms.TabControl
+        Me.uxTabControl = New System.Windows.Forms.TabControl
         Me.uxTabPageDatosGenerales = New System.Windows.Forms.TabPage
         Me.uxgbxDenominacionPorPlanReferencia = New System.Windows.Forms.GroupBox
         Me.uxbtnEliminar = New System.Windows.Forms.Button
@@ -80,7 +80,7 @@ Partial Class SectoresPlanesForcemModiForm
         Me.uxColumnAno = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.uxColumnDenominacion = New System.Windows.Forms.DataGridViewTextBoxColumn
         CType(Me.uxErrorProvider, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.TabControl1.SuspendLayout()
+        Me.uxTabControl.SuspendLayout()
         Me.uxTabPageDatosGenerales.SuspendLayout()
         Me.uxgbxDenominacionPorPlanReferencia.SuspendLayout()
         CType(Me.uxgrdDenominaciones, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -134,18 +134,18 @@ Partial Class SectoresPlanesForcemModiForm
         Me.uxMenuGrid.Name = "uxMenuGrid"
         Me.uxMenuGrid.Size = New System.Drawing.Size(61, 4)
         '
-        'TabControl1
+        'uxTabControl
         '
-        Me.TabControl1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.uxTabControl.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.TabControl1.Controls.Add(Me.uxTabPageDatosGenerales)
-        Me.TabControl1.Controls.Add(Me.uxTabPageImagenes)
-        Me.TabControl1.Location = New System.Drawing.Point(12, 6)
-        Me.TabControl1.Name = "TabControl1"
-        Me.TabControl1.SelectedIndex = 0
-        Me.TabControl1.Size = New System.Drawing.Size(992, 657)
-        Me.TabControl1.TabIndex = 0
+        Me.uxTabControl.Controls.Add(Me.uxTabPageDatosGenerales)
+        Me.uxTabControl.Controls.Add(Me.uxTabPageImagenes)
+        Me.uxTabControl.Location = New System.Drawing.Point(12, 6)
+        Me.uxTabControl.Name = "uxTabControl"
+        Me.uxTabControl.SelectedIndex = 0
+        Me.uxTabControl.Size = New System.Drawing.Size(992, 657)
+        Me.uxTabControl.TabIndex = 0
         '
         'uxTabPageDatosGenerales
         '
@@ -655,7 +655,7 @@ Partial Class SectoresPlanesForcemModiForm
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BotonSalir = Me.uxbtnSalir
         Me.ClientSize = New System.Drawing.Size(1016, 734)
-        Me.Controls.Add(Me.TabControl1)
+        Me.Controls.Add(Me.uxTabControl)
         Me.Controls.Add(Me.uxbtnGuardar)
         Me.Controls.Add(Me.uxbtnSalir)
         Me.DoubleBuffered = True
@@ -679,7 +679,7 @@ Partial Class SectoresPlanesForcemModiForm
         Me.ToolTipColeccion.Add(ToolTipRow1)
         Me.ToolTipColeccion.Add(ToolTipRow2)
         CType(Me.uxErrorProvider, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.TabControl1.ResumeLayout(False)
+        Me.uxTabControl.ResumeLayout(False)
         Me.uxTabPageDatosGenerales.ResumeLayout(False)
         Me.uxTabPageDatosGenerales.PerformLayout()
         Me.uxgbxDenominacionPorPlanReferencia.ResumeLayout(False)
@@ -710,7 +710,7 @@ Partial Class SectoresPlanesForcemModiForm
     Friend WithEvents uxbtnGuardar As System.Windows.Forms.Button
     Friend WithEvents uxErrorProvider As System.Windows.Forms.ErrorProvider
     Friend WithEvents uxMenuGrid As Recursos.MenuGrid
-    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents uxTabControl As System.Windows.Forms.TabControl
     Friend WithEvents uxTabPageDatosGenerales As System.Windows.Forms.TabPage
     Friend WithEvents uxTabPageImagenes As System.Windows.Forms.TabPage
     Friend WithEvents uxGroupBoxColor As System.Windows.Forms.GroupBox

@@ -350,7 +350,7 @@ Public Class PlantillasTests
                                                        datos.uxToolStripButtonModificar.PerformClick()
                                                        Dim modi As SectoresPlanesForcemModiForm = principal.MdiChildren.OfType(Of SectoresPlanesForcemModiForm).Single()
                                                        ' The image buttons are on the "Imaxes" tab.
-                                                       modi.TabControl1.SelectedTab = modi.uxTabPageImagenes
+                                                       modi.uxTabControl.SelectedTab = modi.uxTabPageImagenes
                                                        Return modi
                                                    End Function
                                         Dim sector As SectoresPlanesForcemModiForm = abre()
@@ -391,7 +391,7 @@ Public Class PlantillasTests
         Prepara()
         Entra("control", "control", Sub(principal)
                                         AoAbrir(Of SectoresPlanesForcemModiForm)(Sub(sector)
-                                                                                     sector.TabControl1.SelectedTab = sector.uxTabPageImagenes
+                                                                                     sector.uxTabControl.SelectedTab = sector.uxTabPageImagenes
                                                                                      For Each boton As Button In {sector.uxbtnPortada, sector.uxbtnBorrarPortada, sector.uxbtnLogo, sector.uxbtnBorrarLogo, sector.uxbtnFondoIndice, sector.uxbtnBorrarFondoIndice, sector.uxbtnFondoAccionesFormativas, sector.uxbtnBorrarFondoAccionesFormativas}
                                                                                          If Not boton.Name.StartsWith("uxbtnBorrar") Then EscolleArquivo(pequena)
                                                                                          boton.PerformClick()
