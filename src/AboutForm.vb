@@ -11,9 +11,6 @@ Public Class AboutForm
 
         tituloAplicacion = My.Application.Info.Title
 
-        Me.uxPictureBoxLogo.Image = CType(Recursos.Declaraciones.GLOBAL_ResourceManager.GetObject("FondoLateral"), System.Drawing.Image)
-
-
         Me.Text = String.Format("Acerca de {0}", tituloAplicacion)
 
         Me.uxLabelNombreProducto.Text = My.Application.Info.ProductName

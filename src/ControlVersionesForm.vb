@@ -349,7 +349,7 @@ Public Class ControlVersionesForm
             myDataTableActualizacion = [Select](ProcSelect, NombreId, CStr(myDataRow(NombreIdRegistro)))
             FormateaDataTable(myDataTableActualizacion, uxDataGridView)
             ' Copying ItemArray keeps the same DataRow, so the grid keeps its position on it.
-            myDataRow.ItemArray() = myDataTableActualizacion.Rows(0).ItemArray()
+            myDataRow.ItemArray = myDataTableActualizacion.Rows(0).ItemArray
             Cursor = Cursors.Default
         End If
     End Sub

@@ -134,7 +134,6 @@ Public Class ControlVersionesModiForm
 
     Private Sub uxButtonGuardar_Click(ByVal sender As System.Object, _
                                       ByVal e As System.EventArgs) Handles uxButtonGuardar.Click
-        Dim drwDatos As DataRow
         Dim myDataRow As DataRow
         Dim gBD As New Datos.GestorEnlaces
         bGuardado = False

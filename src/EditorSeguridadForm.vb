@@ -30,8 +30,6 @@ Public Class EditorSeguridadForm
 #Region " Form Events "
 
     Private Sub EditorSeguridadForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim myCommandSeguridad As New SqlCommand
-
         ' poner cursor en modo espera
         Me.Cursor = Cursors.AppStarting
         ' The guard is on while the trees are built, so ticks restored from saved rows do not
@@ -209,7 +207,7 @@ Public Class EditorSeguridadForm
 
         Else
             'preguntar si porque se borrara y eliminar la bbdd y poner las otras a false
-            If MsgBox("¿Estás seguro de querer eliminalo?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Information, MsgBoxStyle), "Eliminación") = MsgBoxResult.Yes Then
+            If MsgBox("¿Estás seguro de querer eliminalo?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, "Eliminación") = MsgBoxResult.Yes Then
                 ' Only the direct children are unticked on screen, with the guard on, and none of
                 ' them gets its own delete call. Only the menu name of e.Node is sent to the
                 ' procedure.
@@ -368,7 +366,7 @@ Public Class EditorSeguridadForm
 
         Else
             'preguntar si porque se borrara y eliminar la bbdd y poner las otras a false, msgstyle iconoaviso
-            If MsgBox("¿Estás seguro de querer eliminalo?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Information, MsgBoxStyle), "Eliminación") = MsgBoxResult.Yes Then
+            If MsgBox("¿Estás seguro de querer eliminalo?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, "Eliminación") = MsgBoxResult.Yes Then
                 ' Children are unticked on screen only. The database delete is issued just for
                 ' e.Node.
                 For Each myCurrentTreeNode In e.Node.Nodes

@@ -366,7 +366,6 @@ Public Class LoginForm
         Dim rutaArchivo As String
         Dim datosConfiguracion As DataSet
         Dim imagenLogin As Image
-        Dim posicionSlash As Integer
 
         dialogoSeleccionarArchivo.Title = "Seleccione la imagen para mostrar de fondo."
         dialogoSeleccionarArchivo.InitialDirectory = rutaFondoLogin
@@ -382,8 +381,6 @@ Public Class LoginForm
         If rutaArchivo = "" Then
             Exit Sub
         End If
-
-        posicionSlash = rutaArchivo.LastIndexOf("\")
 
         ' A file that is not an image only shows a notice, and the background stays as it was.
         Try

@@ -135,8 +135,6 @@ Public Class ModuloAlfabetizacionPrecioAnoModiForm
             Exit Sub
         End If
 
-        ' Leo el registro seleccionado
-        myNewRow = Recursos.Comun.ControlUX.CogeRegistroActual(uxgrd)
         ' Cambio los campos del Grid por los de la pantalla
         myNewRow = myDataTable.NewRow
         myNewRow("IdAno") = uxcmbAno.SelectedValue

@@ -66,7 +66,6 @@ Public Class ParrillasForm
     End Sub
 
     Private Sub uxCheckBoxClientes_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxCheckBoxClientes.CheckedChanged
-        Dim myGestorParametros As GestorParametros = New GestorParametros
         Try
             If uxListBoxLetras.SelectedIndex = -1 Then
                 ' Setting Text on a ListBox selects the matching item. That raises

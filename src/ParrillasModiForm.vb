@@ -74,11 +74,10 @@ Public Class ParrillasModiForm
                 Dim registroParrilla As DataRow = myDataTable.Rows(0)
                 uxTextBoxNombreParrilla.Text = registroParrilla("nombreparrilla")
                 uxComboBoxTarifa.SelectedIndex = CInt(registroParrilla("tarifa"))
-                registroParrilla = Nothing
             Else
                 ' New grids start with "No". The change of index also fires SelectedIndexChanged,
                 ' which hides the tariff columns.
-                uxComboBoxTarifa.SelectedIndex() = 0
+                uxComboBoxTarifa.SelectedIndex = 0
             End If
 
             ' Cargamos los sectores.
@@ -202,7 +201,7 @@ Public Class ParrillasModiForm
 
             With registroParrilla
                 .Item("nombreparrilla") = uxTextBoxNombreParrilla.Text
-                .Item("Tarifa") = uxComboBoxTarifa.SelectedIndex()
+                .Item("Tarifa") = uxComboBoxTarifa.SelectedIndex
             End With
 
             ' Guardamos la parrilla
@@ -269,7 +268,7 @@ Public Class ParrillasModiForm
             ' to zero rates and no rate types before the save, so the rates that stay hidden in
             ' the grid are not stored. This runs after Validacion, which checks the rates only for
             ' "Sí".
-            If uxComboBoxTarifa.SelectedIndex() = 0 Then
+            If uxComboBoxTarifa.SelectedIndex = 0 Then
                 ' Si la parrilla no tiene tarifa, borramos los datos de las plantillas (las quitadas no se tocan)
                 For Each registro As DataRow In myDataTablePlantillasIncluidas.Rows
                     If registro.RowState = DataRowState.Deleted Then Continue For
@@ -321,7 +320,7 @@ Public Class ParrillasModiForm
             End If
 
             ' Tarifa de la parrilla. No debe estar vacía
-            If uxComboBoxTarifa.SelectedIndex() = -1 Then
+            If uxComboBoxTarifa.SelectedIndex = -1 Then
                 uxErrorProvider.SetError(uxComboBoxTarifa, "Por favor, seleccione unha opción.")
                 datosvalidados = False
             Else
@@ -350,7 +349,7 @@ Public Class ParrillasModiForm
                 End If
 
                 ' Si la parrilla tiene tarifa, comprobamos que cada plantilla tenga datos de tarifa    
-                If uxComboBoxTarifa.SelectedIndex() = 1 Then
+                If uxComboBoxTarifa.SelectedIndex = 1 Then
 
                     If Not IsDBNull(registro.Item("TarifaPC")) AndAlso CInt(registro.Item("TarifaPC")) < 0 Then
                         registro.SetColumnError("TarifaPC", "Por favor, introduza un valor igual ou maior que cero")
@@ -812,12 +811,12 @@ Public Class ParrillasModiForm
     Private Sub uxComboBoxTarifa_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxComboBoxTarifa.SelectedIndexChanged
 
         Try
-            With uxDataGridViewPlantillasIncluidas.Columns()
+            With uxDataGridViewPlantillasIncluidas.Columns
                 ' Tariff columns are shown unless "No" is selected. Index -1 also shows them.
-                .Item("uxColumnTarifaPC").Visible = uxComboBoxTarifa.SelectedIndex() <> 0
-                .Item("uxColumnTipoTarifaPC").Visible = uxComboBoxTarifa.SelectedIndex() <> 0
-                .Item("uxColumnTarifaPCS").Visible = uxComboBoxTarifa.SelectedIndex() <> 0
-                .Item("uxColumnTipoTarifaPCS").Visible = uxComboBoxTarifa.SelectedIndex() <> 0
+                .Item("uxColumnTarifaPC").Visible = uxComboBoxTarifa.SelectedIndex <> 0
+                .Item("uxColumnTipoTarifaPC").Visible = uxComboBoxTarifa.SelectedIndex <> 0
+                .Item("uxColumnTarifaPCS").Visible = uxComboBoxTarifa.SelectedIndex <> 0
+                .Item("uxColumnTipoTarifaPCS").Visible = uxComboBoxTarifa.SelectedIndex <> 0
             End With
         Catch ex As Exception
             ControlErrores.Log(ex, Me)

@@ -173,7 +173,7 @@ Public Class PrincipalForm
         GC.Collect()
         GC.WaitForPendingFinalizers()
         'Antes de cerrar cerramos los procesos que tenemos en uso
-        If MsgBox("¿Está seguro de pechar a aplicación?", CType((MsgBoxStyle.Question + MsgBoxStyle.YesNo), MsgBoxStyle), "Confirmación") = MsgBoxResult.Yes Then
+        If MsgBox("¿Está seguro de pechar a aplicación?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmación") = MsgBoxResult.Yes Then
             ' Uses the same cleanup as the update path. Saír also arrives here through Close, so
             ' it gets the same prompt.
             CerrarProcesos()
