@@ -354,10 +354,10 @@ Public Class LoginForm
     Private Sub uxButtonConfigurarConexion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxButtonConfigurarConexion.Click
         ' The connection form edits the saved configuration, which is reread on the next
         ' LoginForm_Load and after each successful login.
-        Dim conexionRemota As New Global.Conexion.ConexionForm
-        conexionRemota.ShowDialog()
-        conexionRemota.Close()
-        conexionRemota.Dispose()
+        Dim formularioConexion As New Global.Conexion.ConexionForm
+        formularioConexion.ShowDialog()
+        formularioConexion.Close()
+        formularioConexion.Dispose()
     End Sub
 
     Private Sub uxMenuCambiarFondo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxMenuCambiarFondo.Click

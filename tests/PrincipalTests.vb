@@ -3,7 +3,7 @@ Imports Recursos.Declaraciones
 Imports Recursos.Comun.Configuracion
 
 ''' <summary>
-''' The main window's own jobs: legacy forms, help, About, backgrounds, window layouts and exit;
+''' What the main window does itself: legacy forms, help, About, backgrounds, window layouts and exit;
 ''' and the login window's background.
 ''' </summary>
 Public Class PrincipalTests
