@@ -281,9 +281,8 @@ Public Class SectoresPlanesForcemModiForm
                     Exit Sub
                 End If
                 uxtxtPortada.Text = openFD.FileName
-                ' An Image created from a stream needs that stream for as long as the image is used,
-                ' so it is read from a copy in memory and the file is not held open.
-                uxPictureBoxPortada.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(openFD.FileName)))
+                ' Read into memory, as the stored images are, so the file is not held open.
+                PonerValor(IO.File.ReadAllBytes(openFD.FileName), uxPictureBoxPortada)
             End If
         Catch ex As Exception
             Log(ex, Me)
@@ -312,7 +311,7 @@ Public Class SectoresPlanesForcemModiForm
                     Exit Sub
                 End If
                 uxtxtLogo.Text = openFD.FileName
-                uxPictureBoxLogo.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(openFD.FileName)))
+                PonerValor(IO.File.ReadAllBytes(openFD.FileName), uxPictureBoxLogo)
             End If
         Catch ex As Exception
             Log(ex, Me)
@@ -341,7 +340,7 @@ Public Class SectoresPlanesForcemModiForm
                     Exit Sub
                 End If
                 uxtxtFondoIndice.Text = openFD.FileName
-                uxPictureBoxFondoIndice.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(openFD.FileName)))
+                PonerValor(IO.File.ReadAllBytes(openFD.FileName), uxPictureBoxFondoIndice)
             End If
         Catch ex As Exception
             Log(ex, Me)
@@ -370,7 +369,7 @@ Public Class SectoresPlanesForcemModiForm
                     Exit Sub
                 End If
                 uxtxtFondoAccionesFormativas.Text = openFD.FileName
-                uxPictureBoxFondoAccionesFormativas.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(openFD.FileName)))
+                PonerValor(IO.File.ReadAllBytes(openFD.FileName), uxPictureBoxFondoAccionesFormativas)
             End If
         Catch ex As Exception
             Log(ex, Me)
